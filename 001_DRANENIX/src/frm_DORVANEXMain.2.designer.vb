@@ -1,0 +1,53 @@
+Partial Class frm_DORVANEXMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolStripDORVANEXNavigationControls As Syncfusion.Windows.Forms.Tools.ToolStripEx
+    Friend WithEvents cboOutlets As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ckbxDisplayOUTL As Syncfusion.Windows.Forms.Tools.ToolStripCheckBox
+    Friend WithEvents ckbxMoveOutl As Syncfusion.Windows.Forms.Tools.ToolStripCheckBox
+    Friend WithEvents ckbxNewOutlet As Syncfusion.Windows.Forms.Tools.ToolStripRadioButton
+    Friend WithEvents ckbxNothing As Syncfusion.Windows.Forms.Tools.ToolStripRadioButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cboLogoAction As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents ckbxPointInfo As Syncfusion.Windows.Forms.Tools.ToolStripRadioButton
+    Friend WithEvents ckbxDistCalc As Syncfusion.Windows.Forms.Tools.ToolStripRadioButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmtrafico As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents traf_show As Syncfusion.Windows.Forms.Tools.ToolStripCheckBox
+    Friend WithEvents ckbxMoveTraffic As Syncfusion.Windows.Forms.Tools.ToolStripCheckBox
+    Friend WithEvents tchNewTraffic As Syncfusion.Windows.Forms.Tools.ToolStripCheckBox
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tslDemog As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ckbxDemographics As Syncfusion.Windows.Forms.Tools.ToolStripCheckBox
+    Friend WithEvents ckbxMoveDemographic As Syncfusion.Windows.Forms.Tools.ToolStripCheckBox
+    Friend WithEvents tchNewDemographics As Syncfusion.Windows.Forms.Tools.ToolStripCheckBox
+    Friend WithEvents TS_ZoomContol As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsZoomMas As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsZoom21 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsZoom20 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsZoom19 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsZoom18 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsZoom17 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsZoom16 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsZoom15 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsZoom14 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsZoom13 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsZoom12 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsZoom11 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsZoom10 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsZoom9 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsZoom8 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsZoom7 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsZoom6 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsZoom5 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsZoom4 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsZoom3 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsZoom2 As System.Windows.Forms.ToolStripButton
+End Class

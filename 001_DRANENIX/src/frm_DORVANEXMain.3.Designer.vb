@@ -1,0 +1,49 @@
+Partial Class frm_DORVANEXMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tsZoom1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsZoomMenos As System.Windows.Forms.ToolStripButton
+    Friend WithEvents DORVANEXMap As GMap.NET.WindowsForms.GMapControl
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents TS_ProgressBar1 As System.Windows.Forms.ToolStripProgressBar
+    Friend WithEvents TS_LBL_ZOOM As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents TS_LBL_ACTIVEPROD As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents TS_LATLON_TXT As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents MarketToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SettingsToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TradeAreaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SettingsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LoadAreasToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LayersToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LoadKMLToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents QueryToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TacticsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ProcessToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WindowToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveWindowToClicpboardToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SupportToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TranslationsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GenerateExcelTMsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FindAddressToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PicturesByQueryToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OpenStreetViewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cboMapType As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents lblMapType As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents ToolStripButton3 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripProgressBar2 As System.Windows.Forms.ToolStripProgressBar
+    Friend WithEvents ToolStripProgressBar3 As System.Windows.Forms.ToolStripProgressBar
+    Friend WithEvents GeneratorToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents QCEngineToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmPricing As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ReLoadToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OutletsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TrafficToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DemographicsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ClearToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MarketsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PolygonsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class
