@@ -6,6 +6,8 @@ Public Module Db
     Public Sub Local()
         BraviVel.BD.gServer = 2
         BraviVel.BD.INI()
+        ' A developer may run the tests on a database of their own; CI uses DORVANEX_USERS.
+        If Environment.GetEnvironmentVariable("DORVANEX_DB") <> "" Then BraviVel.BD._BDname = Environment.GetEnvironmentVariable("DORVANEX_DB")
     End Sub
 
     Public Sub Exec(ByVal ParamArray sqls() As String)
