@@ -23,9 +23,6 @@ Namespace GMap.NET
             Me.Lat = lat
             Me.Lng = lng
         End Sub
-        Public Overrides Function ToString() As String
-            Return String.Format(CultureInfo.InvariantCulture, "{{Lat={0}, Lng={1}}}", Lat, Lng)
-        End Function
     End Structure
 
     Public Enum GeoCoderStatusCode As Integer

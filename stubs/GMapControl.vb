@@ -23,7 +23,6 @@ Namespace GMap.NET.WindowsForms
 
     Public Enum MarkerTooltipMode
         OnMouseOver
-        Never
         Always
     End Enum
 
@@ -470,12 +469,10 @@ Namespace GMap.NET.WindowsForms
     ''' <summary>A box with the marker's ToolTipText, joined to the marker's point by a line.</summary>
     Public Class GMapToolTip
         Public ReadOnly Property Marker As GMapMarker
-        Public Property Offset As New Point(14, -44)
-        Public Property Font As New Font(FontFamily.GenericSansSerif, 9, FontStyle.Bold)
-        Public Property Foreground As Brush = Brushes.Navy
-        Public Property Fill As Brush = New SolidBrush(Color.FromArgb(222, Color.AliceBlue))
-        Public Property Stroke As New Pen(Color.FromArgb(140, Color.MidnightBlue), 2)
-        Public Property TextPadding As New Size(10, 10)
+        Private Shared ReadOnly Offset As New Point(14, -44), TextPadding As New Size(10, 10)
+        Private Shared ReadOnly Font As New Font(FontFamily.GenericSansSerif, 9, FontStyle.Bold)
+        Private Shared ReadOnly Fill As Brush = New SolidBrush(Color.FromArgb(222, Color.AliceBlue))
+        Private Shared ReadOnly Stroke As New Pen(Color.FromArgb(140, Color.MidnightBlue), 2)
 
         Public Sub New(marker As GMapMarker)
             Me.Marker = marker
@@ -491,7 +488,7 @@ Namespace GMap.NET.WindowsForms
                 g.DrawPath(Stroke, path)
             End Using
             Using f As New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center}
-                g.DrawString(Marker.ToolTipText, Font, Foreground, rect, f)
+                g.DrawString(Marker.ToolTipText, Font, Brushes.Navy, rect, f)
             End Using
         End Sub
 
