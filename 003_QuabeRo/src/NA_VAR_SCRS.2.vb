@@ -2,13 +2,6 @@ Imports BraviVel.BD
 
 Partial Public Module NA_VAR_SCRS
 
-    Dim GAS_SF_NC_FPOS_CNT As Object
-    Dim GAS_AM_C_FPOS_CNT As Object
-    Dim GAS_AM_NC_FPOS_CNT As Object
-    Dim P2_OFFR_ANS As Object
-    Dim AVG_DFC_CREDIT_DIFF_NUM As Object
-    Dim CREDIT_CARD_PCT As Object
-
     Public Sub Calc_NA_Scores()
 
         Dim drV As DataRow()

@@ -5,13 +5,6 @@ Imports BraviVel.BraviVel
 
 
 Partial Public Module NA_VAR_SCRS
-    ''' <summary>
-    ''' Declared As Object, so every comparison and arithmetic step below is late-bound, and a field
-    ''' never assigned acts as zero.
-    ''' </summary>
-    Private GAS_AT_OCT1_PRC_AMT As Object
-    Private GAS_AT_OCT2_PRC_AMT As Object
-    Private GAS_AT_OCT3_PRC_AMT As Object
 
     ''' <summary>
     ''' Returns 0 when no grades are offered, so the division never runs with a zero or negative
