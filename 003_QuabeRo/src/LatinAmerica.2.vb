@@ -86,6 +86,39 @@ Partial Public Module LatinAmerica
     End Sub
 
     ''' <summary>
+    ''' Writes the modified rows of dataTable to VVSR_PROCESSING, keyed on outlet, product and
+    ''' tactic, the way BD.BatchUpdate_VVSR writes VVSR. Returns False on any error instead of throwing.
+    ''' </summary>
+    Public Function BatchUpdate_VVSR_PROCESSING(dataTable As DataTable, batchSize As Integer) As Boolean
+        Try
+            Using connection As New MySql.Data.MySqlClient.MySqlConnection(BD.getConnecionString)
+                Dim dataAdapter As New MySql.Data.MySqlClient.MySqlDataAdapter
+                connection.Open()
+
+                dataAdapter.UpdateCommand = New MySql.Data.MySqlClient.MySqlCommand("UPDATE VVSR_PROCESSING SET Fac_Scr=@Fac_Scr, Merch_SCR=@Merch_SCR, Price_SCR=@Price_SCR, Traffic_SCR=@Traffic_SCR, Survey_Vol=@Survey_Vol, Br_Name=@Br_Name " &
+                            "WHERE OUTL_ID=@OUTL_ID and Ref_Prod=@Ref_Prod and TACTIC_ID=@TACTIC_ID;", connection)
+                dataAdapter.UpdateCommand.Parameters.Add("@OUTL_ID", MySql.Data.MySqlClient.MySqlDbType.Int32, 11, "OUTL_ID")
+                dataAdapter.UpdateCommand.Parameters.Add("@Ref_Prod", MySql.Data.MySqlClient.MySqlDbType.Int32, 4, "Ref_Prod")
+                dataAdapter.UpdateCommand.Parameters.Add("@TACTIC_ID", MySql.Data.MySqlClient.MySqlDbType.Int32, 11, "TACTIC_ID")
+                dataAdapter.UpdateCommand.Parameters.Add("@Fac_Scr", MySql.Data.MySqlClient.MySqlDbType.Int32, 4, "Fac_Scr")
+                dataAdapter.UpdateCommand.Parameters.Add("@Merch_SCR", MySql.Data.MySqlClient.MySqlDbType.Int32, 4, "Merch_SCR")
+                dataAdapter.UpdateCommand.Parameters.Add("@Price_SCR", MySql.Data.MySqlClient.MySqlDbType.Int32, 4, "Price_SCR")
+                dataAdapter.UpdateCommand.Parameters.Add("@Traffic_SCR", MySql.Data.MySqlClient.MySqlDbType.Int32, 4, "Traffic_SCR")
+                dataAdapter.UpdateCommand.Parameters.Add("@Survey_Vol", MySql.Data.MySqlClient.MySqlDbType.Int32, 11, "Survey_Vol")
+                dataAdapter.UpdateCommand.Parameters.Add("@Br_Name", MySql.Data.MySqlClient.MySqlDbType.VarChar, 150, "Br_Name")
+                dataAdapter.UpdateCommand.UpdatedRowSource = UpdateRowSource.None
+                dataAdapter.UpdateBatchSize = batchSize
+
+                dataAdapter.Update(dataTable)
+                connection.Close()
+            End Using
+            Return True
+        Catch exp As Exception
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
     ''' This issues one UPDATE per outlet and reference product, four per outlet. Each UPDATE also
     ''' filters on TACTIC_ID and does no batching.
     ''' </summary>

@@ -384,6 +384,26 @@ Public Module QCONTROL_JP
     End Sub
 
     ''' <summary>
+    ''' The rule engine above for one outlet, with the rules given by the caller: a rule records an
+    ''' entry when its formula matches the row of dtOUTL whose OUTL_ID is OutletID.
+    ''' </summary>
+    Sub LogicChecks_Japan(ByVal OutletID As Object, ByVal dtLogicError As DataTable, ByVal dtOUTL As DataTable)
+        Try
+            ListOfErrors_JP = ""
+            Error_Message_JP = ""
+            Error_Index_JP = 0
+            For j = 0 To dtLogicError.Rows.Count - 1
+                Dim FX As String = dtLogicError.Rows(j).Item("Formula").ToString().Replace("""", "'")
+                If dtOUTL.Select("OUTL_ID=" & OutletID & " And (" & FX & ")").Length > 0 Then
+                    Error_Message_JP = dtLogicError.Rows(j).Item(7).ToString()
+                    Fill_In_List(Error_Message_JP, dtLogicError.Rows(j).Item(8).ToString())
+                End If
+            Next
+        Catch
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Fixed rule set, checked in the order below, so entries appear in that order. There is no
     ''' exception handling: a conversion error stops the checks and propagates to the caller, and
     ''' entries already recorded stay in the list.
