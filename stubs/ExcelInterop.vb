@@ -12,7 +12,7 @@ Namespace Microsoft.Office.Interop.Excel
 
         ''' <summary>Closes every workbook still open, without saving (there is no one to ask).</summary>
         Public Sub Quit()
-            For Each wb As Workbook In Workbooks.Open_.ToArray()
+            For Each wb As Workbook In Workbooks.OpenBooks.ToArray()
                 wb.Close(False)
             Next
         End Sub
@@ -23,7 +23,7 @@ Namespace Microsoft.Office.Interop.Excel
     End Class
 
     Public Class Workbooks
-        Friend ReadOnly Open_ As New List(Of Workbook)
+        Friend ReadOnly OpenBooks As New List(Of Workbook)
 
         ''' <summary>Reads the .xls/.xlsx file into memory.</summary>
         Public Function Open(ByVal Filename As String) As Workbook
@@ -32,7 +32,7 @@ Namespace Microsoft.Office.Interop.Excel
             Using ms As New MemoryStream(File.ReadAllBytes(path))
                 wb.Load(WorkbookFactory.Create(ms), path, Me)
             End Using
-            Open_.Add(wb)
+            OpenBooks.Add(wb)
             Return wb
         End Function
     End Class
@@ -68,7 +68,7 @@ Namespace Microsoft.Office.Interop.Excel
             If CBool(SaveChanges) Then Save()
             book.Close()
             book = Nothing
-            If owner IsNot Nothing Then owner.Open_.Remove(Me)
+            If owner IsNot Nothing Then owner.OpenBooks.Remove(Me)
         End Sub
     End Class
 
