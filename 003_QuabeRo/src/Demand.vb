@@ -123,7 +123,7 @@ Public Module Demand
         End If
 
         ' Reloaded after the scaling updates so the scores use the scaled values.
-        DS = queryDataSet("Select DMD_ID,POPULATION_CNT,EMP_CNT,CST_Demand,LATY_NUM,LONX_NUM from D;")
+        DS = queryDataSet("Select * from D;")
         DR2 = queryDataSet("Select * from VVSR;")
         ' N is reused as the inner loop index below; the outer For bound is fixed when that loop
         ' starts, so the reuse does not change how many outlets are processed.
@@ -229,7 +229,7 @@ Public Module Demand
         Dim ProdsArr() As String
 
         If Model = "LAGAS" Or Model = "NAGAS" Then
-            ProdsArr = {"", "GAS_Demand", "DSL_Demand", "CST_Demand", "GNV_Demand"}
+            ProdsArr = {"", "GAS_Demand", "DSL_Demand", "CST_Demand", "GNC_Demand"}
         ElseIf Model = "CLSUPER" Then
             ProdsArr = {"", "SUPER_Demand"}
         Else

@@ -6,9 +6,9 @@ Partial Public Module LatinAmerica
     ''' These fields are module-level and shared by both methods, so values from one call or one
     ''' outlet remain until they are reassigned.
     ''' </summary>
-    Dim con As New OleDb.OleDbConnection
-    Dim cmd As New OleDb.OleDbCommand
-    Dim da As New OleDb.OleDbDataAdapter
+    Dim con As OleDb.OleDbConnection
+    Dim cmd As OleDb.OleDbCommand
+    Dim da As OleDb.OleDbDataAdapter
     Dim dt As New DataTable
     Dim dtMKT As New DataTable
     Dim ds As New DataSet

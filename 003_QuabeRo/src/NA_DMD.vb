@@ -85,7 +85,7 @@ Public Module NA_DMD
         MsgBox("Demand points: " & ds_D.Tables(0).Rows.Count)
         ' Bulk update of every row in D. CST_Demand uses the 59000/106000 income curve, the one
         ' Cst_Income applies when MKT_Cntry_Code is 2, and has no rounding or employee guard.
-        BD.QueryUpdate("Update D Set `GAS_Demand`=((EMP_CNT * 0.001) * 0.5) + (HSEHLD_CNT  * 0.001) + ((MED_HH_INC_AMT  * 0.001) ^ 0.5), CST_Demand=(((0.5 * AGE2_CNT ) + (4 * AGE3_CNT ) + (2 * AGE4_CNT ) + (1 * AGE5_CNT )) / 1000) *  ( If( MED_HH_INC_AMT  <= 106000, POW(1 - Abs((59000 - MED_HH_INC_AMT ) / 59000),0.3),  0.63685)) + ( (0.5 * EMP_CNT ) / 1000)")
+        BD.QueryUpdate("Update D Set `GAS_Demand`=((EMP_CNT * 0.001) * 0.5) + (HSEHLD_CNT  * 0.001) + POW(MED_HH_INC_AMT  * 0.001, 0.5), CST_Demand=(((0.5 * AGE2_CNT ) + (4 * AGE3_CNT ) + (2 * AGE4_CNT ) + (1 * AGE5_CNT )) / 1000) *  ( If( MED_HH_INC_AMT  <= 106000, POW(1 - Abs((59000 - MED_HH_INC_AMT ) / 59000),0.3),  0.63685)) + ( (0.5 * EMP_CNT ) / 1000)")
         ds_D.Dispose()
     End Sub
     Public Function Cst_Adj_Inc_Dmd() As Double
