@@ -59,9 +59,9 @@ Partial Public Class TACTIC_MAIN
     Public Sub _INI(ByVal mymap As GMapControl, ByVal winny As Form, ByVal IL As ImageList, ByVal CBoEDS As ToolStripComboBox, ByVal tbComplete As DataTable)
         Me._myBCGmap = mymap
         ' CType throws InvalidCastException if winny is a Form of any type other than
-        ' frmDORVANEXMain or a subclass of it. A winny of Nothing passes through and leaves
+        ' frm_DORVANEXMain or a subclass of it. A winny of Nothing passes through and leaves
         ' _mymainForm as Nothing.
-        Me._mymainForm = CType(winny, frmDORVANEXMain)
+        Me._mymainForm = CType(winny, frm_DORVANEXMain)
         _imagelist = IL
         _combEds = CBoEDS
         _tbAutoComplete = tbComplete

@@ -95,7 +95,7 @@ Partial Public Class TACTIC_MAIN
     ' BCGNAlyst_BCGmap PASA TODAS LAS PROPIEDADES DEL MAPA BASE
     Private _myBCGmap As GMap.NET.WindowsForms.GMapControl
 
-    Private _mymainForm As frmDORVANEXMain
+    Private _mymainForm As frm_DORVANEXMain
 
     Private _imagelist As ImageList
     Private _combEds As ToolStripComboBox

@@ -14,7 +14,6 @@ Imports System.Windows.Forms
 Imports Microsoft.Office.Interop
 Imports System.ComponentModel
 Imports System.Threading.Thread
-Imports System.Threading.ThreadStart
 Imports System.Timers
 Imports System.IO
 Imports System.Xml.Serialization
@@ -180,7 +179,7 @@ Partial Public Class frm_DORVANEXMain
 
             If Not app_for_ZalviRex Then
                 ' Takes the first row of MKT, which must hold at least one row.
-                Version = BD.queryDataTable("Select version From MKT").Rows(0)(0)
+                Version1 = BD.queryDataTable("Select version From MKT").Rows(0)(0)
             End If
             version_RO_FORM = My.Settings.RO_FORM
             Photos_Dir = CStr(DT_Settings.Rows(0)("PHOTOS_DIR"))

@@ -1,5 +1,4 @@
 Imports System.Globalization
-Imports System.Windows.Forms.VisualStyles.VisualStyleElement
 Imports GMap.NET
 Imports GMap.NET.MapProviders
 Imports GMap.NET.WindowsForms
@@ -187,7 +186,7 @@ Partial Public Class frm_DORVANEXMain
                 For Each object_marker As GMap.NET.WindowsForms.GMapMarker In utilities.objects.Markers
                     ' seqNum counts from 0 in overlay order, which keeps the drawn vertex order.
                     ' Str always writes a period as the decimal mark, whatever the culture.
-                    BD.QueryInsert("Insert INTO AREAS_COORDINATES(lat, lon, area_ID, seqNum) VALUES (" & Str(object_marker.Position.Lat) & "," & Str(object_marker.Position.Lng) & "," & frmPolygonos_Save_Names._AREAS_ID & "," & contador & ")", "")
+                    BD.QueryInsert("Insert INTO AREAS_COORDINATES(lat, lon, area_ID, seqNum) VALUES (" & Str(object_marker.Position.Lat) & "," & Str(object_marker.Position.Lng) & "," & frmPolygonos_Save_Names._AREAS_ID & "," & contador & ")")
                     contador += 1
                 Next
 
@@ -195,7 +194,7 @@ Partial Public Class frm_DORVANEXMain
                 ' This must run before the update below, because it recenters the map and Position
                 ' then holds the centre of the saved area.
                 DORVANEXMap.ZoomAndCenterMarkers("objects")
-                BD.QueryUpdate("Update AREAS set Lat_Ini=" & DORVANEXMap.Position.Lat & " , Lon_INI=" & DORVANEXMap.Position.Lng & " where AREA_ID=" & frmPolygonos_Save_Names._AREAS_ID, "")
+                BD.QueryUpdate("Update AREAS set Lat_Ini=" & DORVANEXMap.Position.Lat & " , Lon_INI=" & DORVANEXMap.Position.Lng & " where AREA_ID=" & frmPolygonos_Save_Names._AREAS_ID)
 
                 utilities.Draw_Poly_Flag = False
                 ' Markers are cleared only after OK, so a cancelled dialog keeps the drawn points.

@@ -290,7 +290,7 @@ Partial Public Class frm_DORVANEXMain
                     Dim update As String = "Update OUTL set  Moved=1, last_modified='" & Utilities.AssembleDateTime(Now) _
                                             & "', LONX_NUM=" & currentOutlet.Position.Lng & ", LATY_NUM=" & currentOutlet.Position.Lat & " Where OUTL_ID=" _
                                             & Outlet_ToMove.ToString & ";"
-                    BD.QueryUpdate(update, "")
+                    BD.QueryUpdate(update)
                     ' Clearing the mode and the checkbox means each activation of the move
                     ' checkbox moves a single marker.
                     currentOutlet = Nothing
@@ -302,7 +302,7 @@ Partial Public Class frm_DORVANEXMain
                 If Traffic_ToMove <> "" Then
                     Dim update As String = "Update FLUJOS set LongX=" & currentTraffic.Position.Lng & ", LatiY=" & currentTraffic.Position.Lat & " Where ID=" & Traffic_ToMove.ToString & ";"
 
-                    BD.QueryUpdate(update, "")
+                    BD.QueryUpdate(update)
                     currentTraffic = Nothing
                     isMoveTraff = False
                     ckbxMoveTraffic.Checked = False
@@ -313,7 +313,7 @@ Partial Public Class frm_DORVANEXMain
             ElseIf isMoveDemo = True Then
                 If Demographic_ToMove <> "" Then
                     Dim update As String = "Update D set LONX_NUM=" & currentDemographic.Position.Lng & ", LATY_NUM=" & currentDemographic.Position.Lat & " Where DMD_ID=" & Demographic_ToMove.ToString & ";"
-                    BD.QueryUpdate(update, "")
+                    BD.QueryUpdate(update)
                     currentDemographic = Nothing
                     isMoveDemo = False
                     ckbxMoveDemographic.Checked = False

@@ -150,6 +150,12 @@ Partial Public Class frm_DORVANEXMain
     ''' </summary>
     Private Sub frm_Main_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
+            ' A copy the licence check refused closes without the question: answering No must not
+            ' keep the window open behind the gate, and there is no view of a market to save.
+            If versionUnregister And Not app_for_ZalviRex Then
+                FrmStart.Close()
+                Return
+            End If
             If MessageBox.Show("Are you sure you want to close " & Market_Name & " and exit the application?", "Exit", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                 My.Settings.Last_Lat = DORVANEXMap.Position.Lat
                 My.Settings.Last_Lon = DORVANEXMap.Position.Lng

@@ -212,7 +212,7 @@ Partial Public Class frm_DORVANEXMain
                 If IsPointInPolygon(points, objectPoint) Then
                     ' MySQL REPLACE overwrites a row that clashes on a primary or unique key
                     ' instead of failing, so a rerun never errors on duplicates.
-                    BD.QueryInsert("replace INTO AREAS_D(dmd_id, AREA_ID) VALUES (" & dt.Rows(row).Item("dmd_id") & "," & AreaID & ")", "")
+                    BD.QueryInsert("replace INTO AREAS_D(dmd_id, AREA_ID) VALUES (" & dt.Rows(row).Item("dmd_id") & "," & AreaID & ")")
                 End If
             Next
         Next
@@ -252,7 +252,7 @@ Partial Public Class frm_DORVANEXMain
             If (pointrsult IsNot Nothing) AndAlso status = GeoCoderStatusCode.G_GEO_SUCCESS Then
                 ' InvariantCulture always writes a dot as the decimal separator, so the SQL number
                 ' parses under any Windows locale.
-                BD.QueryUpdate("update OUTL set posicion2015=2, laty_num =" & pointrsult.Value.Lat.ToString(System.Globalization.CultureInfo.InvariantCulture) & ", lonx_num=" & pointrsult.Value.Lng.ToString(System.Globalization.CultureInfo.InvariantCulture) & " where outl_id=" & dt.Rows(row).Item(0), "")
+                BD.QueryUpdate("update OUTL set posicion2015=2, laty_num =" & pointrsult.Value.Lat.ToString(System.Globalization.CultureInfo.InvariantCulture) & ", lonx_num=" & pointrsult.Value.Lng.ToString(System.Globalization.CultureInfo.InvariantCulture) & " where outl_id=" & dt.Rows(row).Item(0))
 
             End If
         Next
