@@ -12,7 +12,7 @@ Public Module Utilities
     Public Market_Name As String = ""
     Public Country_name As String = ""
     Public Photos_Dir As String = ""
-    Public Logos_Dir As String = "Images\"
+    Public Logos_Dir As String = "Images" & IO.Path.DirectorySeparatorChar
     Public KML_DIR As String = ""
     Public OUTL_FILTER As String = ""
     Public DefaultLogo As String = "DEFAULT.PNG"

@@ -120,7 +120,7 @@ Partial Public Class frm_DORVANEXMain
                 Dim dv As DataView = dt.DefaultView.Table.DefaultView
                 ' Strips the folder and the 4-character ".png" extension, e.g. "Logos\BRAND.png"
                 ' gives "BRAND".
-                Dim tmp As String = imagePath.Substring(imagePath.LastIndexOf("\") + 1).ToString
+                Dim tmp As String = imagePath.Substring(imagePath.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1).ToString
                 tmp = tmp.Substring(0, tmp.Length - 4)
 
                 ' Doubles single quotes so brand names with an apostrophe still form a valid
@@ -132,8 +132,8 @@ Partial Public Class frm_DORVANEXMain
                 If dv.Count > 0 Or tmp.ToUpper = "DORVANEX1" Or tmp.ToUpper = DefaultLogo.Replace(".PNG", "").ToUpper Or tmp.ToUpper = "CVS" Or tmp.ToUpper = "SIN MARCA" Or tmp.ToUpper = "BLANCA" Or tmp.ToUpper = "WORLD" Or tmp.ToUpper = "INDEPENDIENTE" Or tmp.ToUpper = "DORVANEX3" Or tmp.ToUpper = "PUMPICON" Or tmp.ToUpper = "CLOSED" Or tmp.ToUpper = "WHITE FLAG" Or tmp.ToUpper = "NOT INCLUDED" Or tmp.ToUpper = "UNDER CONSTRUCTION" Then
                     ' The ImageList key keeps the file's own case and extension. PhotoListName
                     ' stores the same name in upper case.
-                    photoList.Images.Add(imagePath.Substring(imagePath.LastIndexOf("\") + 1).ToString, Image.FromFile(imagePath))
-                    PhotoListName(i) = imagePath.Substring(imagePath.LastIndexOf("\") + 1).ToString.ToUpper
+                    photoList.Images.Add(imagePath.Substring(imagePath.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1).ToString, Image.FromFile(imagePath))
+                    PhotoListName(i) = imagePath.Substring(imagePath.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1).ToString.ToUpper
                     Debug.Print(tmp.ToUpper)
                     i = i + 1
                 End If

@@ -286,7 +286,7 @@ Partial Public Class frm_DORVANEXMain
                 Dim tblOutletDV As DataView = tblOutlet.DefaultView.Table.DefaultView
                 ' For example, "C:\Logos\Shell.png" becomes "Shell.png" and then "Shell". Dropping
                 ' four characters relies on the "*.png" filter.
-                Dim st As String = s.Substring(s.LastIndexOf("\") + 1).ToString
+                Dim st As String = s.Substring(s.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1).ToString
                 st = st.Substring(0, st.Length - 4)
                 ' Single quotes are doubled so that a brand such as O'Neil still forms a valid
                 ' RowFilter literal.
@@ -294,8 +294,8 @@ Partial Public Class frm_DORVANEXMain
                 If tblOutletDV.Count > 0 Or st.ToUpper = "DORVANEX1" Or st.ToUpper = "CVS" Or st.ToUpper = "SIN MARCA" Or st.ToUpper = "BLANCA" Or st.ToUpper = "WORLD" Or st.ToUpper = "INDEPENDIENTE" Or st.ToUpper = "DORVANEX3" Or st.ToUpper = "PUMPICON" Or st.ToUpper = "CLOSED" Or st.ToUpper = "NOT INCLUDED" Or st.ToUpper = "UNDER CONSTRUCTION" Then
                     ' The image key is the file name with its extension; PhotoListName keeps the
                     ' same name in upper case, with the same index as its image.
-                    photoList.Images.Add(s.Substring(s.LastIndexOf("\") + 1).ToString, Image.FromFile(s))
-                    PhotoListName(iii) = s.Substring(s.LastIndexOf("\") + 1).ToString.ToUpper
+                    photoList.Images.Add(s.Substring(s.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1).ToString, Image.FromFile(s))
+                    PhotoListName(iii) = s.Substring(s.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1).ToString.ToUpper
                     iii = iii + 1
                 End If
             Next

@@ -30,10 +30,10 @@ Partial Public Class frm_DORVANEXMain
     Private isDraggingCurrMarker As Boolean = False
     ''' <summary>
     ''' This is a relative path, so file access through it resolves against the process working
-    ''' directory, not the executable's folder. The trailing backslash lets a file name be appended
+    ''' directory, not the executable's folder. The trailing separator lets a file name be appended
     ''' directly.
     ''' </summary>
-    Dim Logos_Dir As String = "Images\"
+    Dim Logos_Dir As String = "Images" & IO.Path.DirectorySeparatorChar
     Dim Outlet_Clicked As String = ""
     Dim Outlet_ToMove As String = ""
     Dim Traffic_ToMove As String = ""
