@@ -5,5 +5,6 @@ cd "$(dirname "$0")"
 bash db/up.sh
 dotnet build 001_DRANENIX/src/DRANENIX.vbproj -c Release -nologo -v q
 export MONO_IOMAP=all
-exe=001_DRANENIX/src/bin/Release/net48/DRANENIX.exe
-if [ -n "${DISPLAY:-}" ]; then mono $exe; else xvfb-run -a mono $exe; fi
+# The program reads its logos and marker images from Images/ under the working folder.
+cd 001_DRANENIX/src/bin/Release/net48
+if [ -n "${DISPLAY:-}" ]; then mono DRANENIX.exe; else xvfb-run -a mono DRANENIX.exe; fi
