@@ -10,9 +10,9 @@ Partial Public Class frmRO_JP
 
     Public Sub INI(ByVal mymap As GMapControl, ByVal winny As Form)
         _myBCGmap = mymap
-        ' CType throws InvalidCastException when winny is not a frmDORVANEXMain; a Nothing window
+        ' CType throws InvalidCastException when winny is not a frm_DORVANEXMain; a Nothing window
         ' passes through as Nothing.
-        _mymainForm = CType(winny, frmDORVANEXMain)
+        _mymainForm = CType(winny, frm_DORVANEXMain)
     End Sub
 
     Public Sub set_is_a_Tactic(ByVal tactic_id As Integer)

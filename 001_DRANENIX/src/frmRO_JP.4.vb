@@ -4,7 +4,6 @@ Imports System.Globalization
 Imports System
 Imports System.Reflection.Emit
 Imports System.Type
-Imports System.String
 Imports System.Math
 Imports BraviVel
 

@@ -260,7 +260,7 @@ Partial Public Class frmRO_JP
     ''' Any handler for it has to be attached with AddHandler and detached with RemoveHandler.
     ''' </summary>
     Dim _myBCGmap As GMapControl
-    Dim _mymainForm As frmDORVANEXMain
+    Dim _mymainForm As frm_DORVANEXMain
     ''' <summary>
     ''' These working variables live at form level rather than inside a method. Any method that
     ''' assigns one replaces whatever another method left there, including a method further up the

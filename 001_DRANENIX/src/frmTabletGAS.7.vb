@@ -313,7 +313,7 @@ Partial Public Class frmTabletGAS
 
             dr = dt1.Rows(0)
             Try
-                frmDORVANEXMain.DORVANEXMap.Position = New PointLatLng(Double.Parse(dr("LATY_NUM")), Double.Parse(dr("LONX_NUM")))
+                frm_DORVANEXMain.DORVANEXMap.Position = New PointLatLng(Double.Parse(dr("LATY_NUM")), Double.Parse(dr("LONX_NUM")))
             Catch ex As Exception
                 MsgBox(ex.Message)
 

@@ -16,6 +16,12 @@ Partial Class frmTabletGASluanda
         newLatitud = lat
         newLongitud = lon
     End Sub
+
+    Public Function getNew_OUTL_ID(ByRef marca As String, Optional ByRef name1 As String = Nothing) As Integer
+        name1 = txtOutlName.Text
+        marca = cboGASBrand.Text
+        Return New_OUTL_ID
+    End Function
     Private Sub ROForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         butDORVANEXNext.Visible = True

@@ -42,7 +42,7 @@ Partial Public Class frmTabletGASluanda
         End Try
 
     End Function
-    Private Sub Save_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Save_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Save.Click
         Dim ast_OUTL_ID As Integer
         Dim injection As String
         TXTpERSONA.Text = ApplicationUsernAME
@@ -130,7 +130,7 @@ Partial Public Class frmTabletGASluanda
         If Me.WindowState <> FormWindowState.Minimized Then
         End If
     End Sub
-    Private Sub ErrorCheck_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ErrorCheck_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ErrorCheck.Click
         Set_Error_Mesages()
     End Sub
     Private Sub Set_Error_Mesages()
@@ -150,7 +150,7 @@ Partial Public Class frmTabletGASluanda
             .Columns(1).Visible = False
         End With
     End Sub
-    Private Sub DataGridView1_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DataGridView1_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellContentClick
         Dim rowID As String
         rowID = ""
         If e.ColumnIndex = 0 And e.RowIndex > -1 Then
@@ -187,7 +187,7 @@ Partial Public Class frmTabletGASluanda
             Next
         End If
     End Sub
-    Private Sub DataGridView1_CellMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs)
+    Private Sub DataGridView1_CellMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridView1.CellMouseDoubleClick
         Dim rowID As String
         If e.ColumnIndex = 0 And e.RowIndex > -1 Then
             For i As Integer = 0 To TabControl1.TabPages.Count - 1
@@ -219,7 +219,7 @@ Partial Public Class frmTabletGASluanda
             Next
         End If
     End Sub
-    Private Sub butDORVANEXPrevious_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub butDORVANEXPrevious_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butDORVANEXPrevious.Click
         Dim dt1 As DataTable
         NEW_RECORD = False
         newLongitud = 0
@@ -237,7 +237,7 @@ Partial Public Class frmTabletGASluanda
         Set_Error_Mesages()
         txtFindOUTL.Text = ""
     End Sub
-    Private Sub butDORVANEXNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub butDORVANEXNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butDORVANEXNext.Click
         Dim dt1 As DataTable
         NEW_RECORD = False
         newLongitud = 0
@@ -266,7 +266,7 @@ Partial Public Class frmTabletGASluanda
         If dtPosition.Rows.Count > 0 Then
             dr = dtPosition.Rows(0)
             Try
-                frmDORVANEXMain.DORVANEXMap.Position = New GMap.NET.PointLatLng(Double.Parse(dr.Item("LONX_NUM")), Double.Parse(dr.Item("LATY_NUM")))
+                frm_DORVANEXMain.DORVANEXMap.Position = New GMap.NET.PointLatLng(Double.Parse(dr.Item("LONX_NUM")), Double.Parse(dr.Item("LATY_NUM")))
             Catch ex As Exception
                 MsgBox(ex.Message)
             End Try
@@ -305,7 +305,7 @@ Partial Public Class frmTabletGASluanda
         Set_Error_Mesages()
         txtFindOUTL.Text = ""
     End Sub
-    Private Sub cboCVSBrand_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub cboCVSBrand_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cboCVSBrand.MouseDoubleClick
         Dim objforma1 As New frmTeclado
         objforma1.txtCodigo.Text = cboCVSBrand.Text
         If objforma1.ShowDialog = Windows.Forms.DialogResult.OK Then

@@ -9,7 +9,6 @@ Imports System.ComponentModel
 Imports System.Globalization.DateTimeFormatInfo
 Imports System.Data.OleDb.OleDbException
 Imports System.Data.OleDb.OleDbConnection
-Imports System.Windows.Forms.MethodInvoker
 Imports Catfood.Shapefile
 Imports GMap.NET
 Imports GMap.NET.MapProviders

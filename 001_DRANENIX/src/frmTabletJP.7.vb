@@ -375,7 +375,7 @@ Partial Public Class frmTabletJP
             dr = result.Rows(0)
             'find outl 
             Try
-                frmDORVANEXMain.DORVANEXMap.Position = New GMap.NET.PointLatLng(Double.Parse(dr("LONX_NUM")), Double.Parse(dr("LATY_NUM")))
+                frm_DORVANEXMain.DORVANEXMap.Position = New GMap.NET.PointLatLng(Double.Parse(dr("LONX_NUM")), Double.Parse(dr("LATY_NUM")))
             Catch ex As Exception
                 MsgBox(ex.Message)
             End Try

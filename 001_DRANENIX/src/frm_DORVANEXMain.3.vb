@@ -356,8 +356,8 @@ Partial Public Class frm_DORVANEXMain
                         frmOpenForm.iniID(Outlet_Clicked)
                         frmOpenForm.Show(Me)
                     ElseIf utilities.version_RO_FORM = 0 Then
-                        frmOpenForm = New frmLAGAS_2Tabs
-                        frmOpenForm.iniID(Outlet_Clicked, DORVANEXMap)
+                        frmOpenForm = New frmTabletGASluanda
+                        frmOpenForm.iniID(Outlet_Clicked)
 
                         frmOpenForm.Show(Me)
                     Else

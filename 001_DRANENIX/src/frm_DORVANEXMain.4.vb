@@ -31,9 +31,9 @@ Partial Public Class frm_DORVANEXMain
                 Dim NewOutl_ID As Integer
 
                 If MODEL = "LAGAS" Then
-                    Dim fTab2 As New frmLAGAS_2Tabs
+                    Dim fTab2 As New frmTabletGASluanda
                     fTab2.INI(True, lat, lng)
-                    fTab2.iniID(0, DORVANEXMap)
+                    fTab2.iniID(0)
                     fTab2.ShowDialog()
                     NewOutl_ID = fTab2.getNew_OUTL_ID(bcode, outlName)
 

@@ -127,7 +127,7 @@ Partial Public Class frm_DORVANEXMain
 
                 ' Only operation types below 5 are checked in this model.
                 If NZ(r("Type_Of_Operation"), 6) < 5 Then
-                    LogicChecks_Lat(r, numHomesGas <> 0, numHomesEE <> 0)
+                    LogicChecks_LatOld(r, numHomesGas <> 0, numHomesEE <> 0)
 
                     ' Error_Index_Lat and Errorlist_Lat are read right after LogicChecks_Lat for
                     ' the same row, so the lines written here describe that row only.
