@@ -18,7 +18,7 @@ Partial Class frmTabletGASluanda
     End Sub
 
     Public Function getNew_OUTL_ID(ByRef marca As String, Optional ByRef name1 As String = Nothing) As Integer
-        name1 = txtOutlName.Text
+        name1 = TextBox7.Text
         marca = cboGASBrand.Text
         Return New_OUTL_ID
     End Function
