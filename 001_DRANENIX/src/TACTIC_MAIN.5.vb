@@ -5,8 +5,8 @@ Partial Public Class TACTIC_MAIN
 
     Private Sub TSM_EDIT_TAC_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If Model = "JPCST" Then
-            Dim FrmNew2 As New frmRO_JP_Planner
-            FrmNew2.is_a_Tactic = Local_Active_TACTIC_ID
+            Dim FrmNew2 As New frmRO_JP
+            FrmNew2.set_is_a_Tactic(Local_Active_TACTIC_ID)
             FrmNew2.INI(_myBCGmap, _mymainForm)
 
             FrmNew2.iniID(Local_Estacion)
