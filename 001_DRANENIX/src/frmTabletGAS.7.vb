@@ -342,7 +342,7 @@ Partial Public Class frmTabletGAS
         newLatitud = 0
 
         Dim dt1 As DataTable
-        If txtFindOUTL.Text > 0 Then
+        If IsNumeric(txtFindOUTL.Text) AndAlso CDbl(txtFindOUTL.Text) > 0 Then
             myOutlID = txtFindOUTL.Text
         Else
             Exit Sub

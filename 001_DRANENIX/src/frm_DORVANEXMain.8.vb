@@ -142,13 +142,13 @@ Partial Public Class frm_DORVANEXMain
                 ' JPCST checks run only for stores with P1_Vol above 0, operation type other than
                 ' 6 and business type other than 2 or 3.
                 If r("P1_Vol") > 0 And r("Type_Of_Operation") <> 6 And r("Type_Business_LK") <> 2 And r("Type_Business_LK") <> 3 Then
-                    clsQControl_JP.LogicChecks_Japan(r)
+                    QCONTROL_JP.LogicChecks_JapanOld(r)
 
-                    For Error_Row = 0 To clsQControl_JP.Error_Index_JP - 1
+                    For Error_Row = 0 To QCONTROL_JP.Error_Index_JP - 1
                         ' LK_TYPE_STORE only exists in the JPCST query's left join, so this line
                         ' depends on the branch taken at the top; with no matching LK row the
                         ' field writes as empty.
-                        s.WriteLine(row & "," & r("OUTL_ID") & "," & r("LK_TYPE_STORE") & "," & r("OUTL_ID") & "," & clsQControl_JP.Errorlist_JP(Error_Row, 1) & "," & clsQControl_JP.Errorlist_JP(Error_Row, 2))
+                        s.WriteLine(row & "," & r("OUTL_ID") & "," & r("LK_TYPE_STORE") & "," & r("OUTL_ID") & "," & QCONTROL_JP.Errorlist_JP(Error_Row, 1) & "," & QCONTROL_JP.Errorlist_JP(Error_Row, 2))
                     Next
 
                 End If
