@@ -136,10 +136,10 @@ Public Class frmImportPrices
             If Not (libro Is Nothing) Then
                 libro.Save()
                 libro.Close(SaveChanges:=False)
-                Marshal.ReleaseComObject(libro)
+                ReleaseComObject(libro)
                 libro = Nothing
                 app.Quit()
-                Marshal.ReleaseComObject(app)
+                ReleaseComObject(app)
                 app = Nothing
             End If
             MsgBox("Done")
@@ -149,10 +149,10 @@ Public Class frmImportPrices
             If Not (libro Is Nothing) Then
                 libro.Save()
                 libro.Close(SaveChanges:=False)
-                Marshal.ReleaseComObject(libro)
+                ReleaseComObject(libro)
                 libro = Nothing
                 app.Quit()
-                Marshal.ReleaseComObject(app)
+                ReleaseComObject(app)
                 app = Nothing
             End If
         End Try
@@ -267,10 +267,10 @@ Public Class frmImportPrices
             If Not (libro Is Nothing) Then
                 libro.Save()
                 libro.Close(SaveChanges:=False)
-                Marshal.ReleaseComObject(libro)
+                ReleaseComObject(libro)
                 libro = Nothing
                 app.Quit()
-                Marshal.ReleaseComObject(app)
+                ReleaseComObject(app)
                 app = Nothing
             End If
             MsgBox("Done")
@@ -279,10 +279,10 @@ Public Class frmImportPrices
             If Not (libro Is Nothing) Then
                 libro.Save()
                 libro.Close(SaveChanges:=False)
-                Marshal.ReleaseComObject(libro)
+                ReleaseComObject(libro)
                 libro = Nothing
                 app.Quit()
-                Marshal.ReleaseComObject(app)
+                ReleaseComObject(app)
                 app = Nothing
             End If
         End Try
@@ -386,20 +386,20 @@ Public Class frmImportPrices
             ' Read-only pass, so the workbook closes without saving; only the error path below
             ' saves it.
             libro.Close(SaveChanges:=False)
-            Marshal.ReleaseComObject(libro)
+            ReleaseComObject(libro)
             libro = Nothing
             app.Quit()
-            Marshal.ReleaseComObject(app)
+            ReleaseComObject(app)
             app = Nothing
         Catch ex As Exception
             MsgBox(ex.Message)
             If Not (libro Is Nothing) Then
                 libro.Save()
                 libro.Close(SaveChanges:=False)
-                Marshal.ReleaseComObject(libro)
+                ReleaseComObject(libro)
                 libro = Nothing
                 app.Quit()
-                Marshal.ReleaseComObject(app)
+                ReleaseComObject(app)
                 app = Nothing
             End If
         End Try
@@ -513,10 +513,10 @@ Public Class frmImportPrices
             If Not (libro Is Nothing) Then
                 libro.Save()
                 libro.Close(SaveChanges:=False)
-                Marshal.ReleaseComObject(libro)
+                ReleaseComObject(libro)
                 libro = Nothing
                 app.Quit()
-                Marshal.ReleaseComObject(app)
+                ReleaseComObject(app)
                 app = Nothing
             End If
 
@@ -526,10 +526,10 @@ Public Class frmImportPrices
             If Not (libro Is Nothing) Then
                 libro.Save()
                 libro.Close(SaveChanges:=False)
-                Marshal.ReleaseComObject(libro)
+                ReleaseComObject(libro)
                 libro = Nothing
                 app.Quit()
-                Marshal.ReleaseComObject(app)
+                ReleaseComObject(app)
                 app = Nothing
             End If
         End Try
@@ -722,20 +722,20 @@ Public Class frmImportPrices
             Loop
             ' This pass only reads the sheet, so the workbook is closed without saving.
             libro.Close(SaveChanges:=False)
-            Marshal.ReleaseComObject(libro)
+            ReleaseComObject(libro)
             libro = Nothing
             app.Quit()
-            Marshal.ReleaseComObject(app)
+            ReleaseComObject(app)
             app = Nothing
         Catch ex As Exception
             MsgBox(ex.Message)
             If Not (libro Is Nothing) Then
                 libro.Save()
                 libro.Close(SaveChanges:=False)
-                Marshal.ReleaseComObject(libro)
+                ReleaseComObject(libro)
                 libro = Nothing
                 app.Quit()
-                Marshal.ReleaseComObject(app)
+                ReleaseComObject(app)
                 app = Nothing
             End If
         End Try
@@ -839,10 +839,10 @@ Public Class frmImportPrices
             If Not (libro Is Nothing) Then
                 libro.Save()
                 libro.Close(SaveChanges:=False)
-                Marshal.ReleaseComObject(libro)
+                ReleaseComObject(libro)
                 libro = Nothing
                 app.Quit()
-                Marshal.ReleaseComObject(app)
+                ReleaseComObject(app)
                 app = Nothing
             End If
 
@@ -852,10 +852,10 @@ Public Class frmImportPrices
             If Not (libro Is Nothing) Then
                 libro.Save()
                 libro.Close(SaveChanges:=False)
-                Marshal.ReleaseComObject(libro)
+                ReleaseComObject(libro)
                 libro = Nothing
                 app.Quit()
-                Marshal.ReleaseComObject(app)
+                ReleaseComObject(app)
                 app = Nothing
             End If
         End Try
@@ -1075,20 +1075,20 @@ Public Class frmImportPrices
                 i = i + 1
             Loop
             libro.Close(SaveChanges:=False)
-            Marshal.ReleaseComObject(libro)
+            ReleaseComObject(libro)
             libro = Nothing
             app.Quit()
-            Marshal.ReleaseComObject(app)
+            ReleaseComObject(app)
             app = Nothing
         Catch ex As Exception
             MsgBox(ex.Message)
             If Not (libro Is Nothing) Then
                 libro.Save()
                 libro.Close(SaveChanges:=False)
-                Marshal.ReleaseComObject(libro)
+                ReleaseComObject(libro)
                 libro = Nothing
                 app.Quit()
-                Marshal.ReleaseComObject(app)
+                ReleaseComObject(app)
                 app = Nothing
             End If
         End Try
@@ -1115,5 +1115,10 @@ Public Class frmImportPrices
             MsgBox(ex.Message)
         End Try
         MsgBox("finish")
+    End Sub
+
+    ''' <summary>The Excel objects need not be COM objects (Marshal.ReleaseComObject throws for those under Mono).</summary>
+    Private Shared Sub ReleaseComObject(ByVal o As Object)
+        If Marshal.IsComObject(o) Then Marshal.ReleaseComObject(o)
     End Sub
 End Class

@@ -374,7 +374,7 @@ Partial Public Class frm_DORVANEXMain
         DORVANEXMap.Refresh()
 
     End Sub
-    Public Sub callMemoryTest()
+    Public Sub callMemoryTest() Handles tsmcallMemoryTest.Click
 
         Dim Proc As Process
 

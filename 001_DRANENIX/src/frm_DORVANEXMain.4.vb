@@ -107,7 +107,7 @@ Partial Public Class frm_DORVANEXMain
                     Dim marker As MYBCG.NET.GMapMarkerImage = New MYBCG.NET.GMapMarkerImage(New PointLatLng(lat, lng), logo)
                     Utilities.Demographics_Overlay.Markers.Add(marker)
                     Dim newMarker As GMapMarker = Utilities.Demographics_Overlay.Markers(Utilities.Demographics_Overlay.Markers.Count - 1)
-                    newMarker.Tag = "Demographics|" & FRMD.getDMD_ID & "|" & (Utilities.Demographics_Overlay.Markers.Count - 1).ToString
+                    newMarker.Tag = "DEMOGRAPHICS|" & FRMD.getDMD_ID & "|" & (Utilities.Demographics_Overlay.Markers.Count - 1).ToString
                     newMarker.ToolTip = New GMap.NET.WindowsForms.ToolTips.GMapRoundedToolTip(marker)
                     newMarker.ToolTipMode = MarkerTooltipMode.OnMouseOver
                     newMarker.ToolTipText = "Dmd ID: " & FRMD.getDMD_ID

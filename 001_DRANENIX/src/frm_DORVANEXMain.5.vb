@@ -15,7 +15,7 @@ Partial Public Class frm_DORVANEXMain
     ''' levels deep, top items and their direct drop-down items. A failed translation shows its
     ''' message and the loop goes on.
     ''' </summary>
-    Public Sub translation()
+    Public Sub translation() Handles TranslationsToolStripMenuItem.Click
         For Each c As Control In Me.Controls
             If TypeName(c) = "GroupBox" Then
                 Dim grp As Control = c
@@ -69,7 +69,7 @@ Partial Public Class frm_DORVANEXMain
 
     End Sub
 
-    Private Sub OutletsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OutletsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OutletsToolStripMenuItem.Click
         myControlsfrm.Show(Me)
         myControlsfrm.INI(DORVANEXMap)
     End Sub
@@ -82,7 +82,7 @@ Partial Public Class frm_DORVANEXMain
         End With
     End Sub
 
-    Private Sub PolygonsAreasToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PolygonsAreasToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadAreasToolStripMenuItem.Click
 
         With New FrmAreasControl
             .Show(Me)
@@ -109,6 +109,13 @@ Partial Public Class frm_DORVANEXMain
     End Sub
     Private Sub ckbxNewOutlet_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckbxNewOutlet.CheckedChanged
         isCreateNewOutlet = ckbxNewOutlet.Checked
+    End Sub
+    Private Sub ckbxDistCalc_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckbxDistCalc.CheckedChanged
+        isDistcalc = ckbxDistCalc.Checked
+        TS_Dist_Lbl.Visible = ckbxDistCalc.Checked
+    End Sub
+    Private Sub cboLogoAction_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboLogoAction.SelectedIndexChanged
+        Action_String = cboLogoAction.Text
     End Sub
 
     Private Sub bto_ShapeFiles_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
