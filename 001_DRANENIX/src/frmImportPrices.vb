@@ -76,7 +76,7 @@ Public Class frmImportPrices
                                                                               " title like '" & hoja.Cells(i, 3).value & "' and " &
                                                                                " address like '" & hoja.Cells(i, 4).value & "'")
                             If resultados.Length > 0 Then
-                                hoja.Cells(i, 8).value = resultados.Item(0).Item("outl_id")
+                                hoja.Cells(i, 8).value = resultados(0).Item("outl_id")
                             End If
 
                             Img.Dispose()
@@ -117,7 +117,7 @@ Public Class frmImportPrices
                                                                           " title like '" & hoja.Cells(i, 3).value & "' and " &
                                                                            " address like '" & hoja.Cells(i, 4).value & "'")
                         If resultados.Length > 0 Then
-                            hoja.Cells(i, 8).value = resultados.Item(0).Item("outl_id")
+                            hoja.Cells(i, 8).value = resultados(0).Item("outl_id")
                         End If
 
                         System.IO.File.Delete(My.Settings.SettingPermissFolder & "test1.png")
@@ -256,7 +256,7 @@ Public Class frmImportPrices
                     Dim resultados = data.Tables("NuevaTabla").Select("Region like '" & hoja.Cells(i, 1).value.ToString.Replace("'", "") & "' and " &
                                                                       " address like '" & hoja.Cells(i, 4).value.ToString.Replace("'", "") & "'")
                     If resultados.Length > 0 Then
-                        hoja.Cells(i, 8).value = resultados.Item(0).Item("outl_id")
+                        hoja.Cells(i, 8).value = resultados(0).Item("outl_id")
                     End If
                 Catch ex As Exception
                 End Try
@@ -548,9 +548,9 @@ Public Class frmImportPrices
         ' match nothing. Non-numeric text throws, and the caller moves on one row.
         Dim resultados = tbMatching.Tables("NuevaTabla").Select("PRICE_ID=" & CType(Convert.ToInt32(priceId), String))
         If resultados.Length > 0 Then
-            xlsSheet.Cells(rowIndex, 15).value = resultados.Item(0).Item("outl_id")
-            xlsSheet.Cells(rowIndex, 16).value = resultados.Item(0).Item("p1_br_name")
-            xlsSheet.Cells(rowIndex, 17).value = resultados.Item(0).Item("address")
+            xlsSheet.Cells(rowIndex, 15).value = resultados(0).Item("outl_id")
+            xlsSheet.Cells(rowIndex, 16).value = resultados(0).Item("p1_br_name")
+            xlsSheet.Cells(rowIndex, 17).value = resultados(0).Item("address")
         End If
     End Sub
 
@@ -573,18 +573,18 @@ Public Class frmImportPrices
             ' written. A brand of "Ind" in the sheet is looked up as "WHITE FLAG".
             Dim resultados = tbMatching.Tables("NuevaTabla").Select("PRICE_ID=" & CType(Convert.ToInt32(priceId), String) & " and  (MUNICIPIO='" & xlsSheet.Cells(rowIndex, 4).value.ToString.Replace("Canóvanas", "CANOVANAS") & "' or  MUNICIPIO='" & xlsSheet.Cells(rowIndex, 4).value.ToString.Replace("Toa Alta", "TOA ALTA").Trim() & "' or  MUNICIPIO='" & xlsSheet.Cells(rowIndex, 4).value.ToString.Replace("Aguadilla", "AGUADILLA").Trim() & "' or  MUNICIPIO='" & xlsSheet.Cells(rowIndex, 4).value.ToString.Replace("Caguas", "CAGUAS").Trim() & "') and  P1_BR_NAME='" + xlsSheet.Cells(rowIndex, 5).value.ToString.Replace("Ind", "WHITE FLAG") + "'")
             If resultados.Length > 0 Then
-                xlsSheet.Cells(rowIndex, 15).value = resultados.Item(0).Item("outl_id")
-                xlsSheet.Cells(rowIndex, 16).value = resultados.Item(0).Item("p1_br_name")
-                xlsSheet.Cells(rowIndex, 17).value = resultados.Item(0).Item("address")
+                xlsSheet.Cells(rowIndex, 15).value = resultados(0).Item("outl_id")
+                xlsSheet.Cells(rowIndex, 16).value = resultados(0).Item("p1_br_name")
+                xlsSheet.Cells(rowIndex, 17).value = resultados(0).Item("address")
             Else
                 ' Fallback when municipality and brand find nothing: same PRICE_ID with an exact,
                 ' trimmed address from column 9. With no match, columns 15 to 17 are left
                 ' untouched.
                 resultados = tbMatching.Tables("NuevaTabla").Select("PRICE_ID=" & CType(Convert.ToInt32(priceId.ToString), String) & " and  address='" & xlsSheet.Cells(rowIndex, 9).value.ToString.Trim() + "'")
                 If resultados.Length > 0 Then
-                    xlsSheet.Cells(rowIndex, 15).value = resultados.Item(0).Item("outl_id")
-                    xlsSheet.Cells(rowIndex, 16).value = resultados.Item(0).Item("p1_br_name")
-                    xlsSheet.Cells(rowIndex, 17).value = resultados.Item(0).Item("address")
+                    xlsSheet.Cells(rowIndex, 15).value = resultados(0).Item("outl_id")
+                    xlsSheet.Cells(rowIndex, 16).value = resultados(0).Item("p1_br_name")
+                    xlsSheet.Cells(rowIndex, 17).value = resultados(0).Item("address")
                 End If
             End If
             cantidadFilas = cantidadFilas + 1
@@ -830,7 +830,7 @@ Public Class frmImportPrices
                     ' "123" does not match "0123".
                     Dim r = data.Tables("NuevaTabla").Select("PRICE_ID='" & hoja.Cells(i, CantidadAgregada).value.ToString & "'")
                     If r.Length > 0 Then
-                        hoja.Cells(i, 25).value = r.Item(0).Item("outl_id")
+                        hoja.Cells(i, 25).value = r(0).Item("outl_id")
                     End If
                 Catch ex As Exception
                 End Try
