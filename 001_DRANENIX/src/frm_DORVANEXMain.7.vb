@@ -138,7 +138,6 @@ Partial Public Class frm_DORVANEXMain
 
         For Each r In datatable.Rows
 
-            r("type_of_operation") = 1
             If NZ(r("type_of_operation"), 0) >= 5 Then
                 ' The name goes inside CDATA so that characters such as & or < in outlet names
                 ' need no escaping. A name containing "]]>" would end the section early.

@@ -56,7 +56,7 @@ Partial Public Class frm_DORVANEXMain
 
             sLine = "	<Placemark>	" & vbCr & _
                     "	  <name>	" & vbCr & _
-                    "	    <![CDATA[Store " & r.Item("DMD_ID") & "/" & r.Item("DMD_TXT") & "&#10;" & "]]>	" & vbCr & _
+                    "	    <![CDATA[Store " & r.Item("OUTL_ID") & "/" & r.Item("DMD_TXT") & "&#10;" & "]]>	" & vbCr & _
                     "	  </name>	" & vbCr & _
                     "	  <LookAt>	" & vbCr & _
                     "	    <longitude>" & vbCr & r.Item("lonx_num") & vbCr & _
