@@ -251,4 +251,68 @@ Public Module Utilities
         End Try
     End Function
 
+    ' -- mainforms
+    ''' <summary>
+    ''' Web items: checks that the first photo (&lt;OUTL_ID&gt;A.JPG under Photos_Dir) of every outlet exists;
+    ''' the outlets without one go to &lt;SettingPermissFolder&gt;Missing_Web_Items.csv.
+    ''' </summary>
+    Public Sub Check_Web_Items(bar As ToolStripProgressBar)
+        Dim tb As DataTable = BD.QueryView("select OUTL_ID, OUTL_NAME from OUTL order by OUTL_ID")
+        bar.Visible = True
+        bar.Minimum = 0
+        bar.Maximum = Math.Max(tb.Rows.Count, 1)
+        Dim missing As Integer = 0
+        Using sw As New IO.StreamWriter(My.Settings.SettingPermissFolder & "Missing_Web_Items.csv", False)
+            sw.WriteLine("OUTL_ID,OUTL_NAME,MISSING")
+            For i As Integer = 0 To tb.Rows.Count - 1
+                Dim id As String = tb.Rows(i)("OUTL_ID").ToString
+                If Not ExistWebPic(Photos_Dir & id & "A.JPG") And Not ExistWebPic(Photos_Dir & id & "A.jpg") Then
+                    sw.WriteLine(id & "," & NZ(tb.Rows(i)("OUTL_NAME"), "").ToString.Replace(",", " ") & "," & id & "A.JPG")
+                    missing += 1
+                End If
+                bar.Value = i + 1
+                Application.DoEvents()
+            Next
+        End Using
+        bar.Visible = False
+        MsgBox(missing & " of " & tb.Rows.Count & " outlets have no photo: " & My.Settings.SettingPermissFolder & "Missing_Web_Items.csv")
+    End Sub
+
+    ''' <summary>A small square of colour c at p, labelled by its tool tip, in the layer "objects".</summary>
+    Public Sub Show_square_in_map(p As GMap.NET.PointLatLng, label As String, c As Color)
+        Dim bmp As New Bitmap(10, 10)
+        Using g As Graphics = Graphics.FromImage(bmp)
+            g.Clear(c)
+        End Using
+        Dim m As New MYBCG.NET.GMapMarkerImage(p, bmp)
+        m.Tag = "SQUARE|" & label
+        m.ToolTipText = label
+        m.ToolTipMode = GMap.NET.WindowsForms.MarkerTooltipMode.OnMouseOver
+        m.Size = New Size(10, 10)
+        objects.Markers.Add(m)
+    End Sub
+
+    Public Function IsPointInPolygon(polygon As List(Of GMap.NET.PointLatLng), p As GMap.NET.PointLatLng) As Boolean
+        Return New GMap.NET.WindowsForms.GMapPolygon(polygon, "test").IsInside(p)
+    End Function
+
+    ''' <summary>A new vertex of the polygon being drawn (layer polygons, tag "POLYGON_VERTICE|i").</summary>
+    Public Sub AddPoint_for_Polygon(p As GMap.NET.PointLatLng)
+        Dim bmp As New Bitmap(8, 8)
+        Using g As Graphics = Graphics.FromImage(bmp)
+            g.Clear(Color.Red)
+        End Using
+        Dim m As New MYBCG.NET.GMapMarkerImage(p, bmp)
+        m.Tag = "POLYGON_VERTICE|" & polygons.Markers.Count
+        m.Size = New Size(6, 6)
+        polygons.Markers.Add(m)
+    End Sub
+
+    ''' <summary>Rebuilds the polygon being drawn from its vertex markers.</summary>
+    Public Sub RegeneratePolygon(map As GMap.NET.WindowsForms.GMapControl)
+        polygons.Polygons.Clear()
+        polygon = New GMap.NET.WindowsForms.GMapPolygon(polygons.Markers.Select(Function(m) m.Position).ToList(), "polygon")
+        polygons.Polygons.Add(polygon)
+        map.Refresh()
+    End Sub
 End Module
