@@ -197,4 +197,226 @@ Public Class MainFormsTests
             Environment.SetEnvironmentVariable("DORVANEX_GEOCODER_FILE", Nothing)
         End Try
     End Sub
+
+    <Fact> Public Sub J33_J36_Trade_area_distance_is_saved_and_draws_the_travel_area()
+        Dim f = OpenMain()
+        Try
+            Click(f, "SettingsToolStripMenuItem")
+            Dim st = Opened(Of frmTradeAreaSettings)()
+            Ctl(Of NumericUpDown)(st, "nudDistance").Value = 3
+            Ctl(Of Button)(st, "btnSave").PerformClick()
+            Click(f, "TravelDistanceToolStripMenuItem")
+            Dim poly = Utilities.polyHull_Overlay.Polygons.Single()
+            Assert.Equal(24, poly.Points.Count)
+            Dim north = poly.Points(0)
+            Assert.Equal(10.5 + 3 / 111.2, north.Lat, 2)
+        Finally
+            CloseAll(f)
+        End Try
+    End Sub
+
+    <Fact> Public Sub J38_J48_J51_Query_marks_outlets_find_address_centres_routing_draws_a_route()
+        File.WriteAllText(Dir & "geo.txt", "Avenida Dos 2, Maracay;10.25;-67.6" & vbLf)
+        Environment.SetEnvironmentVariable("DORVANEX_GEOCODER_FILE", Dir & "geo.txt")
+        Dim f = OpenMain()
+        Dim map = DirectCast(Member(f, "DORVANEXMap"), GMapControl)
+        Try
+            Click(f, "GeneratorToolStripMenuItem")
+            Dim q = Opened(Of frmQueryGenerator)()
+            Ctl(Of TextBox)(q, "txtWhere").Text = "OUTL_ID = 9102"
+            Ctl(Of Button)(q, "btnRun").PerformClick()
+            Assert.Equal(10.52, Utilities.objects.Markers.Single().Position.Lat, 6)
+            Click(f, "FindAddressToolStripMenuItem")
+            Dim fa = Opened(Of frmFindAddress)()
+            Ctl(Of TextBox)(fa, "txtAddress").Text = "Avenida Dos"
+            Ctl(Of Button)(fa, "btnFind").PerformClick()
+            Assert.Equal(10.25, map.Position.Lat, 6)
+            Click(f, "RoutingToolStripMenuItem")
+            Dim r = Opened(Of frm_Routing)()
+            Ctl(Of TextBox)(r, "txtTo").Text = "10.5,-66.9"
+            Ctl(Of Button)(r, "btnRoute").PerformClick()
+            Dim route = map.Overlays.Single(Function(o) o.Id = "Routing").Routes.Single()
+            Assert.Equal(10.5, route.Points.Last().Lat, 6)
+            Assert.Matches("^[1-9][0-9.]* km$", Ctl(Of Label)(r, "lblDistance").Text)
+        Finally
+            CloseAll(f)
+            Environment.SetEnvironmentVariable("DORVANEX_GEOCODER_FILE", Nothing)
+        End Try
+    End Sub
+
+    <Fact> Public Sub J46_J62_Translations_and_Memory_Test_menu_items_run_their_code()
+        Db.Exec("delete from TRANSLATIONS where TEXTO='Trade Area'", "insert into TRANSLATIONS (TEXTO, English) values ('Trade Area', 'Zona TA')")
+        Dim f = OpenMain()
+        Try
+            Click(f, "TranslationsToolStripMenuItem")
+            Assert.Equal("Zona TA", DirectCast(Member(f, "TradeAreaToolStripMenuItem"), ToolStripItem).Text)
+            Assert.Equal({"Current Memory Usage"}, Db.Boxes(Sub() Click(f, "tsmcallMemoryTest")).ToArray())
+        Finally
+            CloseAll(f)
+            Db.Exec("delete from TRANSLATIONS where TEXTO='Trade Area'")
+        End Try
+    End Sub
+
+    <Fact> Public Sub J53_J68_J71_Export_to_Excel_big_map_and_missing_web_items_write_their_files()
+        For Each x In Directory.GetFiles(Dir, "BigMap_*") : File.Delete(x) : Next
+        Using b As New System.Drawing.Bitmap(4, 4) : b.Save(Dir & "9101A.JPG") : End Using
+        If File.Exists(Dir & "9102A.JPG") Then File.Delete(Dir & "9102A.JPG")
+        Dim f = OpenMain()
+        Try
+            Db.Boxes(Sub() Click(f, "ExportDataToExcelToolStripMenuItem"))
+            Using fs = File.OpenRead(Dir & "Data_TestMkt_" & DateTime.Now.ToString("yyyy-MM-dd") & ".xls")
+                Dim wb = New NPOI.HSSF.UserModel.HSSFWorkbook(fs)
+                Dim sh = Enumerable.Range(0, wb.NumberOfSheets).Select(Function(k) wb.GetSheetAt(k)).First(Function(x) Enumerable.Range(0, x.GetRow(0).LastCellNum).Any(Function(c) x.GetRow(0).GetCell(c).StringCellValue = "OUTL_NAME"))
+                Dim col = Enumerable.Range(0, sh.GetRow(0).LastCellNum).First(Function(c) sh.GetRow(0).GetCell(c).StringCellValue = "OUTL_NAME")
+                Assert.Contains("Two", Enumerable.Range(1, sh.LastRowNum).Select(Function(r) sh.GetRow(r).GetCell(col).StringCellValue))
+            End Using
+            Db.Boxes(Sub() Click(f, "BigMapMakerToolStripMenuItem1"))
+            Using img = System.Drawing.Image.FromFile(Directory.GetFiles(Dir, "BigMap_*").Single())
+                Assert.Equal(3 * DirectCast(Member(f, "DORVANEXMap"), GMapControl).Width, img.Width)
+            End Using
+            Db.Boxes(Sub() Click(f, "CheckMissingItemsToolStripMenuItem"))
+            Dim csv = File.ReadAllText(Dir & "Missing_Web_Items.csv")
+            Assert.Contains("9102,Two", csv)
+            Assert.DoesNotContain("9101,", csv)
+        Finally
+            CloseAll(f)
+        End Try
+    End Sub
+
+    <Fact> Public Sub J65_Convex_hull_of_area_113_leaves_out_the_inner_outlet()
+        Db.Exec("delete from AREAS_OUTL where Area_ID=113", "delete from OUTL where ID between 9310 and 9314",
+                "insert into OUTL (ID, OUTL_ID, LATY_NUM, LONX_NUM) values (9310,9310,0,0),(9311,9311,0,1),(9312,9312,1,1),(9313,9313,1,0),(9314,9314,0.5,0.5)",
+                "insert into AREAS_OUTL (Area_ID, outl_id) values (113,9310),(113,9311),(113,9312),(113,9313),(113,9314)")
+        Dim f = OpenMain()
+        Try
+            Click(f, "CovexHullToolStripMenuItem")
+            Dim hull = Utilities.polygons.Polygons.Single().Points
+            Assert.Equal(4, hull.Count)
+            Assert.DoesNotContain(New PointLatLng(0.5, 0.5), hull)
+        Finally
+            CloseAll(f)
+            Db.Exec("delete from AREAS_OUTL where Area_ID=113", "delete from OUTL where ID between 9310 and 9314")
+        End Try
+    End Sub
+
+    <Fact> Public Sub J74_J75_KML_exports_mark_closed_outlets_and_name_outlets_by_id()
+        Dim f = OpenMain()
+        Try
+            Db.Boxes(Sub() Click(f, "CreateKMLToolStripMenuItem"))
+            Dim kml = File.ReadAllText(Dir & "GM_OUTL.kml")
+            Assert.Contains("PUMA - Two - CERRADA", kml)
+            Assert.DoesNotContain("One - CERRADA", kml)
+            Db.Boxes(Sub() Click(f, "CreateCustomKMLToolStripMenuItem"))
+            Assert.Contains("Store 9102/", File.ReadAllText(Dir & "GM_OUTL.kml"))
+        Finally
+            CloseAll(f)
+        End Try
+    End Sub
+
+    <Fact> Public Sub J76_J77_Demand_points_inside_area_14_and_outlet_addresses_geocoded()
+        Db.Exec("delete from AREAS where AREA_ID=14", "delete from AREAS_COORDINATES where Area_ID=14", "delete from AREAS_D where AREA_ID=14",
+                "delete from D where DMD_ID between 9100 and 9199", "insert into AREAS (AREA_ID) values (14)",
+                "insert into AREAS_COORDINATES (Area_ID, seqNum, lat, lon) values (14,0,0,0),(14,1,0,2),(14,2,2,2),(14,3,2,0)",
+                "insert into D (DMD_ID, LATY_NUM, LONX_NUM) values (9170,1,1),(9171,3,3)")
+        File.WriteAllText(Dir & "geo.txt", "Calle 5,Valencia;10.1;-68.0" & vbLf)
+        Environment.SetEnvironmentVariable("DORVANEX_GEOCODER_FILE", Dir & "geo.txt")
+        Dim f = OpenMain()
+        Try
+            Db.Exec("update OUTL set LATY_NUM=0, ADDRESS=0, NEW_ADDRESS_3='Calle 5', NEW_ADDRESS_2='Valencia' where OUTL_ID=9102")
+            Db.Boxes(Sub() Click(f, "InsertIntoAreasDFromPolygonToolStripMenuItem"))
+            Assert.Equal("9170", Db.Scalar("select group_concat(dmd_id) from AREAS_D where AREA_ID=14").ToString)
+            Click(f, "SearchLatLatFromAddressToolStripMenuItem")
+            Assert.Equal(10.1, CDbl(Db.Scalar("select LATY_NUM from OUTL where OUTL_ID=9102")), 6)
+            Assert.Equal(2, CInt(Db.Scalar("select POSICION2015 from OUTL where OUTL_ID=9102")))
+        Finally
+            CloseAll(f)
+            Environment.SetEnvironmentVariable("DORVANEX_GEOCODER_FILE", Nothing)
+        End Try
+    End Sub
+
+    <Fact> Public Sub J120_Load_Areas_opens_the_areas_panel()
+        Dim f = OpenMain()
+        Try
+            Click(f, "LoadAreasToolStripMenuItem")
+            Assert.NotNull(Opened(Of FrmAreasControl)())
+        Finally
+            CloseAll(f)
+        End Try
+    End Sub
+
+    <Fact> Public Sub J123_J126_Chile_workbook_outlets_matched_and_prices_uploaded()
+        Db.Exec("delete from OUTL_Match_Precios where outl_id=9101", "delete from PRICE where OUTL_ID=9101",
+                "insert into OUTL_Match_Precios (id, outl_id, region, title, address) values (1, 9101, 'RM', 'T', 'Av Uno 10')")
+        Dim book As New NPOI.HSSF.UserModel.HSSFWorkbook()
+        Dim sh = book.CreateSheet("Hoja1")
+        Dim r = sh.CreateRow(0)
+        r.CreateCell(0).SetCellValue("RM") : r.CreateCell(1).SetCellValue("Gasolina 93") : r.CreateCell(3).SetCellValue("Av Uno 10")
+        r.CreateCell(4).SetCellValue("2020-05-01") : r.CreateCell(5).SetCellValue("-") : r.CreateCell(6).SetCellValue(850)
+        Using fs = File.Create(Dir & "precios.xls") : book.Write(fs) : End Using
+        Dim f As New frmImportPrices
+        f.Show()
+        Try
+            Ctl(Of TextBox)(f, "TextBox2").Text = Dir & "precios.xls"
+            Assert.Equal({"Done"}.Length, Db.Boxes(Sub() Ctl(Of Button)(f, "butonPonerPR").PerformClick()).Count)
+            Using fs = File.OpenRead(Dir & "precios.xls")
+                Assert.Equal(9101, CInt(New NPOI.HSSF.UserModel.HSSFWorkbook(fs).GetSheet("Hoja1").GetRow(0).GetCell(7).NumericCellValue))
+            End Using
+            Db.Boxes(Sub() Ctl(Of Button)(f, "btnSubirPreciosPR").PerformClick())
+            Assert.Equal(850, CInt(Db.Scalar("select PRICE from PRICE where OUTL_ID=9101")))
+        Finally
+            Db.Boxes(Sub() f.Dispose())
+        End Try
+    End Sub
+
+    <Fact> Public Sub J127_Summary_field_captions_edited_and_saved()
+        Db.Exec("delete from OUTL_LABEL where NAMEID like 'MF_%'", "insert into OUTL_LABEL (NAMEID, English, TA_AVAILABLE, TA_SORT_ORDER) values ('MF_A','Old',1,1)")
+        Setting("Setting_Language", "English")
+        Dim f As New frmTASummaryFields
+        Try
+            f.Show()
+            Dim g = Ctl(Of DataGridView)(f, "DataGridViewLabels")
+            Dim row = g.Rows.Cast(Of DataGridViewRow)().First(Function(x) x.Cells(0).Value.ToString = "MF_A")
+            g.CurrentCell = row.Cells(1)
+            g.BeginEdit(True)
+            g.EditingControl.Text = "New caption"
+            g.EndEdit()
+            Assert.Equal({"saved"}.Length, Db.Boxes(Sub() Ctl(Of Button)(f, "Button1").PerformClick()).Count)
+            Assert.Equal("New caption", Db.Scalar("select English from OUTL_LABEL where NAMEID='MF_A'"))
+        Finally
+            Db.Boxes(Sub() f.Dispose())
+        End Try
+    End Sub
+
+    <Fact> Public Sub J163_J164_J165_J166_Custom_KML_batch_geocoding_route_and_scale_bar()
+        Db.Local()
+        Setting("SettingPermissFolder", Dir)
+        Dim t As New DataTable
+        For Each c In {"Label1", "Label2", "LONX_NUM", "LATY_NUM", "Brand"} : t.Columns.Add(c) : Next
+        t.Rows.Add("S1", "Uno", "-66.9", "10.5", "PUMA")
+        Db.Boxes(Sub() GetType(frm_DORVANEXMain).Assembly.GetType("DRANENIX.KML_Handling").GetMethod("Create_Custom_KML").Invoke(Nothing, {t, True}))
+        Assert.Contains("<name>S1/Uno", File.ReadAllText(Dir & "Custom_kml1.kml"))
+        Db.Exec("delete from OUTL where ID=9120", "insert into OUTL (ID, OUTL_ID, LATY_NUM, DEPARTAMENTO, ADDRESS) values (9120, 9120, null, 'AGUASCALIENTES', 'Calle Seis')")
+        File.WriteAllText(Dir & "geo.txt", "Calle Seis , AGUASCALIENTES, MEXICO;21.9;-102.3" & vbLf)
+        Environment.SetEnvironmentVariable("DORVANEX_GEOCODER_FILE", Dir & "geo.txt")
+        Try
+            Db.Boxes(Sub() GetType(frm_DORVANEXMain).Assembly.GetType("DRANENIX.Geocode").GetMethod("Geo_It").Invoke(Nothing, Nothing))
+            Assert.Equal(21.9, CDbl(Db.Scalar("select LATY_NUM from OUTL where OUTL_ID=9120")), 6)
+        Finally
+            Environment.SetEnvironmentVariable("DORVANEX_GEOCODER_FILE", Nothing)
+            Db.Exec("delete from OUTL where ID=9120")
+        End Try
+        Db.Exec("delete from FLUJOS_COORDINATES where Traffic_ID between 9100 and 9199",
+                "insert into FLUJOS_COORDINATES values (9101,1,10,-66),(9101,2,10.1,-66.1),(9102,1,11,-67),(9102,2,11.1,-67.1)")
+        Dim map As New GMapControl With {.Width = 600, .Height = 400}
+        Dim pf As New Poly_Functions
+        Db.Boxes(Sub() pf.DrawPolyline(map))
+        pf.AssemblePolyline(10, -66, 10.5, -66.5)
+        Assert.True(map.Overlays.Single(Function(o) o.Id = "Traffic_Polylines").Routes.Count >= 3)
+        Dim sc As New Escala With {.Width = 600, .Height = 400}
+        sc.Position = New PointLatLng(10, -66) : sc.Zoom = 12
+        Using bmp As New System.Drawing.Bitmap(600, 400)
+            sc.DrawToBitmap(bmp, New System.Drawing.Rectangle(0, 0, 600, 400))
+            Assert.Equal(System.Drawing.Color.FromArgb(20, 65, 140).ToArgb(), bmp.GetPixel(600 - 310, 400 - 60).ToArgb())
+        End Using
+    End Sub
 End Class
