@@ -205,7 +205,7 @@ Partial Public Class TACTIC_MAIN
     ''' <summary>
     ''' All four levels are built in one pass on the root's first expand, not lazily per node.
     ''' </summary>
-    Private Sub MultiColumnTreeView1_BeforeExpand(sender As System.Object, e As Syncfusion.Windows.Forms.Tools.MultiColumnTreeView.TreeViewAdvCancelableNodeEventArgs)
+    Private Sub MultiColumnTreeView1_BeforeExpand(sender As System.Object, e As Syncfusion.Windows.Forms.Tools.MultiColumnTreeView.TreeViewAdvCancelableNodeEventArgs) Handles MultiColumnTreeView1.BeforeExpand
 
         Try
             ' A node that has already been expanded keeps the children it got on the first pass.
@@ -465,7 +465,7 @@ Partial Public Class TACTIC_MAIN
     End Sub
 
 
-    Private Sub MultiColumnTreeView1_MouseDown(sender As System.Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub MultiColumnTreeView1_MouseDown(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles MultiColumnTreeView1.MouseDown
         Try
             ' 2010.10.13 solo abre el menu cuando se hace un R-click
             If e.Button = Windows.Forms.MouseButtons.Right Then
@@ -483,7 +483,7 @@ Partial Public Class TACTIC_MAIN
 
     End Sub
 
-    Private Sub ToolStripMenuItem5_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ToolStripMenuItem5_Click(sender As System.Object, e As System.EventArgs) Handles TSM_CENTER_MAP.Click
         'GOTO OUTLET ON MAP
 
         Dim e_tacs As New DataTable
@@ -500,7 +500,7 @@ Partial Public Class TACTIC_MAIN
 
     End Sub
 
-    Private Sub Visualizar_Tactica_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Visualizar_Tactica_Click(sender As System.Object, e As System.EventArgs) Handles Visualizar_Tactica.Click
         Try
             _mymainForm.TS_TXT_ACTIVE_CASE.Text = BD.QueryView("Select TACTIC.TACTIC_DESC From(TACTIC) Where TACTIC.TACTIC_ID=" + Local_Active_TACTIC_ID.ToString).Rows(0).Item(0).ToString
             _mymainForm.TS_TXT_ACTIVE_CASE.Text = BD.QueryView("Select TACTIC.TACTIC_DESC From(TACTIC) Where TACTIC.TACTIC_ID=" + Local_Active_TACTIC_ID.ToString).Rows(0).Item(0).ToString
@@ -545,7 +545,7 @@ Partial Public Class TACTIC_MAIN
     End Function
 
     'CR OVEERIDES
-    Private Sub DistanceOverrideToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub DistanceOverrideToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles tsmDistanceOverride.Click
         ' Modal, so the tactic id and name cannot change while the dialog is open.
         Dim _CROver As New tacticCROverride
         _CROver.Ini_(Local_Active_TACTIC_ID, Tactic_Name_Exe)
@@ -554,7 +554,7 @@ Partial Public Class TACTIC_MAIN
 
     End Sub
 
-    Private Sub MarketAnalisysToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub MarketAnalisysToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles MarketAnalisysToolStripMenuItem.Click
 
         Dim REF_tacs_window As New TreeViewCSTtactic
         REF_tacs_window.INI(_myBCGmap, _mymainForm)
@@ -566,7 +566,7 @@ Partial Public Class TACTIC_MAIN
 
     End Sub
 
-    Private Sub DistanceFlushToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub DistanceFlushToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles tsmDistanceFlush.Click
         ' An id of 0 means no tactic has been chosen yet, so nothing is deleted. The message still
         ' shows either way.
         If Local_Active_TACTIC_ID > 0 Then

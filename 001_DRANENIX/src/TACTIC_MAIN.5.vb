@@ -3,10 +3,10 @@ Imports Syncfusion.Windows.Forms.Tools.MultiColumnTreeView
 Partial Public Class TACTIC_MAIN
     Inherits Syncfusion.Windows.Forms.MetroForm
 
-    Private Sub TSM_EDIT_TAC_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TSM_EDIT_TAC_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSM_EDIT_TAC.Click
         If Model = "JPCST" Then
-            Dim FrmNew2 As New frmRO_JP_Planner
-            FrmNew2.is_a_Tactic = Local_Active_TACTIC_ID
+            Dim FrmNew2 As New frmRO_JP
+            FrmNew2.set_is_a_Tactic(Local_Active_TACTIC_ID)
             FrmNew2.INI(_myBCGmap, _mymainForm)
 
             FrmNew2.iniID(Local_Estacion)
@@ -33,7 +33,7 @@ Partial Public Class TACTIC_MAIN
         End If
     End Sub
 
-    Private Sub ChangeFolderToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ChangeFolderToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChangeFolderToolStripMenuItem.Click
         Dim FrmT As New frmTacticChangeFolder
         FrmT.ini_(Tactic_Name_Exe, Local_Active_TACTIC_ID)
         FrmT.ShowDialog()
@@ -42,7 +42,7 @@ Partial Public Class TACTIC_MAIN
         Load_TREE("TACTIC_DATE")
     End Sub
 
-    Private Sub CambiarNombreToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CambiarNombreToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CambiarNombreToolStripMenuItem1.Click
         Dim SQL2 As String
         Dim dtsensx As New DataTable
         Dim NewName As String
@@ -75,7 +75,7 @@ Partial Public Class TACTIC_MAIN
         Load_TREE("TACTIC_DATE")
     End Sub
 
-    Private Sub CopiarToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CopiarToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopiarToolStripMenuItem1.Click
         Dim SQL As String = ""
         Dim dttact As New DataTable
         Dim dtMax As New DataTable
@@ -150,7 +150,7 @@ Continue1:
         dtMax.Dispose()
     End Sub
 
-    Private Sub EliminarToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub EliminarToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EliminarToolStripMenuItem1.Click
         Dim dta As New DataTable
 
         If MessageBox.Show(Me, "Are you sure you want to delete this Tactic?  This action cannot be undone... ", "Deleting Tactic...", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
@@ -299,7 +299,7 @@ Continue1:
     ''' Records the source outlet and tactic for a later paste. Paste_TSM_Click reads both values
     ''' and then resets them.
     ''' </summary>
-    Private Sub TSM_COPY_OUTL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TSM_COPY_OUTL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSM_COPY_OUTL.Click
         OUTL_source = Local_Estacion
         TAC_ID_SOURCE = Local_Active_TACTIC_ID
         StoreCopiedtoClipboard = True
@@ -319,7 +319,7 @@ Continue1:
         End Try
     End Sub
 
-    Private Sub TSM_TAC_CHANGES_RPT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TSM_TAC_CHANGES_RPT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSM_TAC_CHANGES_RPT.Click
         If Model = "LAGAS" Or Model = "NAGAS" Then
             Dim FrmPager As frmOnePAGER = New frmOnePAGER
 
@@ -382,7 +382,7 @@ Continue1:
     ''' those nested events skip the cascade, so only the node the user clicked propagates to its
     ''' subtree. Level 4 nodes are leaves and do not cascade.
     ''' </summary>
-    Private Sub MultiColumnTreeView1_AfterCheck(ByVal sender As System.Object, ByVal e As Syncfusion.Windows.Forms.Tools.MultiColumnTreeView.TreeNodeAdvEventArgs)
+    Private Sub MultiColumnTreeView1_AfterCheck(ByVal sender As System.Object, ByVal e As Syncfusion.Windows.Forms.Tools.MultiColumnTreeView.TreeNodeAdvEventArgs) Handles MultiColumnTreeView1.AfterCheck
         If flagCheckNode = False Then
             flagCheckNode = True
             If e.Node.Level <> 4 Then

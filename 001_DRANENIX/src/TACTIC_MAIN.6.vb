@@ -293,7 +293,7 @@ Partial Public Class TACTIC_MAIN
         End Try
 
     End Sub
-    Private Sub EjecutarToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub EjecutarToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EjecutarToolStripMenuItem.Click
         start_run()
     End Sub
 
@@ -315,7 +315,7 @@ Partial Public Class TACTIC_MAIN
             MsgBox(ex.Message)
         End Try
     End Sub
-    Private Sub TSM_Delete_OUTL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TSM_Delete_OUTL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSM_Delete_OUTL.Click
         Try
             Me.Cursor = Cursors.WaitCursor
             If (MessageBox.Show(Me, "Are you sure you want to delete this outlet?  This action cannot be undone... ", "Deleting Tactic...", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes) Then
@@ -389,11 +389,11 @@ Partial Public Class TACTIC_MAIN
         End Try
     End Sub
 
-    Private Sub DateToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DateToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DateToolStripMenuItem.Click
         Load_TREE("TACTIC_DATE")
     End Sub
 
-    Private Sub NameToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub NameToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NameToolStripMenuItem.Click
         Load_TREE("TACTIC_DESC")
     End Sub
     Private Sub CollapseNode(ByVal node As Syncfusion.Windows.Forms.Tools.MultiColumnTreeView.TreeNodeAdv)

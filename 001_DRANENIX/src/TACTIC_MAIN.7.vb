@@ -407,7 +407,7 @@ Partial Public Class TACTIC_MAIN
     End Sub
 #End Region
 #Region "Benchmark (Graph)"
-    Private Sub BenchmarkGraphToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub BenchmarkGraphToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem17.Click
         Try
             If Local_Estacion = Nothing OrElse Local_Estacion = 0 Then
                 MsgBox("You need to select a OUTL node firts")

@@ -145,7 +145,7 @@ Partial Public Class TACTIC_MAIN
 
     End Sub
 
-    Private Sub TacticSummaryToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub TacticSummaryToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TacticSummaryToolStripMenuItem.Click
 
 
         Call SummarySelected()
@@ -153,7 +153,7 @@ Partial Public Class TACTIC_MAIN
 
     End Sub
 
-    Private Sub RealToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub RealToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RealToolStripMenuItem.Click
 
 
         Call RealSelected(0)
@@ -161,7 +161,7 @@ Partial Public Class TACTIC_MAIN
 
     End Sub
 
-    Private Sub LocationToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub LocationToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LocationToolStripMenuItem.Click
 
         Call LocationSelected(0)
     End Sub

@@ -9,6 +9,7 @@ Partial Class frm_DORVANEXMain
     Friend WithEvents TS_LBL_ZOOM As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents TS_LBL_ACTIVEPROD As System.Windows.Forms.ToolStripDropDownButton
     Friend WithEvents TS_LATLON_TXT As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents TS_TXT_ACTIVE_CASE As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
     Friend WithEvents MarketToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SettingsToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem

@@ -252,6 +252,9 @@ Partial Public Class frm_DORVANEXMain
     End Sub
 
     Private Sub ProcessToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProcessToolStripMenuItem.Click
+        Dim frmTactics As New TACTIC_MAIN
+        frmTactics._INI(DORVANEXMap, Me, ImageList1, cboOutlets, tbAutoComplete)
+        frmTactics.Show(Me)
     End Sub
 
     Private Sub SavePolygonFromKMLToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SavePolygonFromKMLToolStripMenuItem.Click

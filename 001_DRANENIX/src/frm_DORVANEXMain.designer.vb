@@ -68,6 +68,7 @@ Partial Class frm_DORVANEXMain
         Me.TS_LBL_ACTIVEPROD = New System.Windows.Forms.ToolStripDropDownButton()
         Me.ToolStripProgressBar3 = New System.Windows.Forms.ToolStripProgressBar()
         Me.TS_LATLON_TXT = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.TS_TXT_ACTIVE_CASE = New System.Windows.Forms.ToolStripStatusLabel()
         Me.TS_Dist_Lbl = New System.Windows.Forms.ToolStripStatusLabel()
         Me.TS_SCALE_On_Off = New Syncfusion.Windows.Forms.Tools.StatusStripButton()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
@@ -659,7 +660,7 @@ Partial Class frm_DORVANEXMain
         '
         'StatusStrip1
         '
-        Me.StatusStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TS_ProgressBar1, Me.TS_LBL_ZOOM, Me.ToolStripProgressBar2, Me.TS_LBL_ACTIVEPROD, Me.ToolStripProgressBar3, Me.TS_LATLON_TXT, Me.TS_Dist_Lbl, Me.TS_SCALE_On_Off})
+        Me.StatusStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TS_ProgressBar1, Me.TS_LBL_ZOOM, Me.ToolStripProgressBar2, Me.TS_LBL_ACTIVEPROD, Me.ToolStripProgressBar3, Me.TS_LATLON_TXT, Me.TS_Dist_Lbl, Me.TS_SCALE_On_Off, Me.TS_TXT_ACTIVE_CASE})
         Me.StatusStrip1.Location = New System.Drawing.Point(24, 583)
         Me.StatusStrip1.Name = "StatusStrip1"
         Me.StatusStrip1.Size = New System.Drawing.Size(1059, 26)
