@@ -41,7 +41,7 @@ End Module
 ''' <summary>A tactic report window: a grid of the rows its caller's arguments select.</summary>
 Public Class TacticGridForm
     Inherits Form
-    Public ReadOnly Grid As New DataGridView With {.Dock = DockStyle.Fill, .ReadOnly = True, .AllowUserToAddRows = False}
+    Public WithEvents Grid As New DataGridView With {.Dock = DockStyle.Fill, .ReadOnly = True, .AllowUserToAddRows = False}
 
     Public Sub New()
         Controls.Add(Grid)

@@ -3,7 +3,7 @@ Imports GMap.NET.WindowsForms
 ''' <summary>Tactic analysis: a tree of the tactic's outlets, each with its results per product.</summary>
 Public Class TreeViewCSTtactic
     Inherits Form
-    Public ReadOnly Tree As New TreeView With {.Dock = DockStyle.Fill}
+    Public WithEvents Tree As New TreeView With {.Dock = DockStyle.Fill}
 
     Public Sub New()
         Controls.Add(Tree)

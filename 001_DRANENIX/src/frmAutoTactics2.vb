@@ -1,7 +1,7 @@
 ''' <summary>Automatic tactic: the outlets the caller's filter selects, made into a new tactic of their own.</summary>
 Public Class frmAutoTactics2
     Inherits TacticGridForm
-    Public ReadOnly Create As New Button With {.Dock = DockStyle.Bottom, .Text = "Create tactic"}
+    Public WithEvents Create As New Button With {.Dock = DockStyle.Bottom, .Text = "Create tactic"}
     Private where As String
 
     Public Sub New()

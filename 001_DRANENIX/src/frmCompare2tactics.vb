@@ -1,8 +1,8 @@
 ''' <summary>Compares two tactics: the volume of each outlet and product in both, and the difference.</summary>
 Public Class frmCompare2tactics
     Inherits TacticGridForm
-    Public ReadOnly Tactic1 As New ComboBox With {.Dock = DockStyle.Top, .DropDownStyle = ComboBoxStyle.DropDownList}
-    Public ReadOnly Tactic2 As New ComboBox With {.Dock = DockStyle.Top, .DropDownStyle = ComboBoxStyle.DropDownList}
+    Public WithEvents Tactic1 As New ComboBox With {.Dock = DockStyle.Top, .DropDownStyle = ComboBoxStyle.DropDownList}
+    Public WithEvents Tactic2 As New ComboBox With {.Dock = DockStyle.Top, .DropDownStyle = ComboBoxStyle.DropDownList}
 
     Public Sub New()
         Controls.Add(Tactic2)

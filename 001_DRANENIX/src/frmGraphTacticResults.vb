@@ -3,7 +3,7 @@ Imports ZedGraph
 ''' <summary>Benchmark graph: one outlet's calculated volume (active product) in the market and in every tactic that has it.</summary>
 Public Class frmGraphTacticResults
     Inherits Form
-    Public ReadOnly Chart As New ZedGraphControl With {.Dock = DockStyle.Fill}
+    Public WithEvents Chart As New ZedGraphControl With {.Dock = DockStyle.Fill}
 
     Public Sub New()
         Controls.Add(Chart)

@@ -3,7 +3,7 @@ Imports ZedGraph
 ''' <summary>Volume chart: the given volume column of each outlet of the tactics the filter selects, active product.</summary>
 Public Class frmGraphicStrategia
     Inherits Form
-    Public ReadOnly Chart As New ZedGraphControl With {.Dock = DockStyle.Fill}
+    Public WithEvents Chart As New ZedGraphControl With {.Dock = DockStyle.Fill}
 
     Public Sub New()
         Controls.Add(Chart)

@@ -4,8 +4,8 @@
 ''' </summary>
 Public Class frmMigrate
     Inherits Form
-    Public ReadOnly Tactics As New CheckedListBox With {.Dock = DockStyle.Fill, .CheckOnClick = True}
-    Public ReadOnly Migrate As New Button With {.Dock = DockStyle.Bottom, .Text = "Migrate"}
+    Public WithEvents Tactics As New CheckedListBox With {.Dock = DockStyle.Fill, .CheckOnClick = True}
+    Public WithEvents Migrate As New Button With {.Dock = DockStyle.Bottom, .Text = "Migrate"}
     Private from As String
 
     Public Sub New()

@@ -2,8 +2,8 @@
 Public Class frmRouteMethod
     Inherits Form
     Public _Result As String = ""
-    Public ReadOnly Method As New ComboBox With {.Dock = DockStyle.Top, .DropDownStyle = ComboBoxStyle.DropDownList}
-    Public ReadOnly OK As New Button With {.Dock = DockStyle.Bottom, .Text = "OK"}
+    Public WithEvents Method As New ComboBox With {.Dock = DockStyle.Top, .DropDownStyle = ComboBoxStyle.DropDownList}
+    Public WithEvents OK As New Button With {.Dock = DockStyle.Bottom, .Text = "OK"}
 
     Public Sub New()
         Method.Items.AddRange({"Shortest", "Fastest", "ByDistance", "ByTollFree", "ByHighways"})

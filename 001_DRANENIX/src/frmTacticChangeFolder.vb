@@ -1,9 +1,9 @@
 ''' <summary>Moves a tactic to another folder: its Level1 and Level2, chosen from the existing ones or typed.</summary>
 Public Class frmTacticChangeFolder
     Inherits Form
-    Public ReadOnly Level1 As New ComboBox With {.Dock = DockStyle.Top}
-    Public ReadOnly Level2 As New ComboBox With {.Dock = DockStyle.Top}
-    Public ReadOnly OK As New Button With {.Dock = DockStyle.Bottom, .Text = "OK"}
+    Public WithEvents Level1 As New ComboBox With {.Dock = DockStyle.Top}
+    Public WithEvents Level2 As New ComboBox With {.Dock = DockStyle.Top}
+    Public WithEvents OK As New Button With {.Dock = DockStyle.Bottom, .Text = "OK"}
     Private tacticID As Integer
 
     Public Sub New()
