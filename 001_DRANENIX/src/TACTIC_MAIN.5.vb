@@ -162,7 +162,7 @@ Continue1:
                 QueryDelete("Delete From VVSR_TAC Where TACTIC_ID=" & Local_Active_TACTIC_ID)
                 QueryDelete("Delete From TACTIC Where TACTIC_ID=" & Local_Active_TACTIC_ID)
 
-                MultiColumnTreeView1.Nodes.Remove(Nodetodelete)
+                Nodetodelete.Parent.Nodes.Remove(Nodetodelete)
             Catch ex As Exception
                 MsgBox(ex.Message)
             End Try

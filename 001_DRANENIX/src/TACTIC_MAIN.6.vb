@@ -253,6 +253,7 @@ Partial Public Class TACTIC_MAIN
                             ToolStripProgressBar1.Value = 0
                             MsgBox("Tactic did not execute properly...  Please review inputs and run it again.")
                         End If
+                        BD.QueryUpdate("update SETTINGS set RUNNNG_TACTIC=0")
                     End If
                 End If
 

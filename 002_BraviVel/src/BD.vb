@@ -369,7 +369,7 @@ Public Module BD
     ''' </summary>
     Public Function ExecuteQuerytAlter(ByVal strrealizarConsult As String) As Integer
         Try
-            s = "Data Source=" & SOURCE & ";uid=" & UID & ";Password=" & PWD & ";Database=" & bd & ";default command timeout=300;Port=" & PORT & ";character set=utf8;Connection Timeout=60;"
+            s = "Data Source=" & SOURCE & ";uid=" & UID & ";Password=" & PWD & ";Database=" & bd & ";default command timeout=300;Port=" & PORT & ";character set=utf8;Connection Timeout=60;Allow User Variables=True;"
 
             Using C As MySqlConnection = New MySqlConnection(s)
                 Using Cmd As MySqlCommand = New MySqlCommand(strrealizarConsult)
