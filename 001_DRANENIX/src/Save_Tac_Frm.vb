@@ -4,9 +4,6 @@ Imports MySql.Data.MySqlClient
 ''' Globals of the JP store-attribute window (frmRO_JP) for new stores and new tactics.
 ''' </summary>
 Public Module TacticGlobals
-    Public New_EDS As Boolean = False
-    Public fY_coord As Double
-    Public fX_coord As Double
     Public Tipo_de_Tactica As Integer
     Public NB_Cancel_Early As Boolean
     Public Tactic_File_Name As String = ""

@@ -36,7 +36,7 @@ Partial Public Class TACTIC_MAIN
     Private WithEvents Ejecutar_Tactic_TSB As System.Windows.Forms.ToolStripButton
     Private WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
     Private WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripButton
-    Private WithEvents TSBtn_Refresh As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TSBtn_Refresh As System.Windows.Forms.ToolStripButton
     Private WithEvents ToolStripButton4 As System.Windows.Forms.ToolStripButton
     Private WithEvents TradeAreaDefinitionSelectedToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Private WithEvents TS_BTN_Running As System.Windows.Forms.ToolStripButton

@@ -105,7 +105,7 @@ Partial Public Class TACTIC_MAIN
                             End If
                         Next
 
-                        sql = Left(sql, Len(sql) - 1) & " ) Select "
+                        sql = Strings.Left(sql, Len(sql) - 1) & " ) Select "
                         For Each column As DataColumn In dt6.Columns
                             If column.ColumnName = "TACTIC_ID" Then
                                 ' Each copied row gets the maximum read above plus one in place of
@@ -119,7 +119,7 @@ Partial Public Class TACTIC_MAIN
                         Next
 
                         ' Source tactics and their rows are kept. Only copies are added.
-                        sql = Left(sql, Len(sql) - 1) & " From OUTL_TAC Where  " & gTacticCheckNodeWhere & ";"
+                        sql = Strings.Left(sql, Len(sql) - 1) & " From OUTL_TAC Where  " & gTacticCheckNodeWhere & ";"
                         BD.QueryInsert(sql)
 
                         'now change the directory
