@@ -29,14 +29,14 @@ Public Class TacticTests
         Dim seen As New List(Of String), q As New Queue(Of Object)(answers)
         Using t As New Timer With {.Interval = 150}
             AddHandler t.Tick, Sub()
-                                   For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
-                                       seen.Add(f.Text)
+                                   For Each dlg In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
+                                       seen.Add(dlg.Text)
                                        Dim a As Object = If(q.Count > 0, q.Dequeue(), Nothing)
-                                       Dim box = Controls(f).FirstOrDefault(Function(x) (TypeOf x Is TextBox AndAlso Not CType(x, TextBox).ReadOnly) OrElse (TypeOf x Is ComboBox AndAlso CType(x, ComboBox).DropDownStyle = ComboBoxStyle.DropDown))
+                                       Dim box = Controls(dlg).FirstOrDefault(Function(x) (TypeOf x Is TextBox AndAlso Not CType(x, TextBox).ReadOnly) OrElse (TypeOf x Is ComboBox AndAlso CType(x, ComboBox).DropDownStyle = ComboBoxStyle.DropDown))
                                        If TypeOf a Is String AndAlso box IsNot Nothing Then box.Text = a
-                                       If TypeOf a Is Action(Of Form) Then CType(a, Action(Of Form))(f)
-                                       Dim b = Controls(f).OfType(Of Button)().FirstOrDefault(Function(x) {"Yes", "OK", "Migrate"}.Contains(x.Text.Replace("&", "")))
-                                       If b IsNot Nothing Then b.PerformClick() Else f.Close()
+                                       If TypeOf a Is Action(Of Form) Then CType(a, Action(Of Form))(dlg)
+                                       Dim b = Controls(dlg).OfType(Of Button)().FirstOrDefault(Function(x) {"Yes", "OK", "Migrate"}.Contains(x.Text.Replace("&", "")))
+                                       If b IsNot Nothing Then b.PerformClick() Else dlg.Close()
                                    Next
                                End Sub
             t.Start()
