@@ -82,7 +82,8 @@ Public Class TacticTests
                 "update SETTINGS set RUNNNG_TACTIC=0")
         DRANENIX.Utilities.app_for_ZalviRex = True
         DRANENIX.Utilities.Active_Product = 1
-        If DRANENIX.Utilities.photoList.Images.Count = 0 Then DRANENIX.Utilities.photoList.Images.Add(New Drawing.Bitmap(16, 16))
+        ' The outlet nodes take logo 1 by default, as a loaded main window has it.
+        While DRANENIX.Utilities.photoList.Images.Count < 2 : DRANENIX.Utilities.photoList.Images.Add(New Drawing.Bitmap(16, 16)) : End While
         main = New DRANENIX.frm_DORVANEXMain
         Click(main, "ProcessToolStripMenuItem")
         w = Application.OpenForms.OfType(Of DRANENIX.TACTIC_MAIN)().Last()
@@ -124,9 +125,10 @@ Public Class TacticTests
         Assert.Equal("T9 Beta", tree.SelectedNode.Text)
     End Sub
 
-    <Fact> Public Sub J83_CheckingATacticChecksItsOutlets()
-        Node(tree.Nodes, "T9 Alpha").Checked = True
-        Assert.True(Node(tree.Nodes, "91001").Checked)
+    <Fact> Public Sub J83_CheckingAFolderChecksItsTacticsAndOffersRunSelected()
+        Node(tree.Nodes, "Sub").Checked = True
+        Assert.True(Node(tree.Nodes, "T9 Beta").Checked)
+        Assert.True(CType(Member(w, "RunSelectedToolStripMenuItem1"), ToolStripItem).Available)
     End Sub
 
     <Fact> Public Sub J84_RunWritesResultsMarksRunAndUnlocks()

@@ -440,9 +440,9 @@ Partial Public Class TACTIC_MAIN
 
             ' Paste is offered only after something has been copied.
             If StoreCopiedtoClipboard Then
-                TACTIC_MENU.Items("PASTE_TSM").Visible = True
+                TACTIC_MENU.Items("Paste_TSM").Visible = True
             Else
-                TACTIC_MENU.Items("PASTE_TSM").Visible = False
+                TACTIC_MENU.Items("Paste_TSM").Visible = False
 
             End If
             Nodetodelete = RclikedNode
