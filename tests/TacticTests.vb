@@ -58,9 +58,10 @@ Public Class TacticTests
         Return Nothing
     End Function
 
+    ''' <summary>The last window of that type, hidden (closing would empty its grid; Dispose closes it).</summary>
     Private Shared Function Opened(Of T As Form)() As T
         Dim w = Application.OpenForms.OfType(Of T)().Last()
-        w.Close()
+        w.Hide()
         Return w
     End Function
 
@@ -77,11 +78,13 @@ Public Class TacticTests
                 "delete from CR where TACTIC_ID between 9100 and 9199",
                 "delete from AREAS_COORDINATES where Area_ID in (select AREA_ID from AREAS where OUTL_ID=91001)", "delete from AREAS where OUTL_ID=91001",
                 "insert into TACTIC (TACTIC_ID, UserID, TACTIC_DESC, TACTIC_DATE, Level1, Level2, RAN, RUN_ERROR) values (9101,0,'T9 Alpha','2020-01-02','T9 Tests','Sub',0,''),(9102,0,'T9 Beta','2020-01-01','T9 Tests','Sub',0,'')",
-                "insert into OUTL_TAC (TACTIC_ID, OUTL_ID, OUTL_NAME, P1_BR_NAME, TAC_TYPE, QC_ERRORS, LATY_NUM, LONX_NUM, TYPE_OF_OPERATION) values (9101,91001,'North','BR',2,0,10.1,-70.1,1),(9102,91002,'South','BR',0,1,10.2,-70.2,1)",
+                "insert into OUTL_TAC (TACTIC_ID, OUTL_ID, OUTL_NAME, P1_BR_NAME, TAC_TYPE, QC_ERRORS, LATY_NUM, LONX_NUM, TYPE_OF_OPERATION, TYPE_LOCATION) values (9101,91001,'North','BR',2,0,10.1,-70.1,1,1),(9102,91002,'South','BR',0,1,10.2,-70.2,1,1)",
                 "insert into VVSR_TAC (TACTIC_ID, OUTL_ID, Ref_Prod, OUTL_NAME, BR_NAME, LOC_VOL, CALC_VOL, Diff, LATY_NUM, LONX_NUM) values (9101,91001,1,'North','BR',90,100,5,10.1,-70.1),(9102,91001,1,'North','BR',70,80,0,10.1,-70.1)",
                 "update SETTINGS set RUNNNG_TACTIC=0")
         DRANENIX.Utilities.app_for_ZalviRex = True
         DRANENIX.Utilities.Active_Product = 1
+        DRANENIX.Utilities.MODEL = "LAGAS" ' the market's model and version, as the main window loads them
+        DRANENIX.Utilities.Version1 = 11
         ' The outlet nodes take logo 1 by default, as a loaded main window has it.
         While DRANENIX.Utilities.photoList.Images.Count < 2 : DRANENIX.Utilities.photoList.Images.Add(New Drawing.Bitmap(16, 16)) : End While
         main = New DRANENIX.frm_DORVANEXMain
@@ -91,7 +94,9 @@ Public Class TacticTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        w.Close()
+        For Each o In Application.OpenForms.Cast(Of Form)().ToList()
+            o.Close()
+        Next
         main.Dispose()
     End Sub
 
@@ -132,10 +137,11 @@ Public Class TacticTests
     End Sub
 
     <Fact> Public Sub J84_RunWritesResultsMarksRunAndUnlocks()
+        Db.Exec("delete from VVSR_TAC where TACTIC_ID=9101")
         Pick("T9 Alpha")
         Answer(Sub() Click(w, "Ejecutar_Tactic_TSB"), "Yes")
         Assert.Equal(1, CInt(Db.Scalar("select RAN from TACTIC where TACTIC_ID=9101")))
-        Assert.True(Rows("VVSR_TAC where TACTIC_ID=9101 and OUTL_ID=91001") > 0)
+        Assert.Equal(1, Rows("VVSR_TAC where TACTIC_ID=9101 and OUTL_ID=91001 and AREA_SCR is not null"))
         Assert.Equal(0, CInt(Db.Scalar("select RUNNNG_TACTIC from SETTINGS")))
     End Sub
 
@@ -247,7 +253,7 @@ Public Class TacticTests
     <Fact> Public Sub J103_ChangeFolderMovesTheTactic()
         Pick("T9 Alpha")
         Answer(Sub() Click(w, "ChangeFolderToolStripMenuItem"), "T9 Moved")
-        Assert.Equal("T9 Moved", Node(tree.Nodes, "T9 Alpha").Parent.Parent.Text)
+        Assert.Equal("T9 Moved", Node(tree.Nodes, "T9 Alpha").Parent.Text) ' the sub-folder, the first box
     End Sub
 
     <Fact> Public Sub J107_J108_DistanceOverrideAndFlush()
@@ -268,8 +274,6 @@ Public Class TacticTests
     End Sub
 
     <Fact> Public Sub J110_J111_J112_J113_OutletEditCentreChangesAndBenchmark()
-        DRANENIX.Utilities.MODEL = "LAGAS"
-        DRANENIX.Utilities.Version1 = 11
         Pick("91001")
         Click(w, "TSM_EDIT_TAC")
         Dim g = Application.OpenForms.OfType(Of DRANENIX.frmGasLatNew2planner)().Last()

@@ -17,7 +17,7 @@ Public Class frmGraphTacticResults
             .CurveList.Clear()
             .AddBar("CALC_VOL", Nothing, rows.Rows.Cast(Of DataRow)().Select(Function(r) CDbl(NZ(r("CALC_VOL"), 0))).ToArray(), Color.SteelBlue)
             .XAxis.Type = AxisType.Text
-            .XAxis.Scale.TextLabels = rows.Rows.Cast(Of DataRow)().Select(Function(r) If(r("TACTIC_ID") = 0, "Market", "Tactic " & r("TACTIC_ID"))).ToArray()
+            .XAxis.Scale.TextLabels = rows.Rows.Cast(Of DataRow)().Select(Function(r) If(r("TACTIC_ID") = 0, "Market", "Tactic " & CStr(r("TACTIC_ID")))).ToArray()
         End With
         Chart.AxisChange()
         Text = "Benchmark " & outletID

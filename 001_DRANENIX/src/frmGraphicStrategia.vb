@@ -17,7 +17,7 @@ Public Class frmGraphicStrategia
             .CurveList.Clear()
             .AddBar(volumeColumn, Nothing, rows.Rows.Cast(Of DataRow)().Select(Function(r) CDbl(NZ(r("VOL"), 0))).ToArray(), Color.SteelBlue)
             .XAxis.Type = AxisType.Text
-            .XAxis.Scale.TextLabels = rows.Rows.Cast(Of DataRow)().Select(Function(r) r("TACTIC_ID") & "/" & r("OUTL_ID")).ToArray()
+            .XAxis.Scale.TextLabels = rows.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("TACTIC_ID") & "/" & r("OUTL_ID"))).ToArray()
         End With
         Chart.AxisChange()
         Text = volumeColumn & " by tactic/outlet"
