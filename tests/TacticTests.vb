@@ -1,7 +1,7 @@
 ' Jobs J79-J119: the tactic manager TACTIC_MAIN as Tactics > Process of the main window opens it,
 ' on tactics 9101 (T9 Alpha, one new build 91001) and 9102 (T9 Beta, outlet 91002 with a QC error)
-' in folder T9 Tests / Sub. Handlers are reached through their controls (PerformClick); the
-' right-click routine that picks the tactic or outlet the menus act on is called by name.
+' in folder T9 Tests / Sub. Handlers are reached through their controls (PerformClick, a right
+' mouse press on a node's row).
 Imports System.Reflection
 
 Public Class TacticTests
@@ -100,10 +100,12 @@ Public Class TacticTests
         main.Dispose()
     End Sub
 
+    ''' <summary>Opens the node's folders and right-clicks its row.</summary>
     Private Function Pick(text As String) As Object
-        Dim n = Node(tree.Nodes, text)
-        tree.SelectedNode = n
-        w.GetType().GetMethod("MCTV_DORVANEX_RightClick_Handle", F).Invoke(w, {n})
+        Dim n = Node(tree.Nodes, text), p = n.Parent
+        While p IsNot Nothing : p.Expanded = True : p = p.Parent : End While
+        Dim y = Enumerable.Range(0, 3000).First(Function(i) tree.GetNodeAtPoint(New Drawing.Point(5, i)) Is n)
+        tree.GetType().GetMethod("OnMouseDown", F).Invoke(tree, {New MouseEventArgs(MouseButtons.Right, 1, 5, y, 0)})
         Return n
     End Function
 
