@@ -354,6 +354,12 @@ Namespace Syncfusion.Windows.Forms.Tools
                 End If
             End Set
         End Property
+
+        ''' <summary>Disposes the inner strip and its items too (the host leaves a strip never shown).</summary>
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+            If disposing Then Control.Dispose()
+            MyBase.Dispose(disposing)
+        End Sub
     End Class
 
     Public Class StatusStripPanelItem

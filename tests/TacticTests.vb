@@ -143,7 +143,7 @@ Public Class TacticTests
         Pick("T9 Alpha")
         Answer(Sub() Click(w, "Ejecutar_Tactic_TSB"), "Yes")
         Assert.Equal(1, CInt(Db.Scalar("select RAN from TACTIC where TACTIC_ID=9101")))
-        Assert.Equal(1, Rows("VVSR_TAC where TACTIC_ID=9101 and OUTL_ID=91001 and AREA_SCR is not null"))
+        Assert.Equal(1, Rows("VVSR_TAC where TACTIC_ID=9101 and OUTL_ID=91001 and Ref_Prod=1 and AREA_SCR is not null"))
         Assert.Equal(0, CInt(Db.Scalar("select RUNNNG_TACTIC from SETTINGS")))
     End Sub
 
