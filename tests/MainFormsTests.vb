@@ -73,6 +73,62 @@ Public Class MainFormsTests
                  End Sub)
     End Sub
 
+    <Fact> Public Sub J13_RO_Data_opens_the_record_form_of_each_model_and_RO_FORM()
+        For Each c In {("LAGAS", 1, GetType(frmTabletGAS)), ("LAGAS", 0, GetType(frmTabletGASluanda)), ("JPCST", 0, GetType(frmOnePAGER_JP1)), ("JPCST", 2, GetType(frmTabletJP))}
+            Dim f = OpenMain(c.Item1)
+            Try
+                Utilities.version_RO_FORM = c.Item2
+                Dim m = Utilities.Outlet_Overlay.Markers.First(Function(x) x.Tag.ToString.StartsWith("OUTLET|9101|"))
+                Db.Boxes(Sub() f.GetType().GetMethod("DORVANEXMap_OnMarkerClick", BF).Invoke(f, {m, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)}))
+                Dim ro = Application.OpenForms.Cast(Of Form)().Single(Function(x) x.GetType() Is c.Item3)
+                Assert.Equal("9101", Ctl(Of Control)(ro, "txtOUTL_ID").Text.Replace(",", ""))
+            Finally
+                CloseAll(f)
+            End Try
+        Next
+    End Sub
+
+    <Fact> Public Sub J15_New_outlet_from_a_map_click_LAGAS_and_JPCST_and_a_cancelled_one_adds_no_marker()
+        Db.Exec("delete from OUTL where OUTL_ID between 9103 and 9104")
+        ' A LAGAS outlet saved, then one cancelled in the same session, then a JPCST outlet saved.
+        For Each c In {("LAGAS", 9103, "TextBox7"), ("LAGAS", 0, ""), ("JPCST", 9104, "txtOutlName")}
+            Dim f = OpenMain(c.Item1)
+            Try
+                Dim n = Utilities.Outlet_Overlay.Markers.Count
+                DirectCast(Member(f, "ckbxNewOutlet"), Object).Checked = True
+                Dim filled = False
+                WhileModal(Sub() f.wasClicked(True, 200, 150),
+                           Sub(d)
+                               If Not d.Controls.Find("txtOUTL_ID", True).Any() Then d.Close()
+                               If filled OrElse d.IsDisposed Then Return
+                               filled = True
+                               d.BeginInvoke(Sub()
+                                                 Try
+                                                     If c.Item2 > 0 Then
+                                                         Ctl(Of Control)(d, "txtOUTL_ID").Text = c.Item2
+                                                         Ctl(Of ComboBox)(d, "cboGASBrand").Text = "PUMA"
+                                                         Ctl(Of Control)(d, c.Item3).Text = "Three"
+                                                         Click(d, "Save")
+                                                     End If
+                                                 Finally
+                                                     d.Close()
+                                                 End Try
+                                             End Sub)
+                           End Sub)
+                If c.Item2 = 0 Then
+                    Assert.Equal(n, Utilities.Outlet_Overlay.Markers.Count)
+                Else
+                    Dim m = Utilities.Outlet_Overlay.Markers.Last()
+                    Assert.StartsWith("OUTLET|" & c.Item2 & "|", m.Tag.ToString)
+                    Assert.Equal(m.Position.Lat, CDbl(Db.Scalar("select LATY_NUM from OUTL where OUTL_ID=" & c.Item2)), 4)
+                    Assert.Contains(c.Item2 & " / Three", DirectCast(Member(f, "cboOutlets"), ToolStripComboBox).Items.Cast(Of String))
+                End If
+            Finally
+                CloseAll(f)
+            End Try
+        Next
+    End Sub
+
     <Fact> Public Sub J14_Photo_action_shows_the_outlets_photos()
         Using b As New System.Drawing.Bitmap(4, 4) : b.Save(Dir & "9101A.JPG") : End Using
         Dim f = OpenMain()

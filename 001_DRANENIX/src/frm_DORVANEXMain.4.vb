@@ -34,6 +34,8 @@ Partial Public Class frm_DORVANEXMain
                     Dim fTab2 As New frmTabletGASluanda
                     fTab2.INI(True, lat, lng)
                     fTab2.iniID(0)
+                    ' The form hands back the session-wide New_OUTL_ID, which only a save sets.
+                    New_OUTL_ID = 0
                     fTab2.ShowDialog()
                     NewOutl_ID = fTab2.getNew_OUTL_ID(bcode, outlName)
 
