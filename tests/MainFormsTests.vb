@@ -355,6 +355,25 @@ Public Class MainFormsTests
         End Try
     End Sub
 
+    <Fact> Public Sub J73_Market_QC_report_LAGAS_and_JPCST_lists_the_checked_outlets_errors()
+        Db.Exec("delete from PRODS where REF_PROD in (3, 4)", "insert into PRODS (REF_PROD, ABREVIACION, MODELED) values (3, 'EE', 1), (4, 'GNV', 1)")
+        For Each mdl In {"LAGAS", "JPCST"}
+            Dim f = OpenMain(mdl)
+            Try
+                ' The JPCST pass compares P1_VOL, TYPE_OF_OPERATION and TYPE_BUSINESS_LK of every outlet.
+                Db.Exec("update OUTL set P1_VOL=coalesce(P1_VOL,0), TYPE_OF_OPERATION=coalesce(TYPE_OF_OPERATION,6), TYPE_BUSINESS_LK=coalesce(TYPE_BUSINESS_LK,0)",
+                        "update OUTL set P1_VOL=10, TYPE_BUSINESS_LK=1 where OUTL_ID in (9101, 9102)")
+                Assert.Equal({"Error cheched has finished."}.Length, Db.Boxes(Sub() Click(f, "CheckMarketErrorsToolStripMenuItem")).Count)
+                Dim csv = File.ReadAllText(Dir & "Quality_Control_Run.CSV")
+                Assert.StartsWith("Error Messages for TestMkt", csv)
+                Assert.Contains(If(mdl = "LAGAS", "0- 9101: Outlet is open but no lot size front indicated| LOTFRONT", "0,9101,,9101,Outlet does not have Lot Size - Depth,LOT_DEPTH_RANGE_LK"), csv)
+                Assert.DoesNotContain("9102", csv)
+            Finally
+                CloseAll(f)
+            End Try
+        Next
+    End Sub
+
     <Fact> Public Sub J74_J75_KML_exports_mark_closed_outlets_and_name_outlets_by_id()
         Dim f = OpenMain()
         Try

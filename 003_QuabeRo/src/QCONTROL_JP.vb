@@ -427,7 +427,7 @@ Public Module QCONTROL_JP
             Fill_In_List(Error_Message_JP, "LOT_FRONT_RANGE_LK")
         End If
 
-        If NVL(dr_erroecheck("LOCATION_INSIDE_OTHER") = 1) And (NVL(dr_erroecheck("SEC_TRAF_LK")) > 0) Then
+        If NVL(dr_erroecheck("LOCATION_INSIDE_OTHER")) = 1 And (NVL(dr_erroecheck("SEC_TRAF_LK")) > 0) Then
             Error_Message_JP = " Outlet has 1 Directional Location with Secondary Traffic count (LOCATION_INSIDE_OTHER,SEC_TRAF_LK)"
             Fill_In_List(Error_Message_JP, "SEC_TRAF_LK")
         End If
@@ -437,7 +437,7 @@ Public Module QCONTROL_JP
             Fill_In_List(Error_Message_JP, "TYPE_OF_OPERATION")
         End If
 
-        If NVL(dr_erroecheck("LOT_DEPTH_RANGE_LK") = 0) Then
+        If NVL(dr_erroecheck("LOT_DEPTH_RANGE_LK")) = 0 Then
             Error_Message_JP = "Outlet does not have Lot Size - Depth"
             Fill_In_List(Error_Message_JP, "LOT_DEPTH_RANGE_LK")
         End If
