@@ -129,6 +129,15 @@ Public Class MainFormsTests
         Next
     End Sub
 
+    <Fact> Public Sub Window_load_keeps_the_default_logo_for_outlets_of_a_brand_without_one()
+        Dim f = OpenMain()
+        Try
+            Assert.Contains("DEFAULT.png", Utilities.photoList.Images.Keys.Cast(Of String))
+        Finally
+            CloseAll(f)
+        End Try
+    End Sub
+
     <Fact> Public Sub J14_Photo_action_shows_the_outlets_photos()
         Using b As New System.Drawing.Bitmap(4, 4) : b.Save(Dir & "9101A.JPG") : End Using
         Dim f = OpenMain()

@@ -270,9 +270,10 @@ Partial Public Class frm_DORVANEXMain
 
     ''' <summary>
     ''' Only PNG logos whose name without extension matches a brand in one of the four OUTL brand
-    ''' columns, or one of the fixed names below, are loaded.
+    ''' columns, or one of the fixed names below, are loaded. This repeats the logo load of Main,
+    ''' which also loads the default logo; run on Load after Main, it emptied photoList.
     ''' </summary>
-    Private Sub frm_Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm_Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
             ' UNION drops duplicates, so each brand name appears once even when it is used in
             ' several of the four columns.
