@@ -452,6 +452,41 @@ Public Class MainFormsTests
         End Try
     End Sub
 
+    <Fact> Public Sub J125_J126_PR_and_Panama_workbooks_matched_and_prices_uploaded()
+        Db.Exec("delete from OUTL where ID between 9130 and 9139", "delete from PRICE where OUTL_ID between 9130 and 9139",
+                "insert into OUTL (ID, OUTL_ID, PRICE_ID, MUNICIPIO, P1_BR_NAME) values (9130,9130,777,'X','PUMA'),(9131,9131,778,'CAGUAS','PUMA'),(9132,9132,778,'PONCE','PUMA'),(9133,9133,555,'Y','PUMA')")
+        Dim book As New NPOI.HSSF.UserModel.HSSFWorkbook()
+        Dim pr = book.CreateSheet("Hoja1")
+        For Each v In {(4, 777, "X", 345.9), (5, 778, "Caguas", 300.0), (6, 778, "PONCE", 310.0)}
+            Dim r = pr.CreateRow(v.Item1)
+            r.CreateCell(0).SetCellValue("PR") : r.CreateCell(1).SetCellValue(v.Item2) : r.CreateCell(2).SetCellValue(v.Item2)
+            r.CreateCell(3).SetCellValue(v.Item3) : r.CreateCell(4).SetCellValue("PUMA") : r.CreateCell(9).SetCellValue(v.Item4) : r.CreateCell(12).SetCellValue("2020-05-01")
+        Next
+        Using fs = File.Create(Dir & "pr.xls") : book.Write(fs) : End Using
+        book = New NPOI.HSSF.UserModel.HSSFWorkbook()
+        Dim pa = book.CreateSheet("Panama")
+        pa.CreateRow(2).CreateCell(1).SetCellValue("COD TERPEL") : pa.GetRow(2).CreateCell(2).SetCellValue("COD SPDS")
+        pa.CreateRow(3).CreateCell(2).SetCellValue("555") : pa.GetRow(3).CreateCell(9).SetCellValue("2020-06-01") : pa.GetRow(3).CreateCell(11).SetCellValue(2.899)
+        Using fs = File.Create(Dir & "pa.xls") : book.Write(fs) : End Using
+        Dim f As New frmImportPrices
+        f.Show()
+        Try
+            For Each w In {("pr.xls", "btnPonerOUTL", "btnSubirPreciosChile"), ("pa.xls", "Button4", "Button3")}
+                Ctl(Of TextBox)(f, "TextBox2").Text = Dir & w.Item1
+                Assert.Equal({"Done"}.Length, Db.Boxes(Sub() Ctl(Of Button)(f, w.Item2).PerformClick()).Count)
+                Assert.Equal({"finish"}.Length, Db.Boxes(Sub() Ctl(Of Button)(f, w.Item3).PerformClick()).Count)
+            Next
+            Using fs = File.OpenRead(Dir & "pr.xls")
+                Dim sh = New NPOI.HSSF.UserModel.HSSFWorkbook(fs).GetSheetAt(0)
+                Assert.Equal({9130.0, 9131.0, 9132.0}, {4, 5, 6}.Select(Function(k) sh.GetRow(k).GetCell(14).NumericCellValue))
+            End Using
+            Assert.Equal("9130:1:3459:2020-05-01,9131:1:3000:2020-05-01,9132:1:3100:2020-05-01,9133:1:2899:2020-06-01",
+                         Db.Scalar("select group_concat(concat(OUTL_ID,':',PRODUCT_ID,':',PRICE,':',date(DATE1)) order by OUTL_ID) from PRICE where OUTL_ID between 9130 and 9139").ToString)
+        Finally
+            Db.Boxes(Sub() f.Dispose())
+        End Try
+    End Sub
+
     <Fact> Public Sub J127_Summary_field_captions_edited_and_saved()
         Db.Exec("delete from OUTL_LABEL where NAMEID like 'MF_%'", "insert into OUTL_LABEL (NAMEID, English, TA_AVAILABLE, TA_SORT_ORDER) values ('MF_A','Old',1,1)")
         Setting("Setting_Language", "English")
