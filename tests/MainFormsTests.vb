@@ -35,6 +35,9 @@ Public Class MainFormsTests
     Private Shared Function Ctl(Of T As Control)(f As Control, name As String) As T
         Return DirectCast(f.Controls.Find(name, True)(0), T)
     End Function
+    Private Shared Function All(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(All(x)))
+    End Function
     Private Shared Function Opened(Of T As Form)() As T
         Return Application.OpenForms.OfType(Of T)().LastOrDefault()
     End Function
@@ -306,6 +309,70 @@ Public Class MainFormsTests
         Finally
             CloseAll(f)
             Environment.SetEnvironmentVariable("DORVANEX_GEOCODER_FILE", Nothing)
+        End Try
+    End Sub
+
+    <Fact> Public Sub J37_J45_J50_J66_J67_Overlay_static_map_street_views_tooltip_marker_and_logos()
+        Dim f = OpenMain()
+        Dim map = DirectCast(Member(f, "DORVANEXMap"), GMapControl)
+        Try
+            Click(f, "ImageOverlayToolStripMenuItem")
+            Dim pic = Opened(Of frmPICTURElayers)()
+            Ctl(Of TextBox)(pic, "txtFile").Text = Path.Combine("Images", "pop.png")
+            Ctl(Of Button)(pic, "btnAdd").PerformClick()
+            Assert.Equal(map.Position, map.Overlays.Single(Function(o) o.Id = "PictureLayers").Markers.Single().Position)
+            Click(f, "DrawStaticMapToolStripMenuItem")
+            Assert.Equal(map.Width, Ctl(Of PictureBox)(Opened(Of StaticImage)(), "picMap").Image.Width)
+            Click(f, "StreetViewDORVANEX")
+            Assert.Equal(map.Position.Lat, Ctl(Of GMapControl)(Opened(Of frmStreetView)(), "viewMap").Position.Lat, 6)
+            WhileModal(Sub() Click(f, "StreetViewGoogle"), Sub(d)
+                                                               Ctl(Of GMapControl)(d, "viewMap").Position = New PointLatLng(10.75, -66.25)
+                                                               d.Close()
+                                                           End Sub)
+            Assert.Equal(New PointLatLng(10.75, -66.25), map.Position)
+            Click(f, "TooltipTestToolStripMenuItem1")
+            Assert.StartsWith("Dmd ID:", Utilities.objects.Markers.Single(Function(m) m.Position.Equals(map.Position)).ToolTipText)
+            Click(f, "ImageControlToolStripMenuItem1")
+            Assert.Contains("PUMA.png", Ctl(Of ListView)(Opened(Of frmImageControl)(), "lvLogos").Items.Cast(Of ListViewItem).Select(Function(x) x.Text))
+        Finally
+            CloseAll(f)
+        End Try
+    End Sub
+
+    <Fact> Public Sub J44_J49_J56_J60_Map_saved_as_PNG_pictures_by_query_zone_edited_POIs_shown()
+        Using b As New System.Drawing.Bitmap(4, 4) : b.Save(Dir & "9101A.JPG") : End Using
+        If File.Exists(Dir & "map.png") Then File.Delete(Dir & "map.png")
+        Db.Exec("delete from AREAS where AREA_ID=9140", "insert into AREAS (AREA_ID, Area_Name) values (9140, 'Old')",
+                "delete from poiconprecios where OUTL_NAME='MF POI'", "insert into poiconprecios values ('MF POI', 'Calle 1', 'Local 2', 10.4, -66.8)")
+        Dim f = OpenMain()
+        Try
+            ' The file dialog gets the path and Save; the "Image saved" box is closed.
+            WhileModal(Sub() Click(f, "SaveWindowToClicpboardToolStripMenuItem"),
+                       Sub(d)
+                           Dim fileBox = All(d).OfType(Of ComboBox).FirstOrDefault(Function(c) c.Text = "DORVANEX Image")
+                           If fileBox Is Nothing Then d.Close() : Return
+                           fileBox.Text = Dir & "map.png"
+                           All(d).OfType(Of Button).First(Function(b) b.Text = "Save").PerformClick()
+                       End Sub)
+            Using img = System.Drawing.Image.FromFile(Dir & "map.png")
+                Assert.Equal(DirectCast(Member(f, "DORVANEXMap"), GMapControl).Width, img.Width)
+            End Using
+            Click(f, "PicturesByQueryToolStripMenuItem")
+            Dim pq = Opened(Of frmViewPicturesByQuery)()
+            Ctl(Of TextBox)(pq, "txtWhere").Text = "OUTL_ID between 9101 and 9102"
+            Ctl(Of Button)(pq, "btnRun").PerformClick()
+            Assert.Equal("9101 / One", Ctl(Of FlowLayoutPanel)(pq, "flpPhotos").Controls.Cast(Of Control).Single().Text)
+            Click(f, "KCSeToolStripMenuItem")
+            Dim z = Opened(Of frmEditZone)()
+            Dim g = Ctl(Of DataGridView)(z, "grid")
+            g.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells(0).Value) = 9140).Cells("Area_Name").Value = "New"
+            Db.Boxes(Sub() Ctl(Of Button)(z, "btnSave").PerformClick())
+            Assert.Equal("New", Db.Scalar("select Area_Name from AREAS where AREA_ID=9140"))
+            Click(f, "LoadPOIToolStripMenuItem")
+            Assert.Equal(New PointLatLng(10.4, -66.8), Utilities.objects.Markers.Single(Function(m) m.ToolTipText = "MF POI/Calle 1 Local 2").Position)
+        Finally
+            CloseAll(f)
+            Db.Exec("delete from AREAS where AREA_ID=9140", "delete from poiconprecios where OUTL_NAME='MF POI'")
         End Try
     End Sub
 
