@@ -431,6 +431,23 @@ Public Class MainFormsTests
         End Try
     End Sub
 
+    <Fact> Public Sub J69_Shape_file_regions_drawn_where_their_coordinates_are()
+        Dim folder = Path.Combine(Dir, "Markets2014", "Panama", "Administrative Areas", "PAN_adm")
+        Directory.CreateDirectory(folder)
+        Dim ring = New NetTopologySuite.Geometries.GeometryFactory().CreatePolygon({New NetTopologySuite.Geometries.Coordinate(-80, 8), New NetTopologySuite.Geometries.Coordinate(-79, 9), New NetTopologySuite.Geometries.Coordinate(-79, 8), New NetTopologySuite.Geometries.Coordinate(-80, 8)})
+        Dim attrs As New NetTopologySuite.Features.AttributesTable From {{"ID_2", 7}, {"NAME", "Uno"}, {"NAME_2", "Grupo"}}
+        NetTopologySuite.IO.Esri.Shapefile.WriteAllFeatures({New NetTopologySuite.Features.Feature(ring, attrs)}, Path.Combine(folder, "PAN_adm2.shp"))
+        Dim f = OpenMain()
+        Try
+            Click(f, "ShapeFilesToolStripMenuItem1")
+            Dim poly = DirectCast(Member(f, "DORVANEXMap"), GMapControl).Overlays.Single(Function(o) o.Id = "Shapes").Polygons.Single()
+            Assert.Equal("7", poly.Tag)
+            Assert.Equal("8,-80 9,-79 8,-79 8,-80", String.Join(" ", poly.Points.Select(Function(p) p.Lat & "," & p.Lng)))
+        Finally
+            CloseAll(f)
+        End Try
+    End Sub
+
     <Fact> Public Sub J73_Market_QC_report_LAGAS_and_JPCST_lists_the_checked_outlets_errors()
         Db.Exec("delete from PRODS where REF_PROD in (3, 4)", "insert into PRODS (REF_PROD, ABREVIACION, MODELED) values (3, 'EE', 1), (4, 'GNV', 1)")
         For Each mdl In {"LAGAS", "JPCST"}

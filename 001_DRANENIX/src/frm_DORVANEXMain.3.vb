@@ -42,7 +42,7 @@ Partial Public Class frm_DORVANEXMain
         Me.DORVANEXMap.Overlays.Add(overlay_polys)
         overlay_polys.Polygons.Clear()
         Points_gmap = New List(Of GMap.NET.PointLatLng)
-        shpFile.Open("U:\DORVANEX_WORK_AREA\Markets2014\Panama\Administrative Areas\PAN_adm\PAN_adm2.shp")
+        shpFile.Open(My.Settings.SettingPermissFolder & "Markets2014\Panama\Administrative Areas\PAN_adm\PAN_adm2.shp")
 
         For Each currentShape As Shape In shpFile
             Dim currentPoly As ShapePolygon = shpFile.Current
@@ -56,10 +56,10 @@ Partial Public Class frm_DORVANEXMain
                 Try
                     For pt = 0 To NumberShapes - 1
 
-                        lngX = DORVANEXMap.FromLocalToLatLng(part.ElementAt(pt).X(), part.ElementAt(pt).Y()).Lng
-                        latY = DORVANEXMap.FromLocalToLatLng(part.ElementAt(pt).X(), part.ElementAt(pt).Y()).Lat
+                        lngX = part.ElementAt(pt).X()
+                        latY = part.ElementAt(pt).Y()
 
-                        Points_gmap.Add(New PointLatLng(lngX, latY))
+                        Points_gmap.Add(New PointLatLng(latY, lngX))
                     Next
 
                 Catch errore As IndexOutOfRangeException
