@@ -59,7 +59,7 @@ Public Class MainFormsTests
         Db.Exec("delete from SETTINGS", "insert into SETTINGS (MODEL, PHOTOS_DIR, Market_Name, PRICING_MODULE) values ('" & model & "', '" & Dir & "', 'TestMkt', 0)",
                 "delete from OUTL where OUTL_ID between 9100 and 9199 or ID between 9100 and 9199",
                 "insert into OUTL (ID, OUTL_ID, OUTL_NAME, P1_BR_NAME, LATY_NUM, LONX_NUM, TYPE_OF_OPERATION) values (9101,9101,'One','PUMA',10.5,-66.9,1),(9102,9102,'Two','PUMA',10.52,-66.92,6)")
-        Utilities.app_for_ZalviRex = True
+        Utilities.app_for_ZalviRex = True : Utilities.Language = "English"
         Setting("SettingPermissFolder", Dir) : Setting("Last_Lat", "10.5") : Setting("Last_Lon", "-66.9")
         Setting("Last_Session_Zoom", 14.0) : Setting("Last_Session_Maptype", 0) : Setting("RO_FORM", 1)
         For Each o In {Utilities.Traffic_Overlay, Utilities.Demographics_Overlay, Utilities.objects, Utilities.polygons, Utilities.polyHull_Overlay, Utilities.Dist_Overlay}
