@@ -299,12 +299,7 @@ Namespace Syncfusion.Windows.Forms.Tools
     End Class
 
     Public Enum DockStyleEx
-        None = 0
-        Top = 1
         Bottom = 2
-        Left = 3
-        Right = 4
-        Fill = 5
     End Enum
 
     Public Class StatusStripEx
