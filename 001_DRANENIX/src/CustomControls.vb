@@ -6,9 +6,6 @@ Public Class RadioButtonDORVANEX
 
     Public Property BCGfield As String
 
-    Public Sub New()
-    End Sub
-
     Public Sub New(ByVal container As IContainer)
         container.Add(Me)
     End Sub
@@ -67,21 +64,16 @@ Public Class ComboIcon
     End Sub
 End Class
 
-''' <summary>A list box drawn by its owner: each item's image from ImageList, then its text.</summary>
+''' <summary>A list box drawn by its owner (the designer sets OwnerDrawFixed): each item's text.</summary>
 Public Class ListBoxIcon
     Inherits ListBox
-
-    Public Property ImageList As ImageList
-
-    Public Sub New()
-    End Sub
 
     Public Sub New(ByVal container As IContainer)
         container.Add(Me)
     End Sub
 
     Protected Overrides Sub OnDrawItem(ByVal e As DrawItemEventArgs)
-        ComboIcon.DrawIconItem(e, If(e.Index >= 0, Items(e.Index), Nothing), ImageList, Font)
+        ComboIcon.DrawIconItem(e, If(e.Index >= 0, Items(e.Index), Nothing), Nothing, Font)
         MyBase.OnDrawItem(e)
     End Sub
 End Class

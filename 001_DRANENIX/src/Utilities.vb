@@ -251,7 +251,6 @@ Public Module Utilities
         End Try
     End Function
 
-    ' -- mainforms
     ''' <summary>
     ''' Web items: checks that the first photo (&lt;OUTL_ID&gt;A.JPG under Photos_Dir) of every outlet exists;
     ''' the outlets without one go to &lt;SettingPermissFolder&gt;Missing_Web_Items.csv.

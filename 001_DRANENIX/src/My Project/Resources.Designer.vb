@@ -8,7 +8,6 @@ Namespace My.Resources
     Friend Module Resources
 
         Private resourceMan As Global.System.Resources.ResourceManager
-        Private resourceCulture As Global.System.Globalization.CultureInfo
 
         Friend ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
             Get
@@ -19,66 +18,57 @@ Namespace My.Resources
             End Get
         End Property
 
-        Friend Property Culture() As Global.System.Globalization.CultureInfo
-            Get
-                Return resourceCulture
-            End Get
-            Set(ByVal value As Global.System.Globalization.CultureInfo)
-                resourceCulture = value
-            End Set
-        End Property
-
         Friend ReadOnly Property Scale() As System.Drawing.Bitmap
             Get
-                Return CType(ResourceManager.GetObject("Scale", resourceCulture), System.Drawing.Bitmap)
+                Return CType(ResourceManager.GetObject("Scale"), System.Drawing.Bitmap)
             End Get
         End Property
 
         Friend ReadOnly Property Scale1() As System.Drawing.Bitmap
             Get
-                Return CType(ResourceManager.GetObject("Scale1", resourceCulture), System.Drawing.Bitmap)
+                Return CType(ResourceManager.GetObject("Scale1"), System.Drawing.Bitmap)
             End Get
         End Property
 
         Friend ReadOnly Property report2() As System.Drawing.Bitmap
             Get
-                Return CType(ResourceManager.GetObject("report2", resourceCulture), System.Drawing.Bitmap)
+                Return CType(ResourceManager.GetObject("report2"), System.Drawing.Bitmap)
             End Get
         End Property
 
         Friend ReadOnly Property pie() As System.Drawing.Bitmap
             Get
-                Return CType(ResourceManager.GetObject("pie", resourceCulture), System.Drawing.Bitmap)
+                Return CType(ResourceManager.GetObject("pie"), System.Drawing.Bitmap)
             End Get
         End Property
 
         Friend ReadOnly Property runningman() As System.Drawing.Bitmap
             Get
-                Return CType(ResourceManager.GetObject("runningman", resourceCulture), System.Drawing.Bitmap)
+                Return CType(ResourceManager.GetObject("runningman"), System.Drawing.Bitmap)
             End Get
         End Property
 
         Friend ReadOnly Property runningman2() As System.Drawing.Bitmap
             Get
-                Return CType(ResourceManager.GetObject("runningman2", resourceCulture), System.Drawing.Bitmap)
+                Return CType(ResourceManager.GetObject("runningman2"), System.Drawing.Bitmap)
             End Get
         End Property
 
         Friend ReadOnly Property TA() As System.Drawing.Bitmap
             Get
-                Return CType(ResourceManager.GetObject("TA", resourceCulture), System.Drawing.Bitmap)
+                Return CType(ResourceManager.GetObject("TA"), System.Drawing.Bitmap)
             End Get
         End Property
 
         Friend ReadOnly Property GAPS() As System.Drawing.Bitmap
             Get
-                Return CType(ResourceManager.GetObject("GAPS", resourceCulture), System.Drawing.Bitmap)
+                Return CType(ResourceManager.GetObject("GAPS"), System.Drawing.Bitmap)
             End Get
         End Property
 
         Friend ReadOnly Property Planner() As System.Drawing.Bitmap
             Get
-                Return CType(ResourceManager.GetObject("Planner", resourceCulture), System.Drawing.Bitmap)
+                Return CType(ResourceManager.GetObject("Planner"), System.Drawing.Bitmap)
             End Get
         End Property
     End Module
