@@ -11,14 +11,20 @@ Public Module Db
     End Sub
 
     Public Sub Exec(ByVal ParamArray sqls() As String)
+        For Each q In sqls
+            ExecWith(q)
+        Next
+    End Sub
+
+    ''' <summary>Runs one statement with the values given as its parameters @p0, @p1 ...</summary>
+    Public Sub ExecWith(ByVal sql As String, ByVal ParamArray values() As Object)
         Local()
-        Using c As New MySqlConnection("Server=127.0.0.1;uid=root;Password=;Database=" & BraviVel.BD._BDname & ";Allow User Variables=True;character set=utf8")
-            c.Open()
-            For Each q In sqls
-                Using cmd As New MySqlCommand(q, c)
-                    cmd.ExecuteNonQuery()
-                End Using
+        Using c As New MySqlConnection("Server=127.0.0.1;uid=root;Password=;Database=" & BraviVel.BD._BDname & ";Allow User Variables=True;character set=utf8"), cmd As New MySqlCommand(sql, c)
+            For i = 0 To values.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, values(i))
             Next
+            c.Open()
+            cmd.ExecuteNonQuery()
         End Using
     End Sub
 
@@ -31,15 +37,23 @@ Public Module Db
     ''' <summary>Runs act while closing every modal window that opens (message boxes, dialogs); returns their captions.</summary>
     Public Function Boxes(ByVal act As Action) As List(Of String)
         Dim seen As New List(Of String)
+        WhileModal(act, Sub(f)
+                            seen.Add(f.Text)
+                            f.Close()
+                        End Sub)
+        Return seen
+    End Function
+
+    ''' <summary>Runs act; each modal window open meanwhile is handed to onModal, which must close it.</summary>
+    Public Sub WhileModal(ByVal act As Action, ByVal onModal As Action(Of Form))
         Using t As New Timer With {.Interval = 150}
             AddHandler t.Tick, Sub()
-                                   For Each f In Application.OpenForms.Cast(Of Form)().ToList()
-                                       If f.Modal Then seen.Add(f.Text) : f.Close()
+                                   For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
+                                       onModal(f)
                                    Next
                                End Sub
             t.Start()
             act()
         End Using
-        Return seen
-    End Function
+    End Sub
 End Module

@@ -46,17 +46,11 @@ Public Class MainWindowTests
 
     ' Runs act and answers each message box that opens with the button of that caption.
     Private Sub Answer(button As String, act As Action)
-        Using t As New Timer With {.Interval = 150}
-            AddHandler t.Tick, Sub()
-                                   For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
-                                       For Each b In AllControls(f).OfType(Of Button)().Where(Function(x) x.Text.Replace("&", "") = button)
-                                           b.PerformClick()
-                                       Next
-                                   Next
-                               End Sub
-            t.Start()
-            act()
-        End Using
+        Db.WhileModal(act, Sub(f)
+                               For Each b In AllControls(f).OfType(Of Button)().Where(Function(x) x.Text.Replace("&", "") = button)
+                                   b.PerformClick()
+                               Next
+                           End Sub)
     End Sub
 
     Private Function AllControls(c As Control) As IEnumerable(Of Control)
