@@ -41,17 +41,19 @@ Public Class MainFormsTests
     Private Shared Function Opened(Of T As Form)() As T
         Return Application.OpenForms.OfType(Of T)().LastOrDefault()
     End Function
-    ''' <summary>Runs act; each modal form it opens is handed to onModal (which must close it).</summary>
+    ''' <summary>Runs act; each modal form it opens is handed to onModal (which must close it), and disposed at the end.</summary>
     Private Shared Sub WhileModal(act As Action, onModal As Action(Of Form))
+        Dim seen As New HashSet(Of Form)
         Using t As New Timer With {.Interval = 200}
             AddHandler t.Tick, Sub()
                                    For Each f In Application.OpenForms.Cast(Of Form)().ToList()
-                                       If f.Modal Then onModal(f)
+                                       If f.Modal Then seen.Add(f) : onModal(f)
                                    Next
                                End Sub
             t.Start()
             act()
         End Using
+        For Each f In seen : f.Dispose() : Next
     End Sub
 
     ''' <summary>The survey edition of the main window (no licence gate) on a market with outlets 9101 and 9102.</summary>
