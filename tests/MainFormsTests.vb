@@ -35,20 +35,25 @@ Public Class MainFormsTests
     Private Shared Function Ctl(Of T As Control)(f As Control, name As String) As T
         Return DirectCast(f.Controls.Find(name, True)(0), T)
     End Function
+    Private Shared Function All(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(All(x)))
+    End Function
     Private Shared Function Opened(Of T As Form)() As T
         Return Application.OpenForms.OfType(Of T)().LastOrDefault()
     End Function
-    ''' <summary>Runs act; each modal form it opens is handed to onModal (which must close it).</summary>
+    ''' <summary>Runs act; each modal form it opens is handed to onModal (which must close it), and disposed at the end.</summary>
     Private Shared Sub WhileModal(act As Action, onModal As Action(Of Form))
+        Dim seen As New HashSet(Of Form)
         Using t As New Timer With {.Interval = 200}
             AddHandler t.Tick, Sub()
                                    For Each f In Application.OpenForms.Cast(Of Form)().ToList()
-                                       If f.Modal Then onModal(f)
+                                       If f.Modal Then seen.Add(f) : onModal(f)
                                    Next
                                End Sub
             t.Start()
             act()
         End Using
+        For Each f In seen : f.Dispose() : Next
     End Sub
 
     ''' <summary>The survey edition of the main window (no licence gate) on a market with outlets 9101 and 9102.</summary>
@@ -56,7 +61,7 @@ Public Class MainFormsTests
         Db.Exec("delete from SETTINGS", "insert into SETTINGS (MODEL, PHOTOS_DIR, Market_Name, PRICING_MODULE) values ('" & model & "', '" & Dir & "', 'TestMkt', 0)",
                 "delete from OUTL where OUTL_ID between 9100 and 9199 or ID between 9100 and 9199",
                 "insert into OUTL (ID, OUTL_ID, OUTL_NAME, P1_BR_NAME, LATY_NUM, LONX_NUM, TYPE_OF_OPERATION) values (9101,9101,'One','PUMA',10.5,-66.9,1),(9102,9102,'Two','PUMA',10.52,-66.92,6)")
-        Utilities.app_for_ZalviRex = True
+        Utilities.app_for_ZalviRex = True : Utilities.Language = "English"
         Setting("SettingPermissFolder", Dir) : Setting("Last_Lat", "10.5") : Setting("Last_Lon", "-66.9")
         Setting("Last_Session_Zoom", 14.0) : Setting("Last_Session_Maptype", 0) : Setting("RO_FORM", 1)
         For Each o In {Utilities.Traffic_Overlay, Utilities.Demographics_Overlay, Utilities.objects, Utilities.polygons, Utilities.polyHull_Overlay, Utilities.Dist_Overlay}
@@ -71,6 +76,71 @@ Public Class MainFormsTests
                      For Each o In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot f).ToList() : o.Dispose() : Next
                      f.Dispose()
                  End Sub)
+    End Sub
+
+    <Fact> Public Sub J13_RO_Data_opens_the_record_form_of_each_model_and_RO_FORM()
+        For Each c In {("LAGAS", 1, GetType(frmTabletGAS)), ("LAGAS", 0, GetType(frmTabletGASluanda)), ("JPCST", 0, GetType(frmOnePAGER_JP1)), ("JPCST", 2, GetType(frmTabletJP))}
+            Dim f = OpenMain(c.Item1)
+            Try
+                Utilities.version_RO_FORM = c.Item2
+                Dim m = Utilities.Outlet_Overlay.Markers.First(Function(x) x.Tag.ToString.StartsWith("OUTLET|9101|"))
+                Db.Boxes(Sub() f.GetType().GetMethod("DORVANEXMap_OnMarkerClick", BF).Invoke(f, {m, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)}))
+                Dim ro = Application.OpenForms.Cast(Of Form)().Single(Function(x) x.GetType() Is c.Item3)
+                Assert.Equal("9101", Ctl(Of Control)(ro, "txtOUTL_ID").Text.Replace(",", ""))
+            Finally
+                CloseAll(f)
+            End Try
+        Next
+    End Sub
+
+    <Fact> Public Sub J15_New_outlet_from_a_map_click_LAGAS_and_JPCST_and_a_cancelled_one_adds_no_marker()
+        Db.Exec("delete from OUTL where OUTL_ID between 9103 and 9104")
+        ' A LAGAS outlet saved, then one cancelled in the same session, then a JPCST outlet saved.
+        For Each c In {("LAGAS", 9103, "TextBox7"), ("LAGAS", 0, ""), ("JPCST", 9104, "txtOutlName")}
+            Dim f = OpenMain(c.Item1)
+            Try
+                Dim n = Utilities.Outlet_Overlay.Markers.Count
+                DirectCast(Member(f, "ckbxNewOutlet"), Object).Checked = True
+                Dim filled = False
+                WhileModal(Sub() f.wasClicked(True, 200, 150),
+                           Sub(d)
+                               If Not d.Controls.Find("txtOUTL_ID", True).Any() Then d.Close()
+                               If filled OrElse d.IsDisposed Then Return
+                               filled = True
+                               d.BeginInvoke(Sub()
+                                                 Try
+                                                     If c.Item2 > 0 Then
+                                                         Ctl(Of Control)(d, "txtOUTL_ID").Text = c.Item2
+                                                         Ctl(Of ComboBox)(d, "cboGASBrand").Text = "PUMA"
+                                                         Ctl(Of Control)(d, c.Item3).Text = "Three"
+                                                         Click(d, "Save")
+                                                     End If
+                                                 Finally
+                                                     d.Close()
+                                                 End Try
+                                             End Sub)
+                           End Sub)
+                If c.Item2 = 0 Then
+                    Assert.Equal(n, Utilities.Outlet_Overlay.Markers.Count)
+                Else
+                    Dim m = Utilities.Outlet_Overlay.Markers.Last()
+                    Assert.StartsWith("OUTLET|" & c.Item2 & "|", m.Tag.ToString)
+                    Assert.Equal(m.Position.Lat, CDbl(Db.Scalar("select LATY_NUM from OUTL where OUTL_ID=" & c.Item2)), 4)
+                    Assert.Contains(c.Item2 & " / Three", DirectCast(Member(f, "cboOutlets"), ToolStripComboBox).Items.Cast(Of String))
+                End If
+            Finally
+                CloseAll(f)
+            End Try
+        Next
+    End Sub
+
+    <Fact> Public Sub Window_load_keeps_the_default_logo_for_outlets_of_a_brand_without_one()
+        Dim f = OpenMain()
+        Try
+            Assert.Contains("DEFAULT.png", Utilities.photoList.Images.Keys.Cast(Of String))
+        Finally
+            CloseAll(f)
+        End Try
     End Sub
 
     <Fact> Public Sub J14_Photo_action_shows_the_outlets_photos()
@@ -244,6 +314,70 @@ Public Class MainFormsTests
         End Try
     End Sub
 
+    <Fact> Public Sub J37_J45_J50_J66_J67_Overlay_static_map_street_views_tooltip_marker_and_logos()
+        Dim f = OpenMain()
+        Dim map = DirectCast(Member(f, "DORVANEXMap"), GMapControl)
+        Try
+            Click(f, "ImageOverlayToolStripMenuItem")
+            Dim pic = Opened(Of frmPICTURElayers)()
+            Ctl(Of TextBox)(pic, "txtFile").Text = Path.Combine("Images", "pop.png")
+            Ctl(Of Button)(pic, "btnAdd").PerformClick()
+            Assert.Equal(map.Position, map.Overlays.Single(Function(o) o.Id = "PictureLayers").Markers.Single().Position)
+            Click(f, "DrawStaticMapToolStripMenuItem")
+            Assert.Equal(map.Width, Ctl(Of PictureBox)(Opened(Of StaticImage)(), "picMap").Image.Width)
+            Click(f, "StreetViewDORVANEX")
+            Assert.Equal(map.Position.Lat, Ctl(Of GMapControl)(Opened(Of frmStreetView)(), "viewMap").Position.Lat, 6)
+            WhileModal(Sub() Click(f, "StreetViewGoogle"), Sub(d)
+                                                               Ctl(Of GMapControl)(d, "viewMap").Position = New PointLatLng(10.75, -66.25)
+                                                               d.Close()
+                                                           End Sub)
+            Assert.Equal(New PointLatLng(10.75, -66.25), map.Position)
+            Click(f, "TooltipTestToolStripMenuItem1")
+            Assert.StartsWith("Dmd ID:", Utilities.objects.Markers.Single(Function(m) m.Position.Equals(map.Position)).ToolTipText)
+            Click(f, "ImageControlToolStripMenuItem1")
+            Assert.Contains("PUMA.png", Ctl(Of ListView)(Opened(Of frmImageControl)(), "lvLogos").Items.Cast(Of ListViewItem).Select(Function(x) x.Text))
+        Finally
+            CloseAll(f)
+        End Try
+    End Sub
+
+    <Fact> Public Sub J44_J49_J56_J60_Map_saved_as_PNG_pictures_by_query_zone_edited_POIs_shown()
+        Using b As New System.Drawing.Bitmap(4, 4) : b.Save(Dir & "9101A.JPG") : End Using
+        If File.Exists(Dir & "map.png") Then File.Delete(Dir & "map.png")
+        Db.Exec("delete from AREAS where AREA_ID=9140", "insert into AREAS (AREA_ID, Area_Name) values (9140, 'Old')",
+                "delete from poiconprecios where OUTL_NAME='MF POI'", "insert into poiconprecios values ('MF POI', 'Calle 1', 'Local 2', 10.4, -66.8)")
+        Dim f = OpenMain()
+        Try
+            ' The file dialog gets the path and Save; the "Image saved" box is closed.
+            WhileModal(Sub() Click(f, "SaveWindowToClicpboardToolStripMenuItem"),
+                       Sub(d)
+                           Dim fileBox = All(d).OfType(Of ComboBox).FirstOrDefault(Function(c) c.Text = "DORVANEX Image")
+                           If fileBox Is Nothing Then d.Close() : Return
+                           fileBox.Text = Dir & "map.png"
+                           All(d).OfType(Of Button).First(Function(b) b.Text = "Save").PerformClick()
+                       End Sub)
+            Using img = System.Drawing.Image.FromFile(Dir & "map.png")
+                Assert.Equal(DirectCast(Member(f, "DORVANEXMap"), GMapControl).Width, img.Width)
+            End Using
+            Click(f, "PicturesByQueryToolStripMenuItem")
+            Dim pq = Opened(Of frmViewPicturesByQuery)()
+            Ctl(Of TextBox)(pq, "txtWhere").Text = "OUTL_ID between 9101 and 9102"
+            Ctl(Of Button)(pq, "btnRun").PerformClick()
+            Assert.Equal("9101 / One", Ctl(Of FlowLayoutPanel)(pq, "flpPhotos").Controls.Cast(Of Control).Single().Text)
+            Click(f, "KCSeToolStripMenuItem")
+            Dim z = Opened(Of frmEditZone)()
+            Dim g = Ctl(Of DataGridView)(z, "grid")
+            g.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells(0).Value) = 9140).Cells("Area_Name").Value = "New"
+            Db.Boxes(Sub() Ctl(Of Button)(z, "btnSave").PerformClick())
+            Assert.Equal("New", Db.Scalar("select Area_Name from AREAS where AREA_ID=9140"))
+            Click(f, "LoadPOIToolStripMenuItem")
+            Assert.Equal(New PointLatLng(10.4, -66.8), Utilities.objects.Markers.Single(Function(m) m.ToolTipText = "MF POI/Calle 1 Local 2").Position)
+        Finally
+            CloseAll(f)
+            Db.Exec("delete from AREAS where AREA_ID=9140", "delete from poiconprecios where OUTL_NAME='MF POI'")
+        End Try
+    End Sub
+
     <Fact> Public Sub J46_J62_Translations_and_Memory_Test_menu_items_run_their_code()
         Db.Exec("delete from TRANSLATIONS where TEXTO='Trade Area'", "insert into TRANSLATIONS (TEXTO, English) values ('Trade Area', 'Zona TA')")
         Dim f = OpenMain()
@@ -297,6 +431,42 @@ Public Class MainFormsTests
             CloseAll(f)
             Db.Exec("delete from AREAS_OUTL where Area_ID=113", "delete from OUTL where ID between 9310 and 9314")
         End Try
+    End Sub
+
+    <Fact> Public Sub J69_Shape_file_regions_drawn_where_their_coordinates_are()
+        Dim folder = Path.Combine(Dir, "Markets2014", "Panama", "Administrative Areas", "PAN_adm")
+        Directory.CreateDirectory(folder)
+        Dim ring = New NetTopologySuite.Geometries.GeometryFactory().CreatePolygon({New NetTopologySuite.Geometries.Coordinate(-80, 8), New NetTopologySuite.Geometries.Coordinate(-79, 9), New NetTopologySuite.Geometries.Coordinate(-79, 8), New NetTopologySuite.Geometries.Coordinate(-80, 8)})
+        Dim attrs As New NetTopologySuite.Features.AttributesTable From {{"ID_2", 7}, {"NAME", "Uno"}, {"NAME_2", "Grupo"}}
+        NetTopologySuite.IO.Esri.Shapefile.WriteAllFeatures({New NetTopologySuite.Features.Feature(ring, attrs)}, Path.Combine(folder, "PAN_adm2.shp"))
+        Dim f = OpenMain()
+        Try
+            Click(f, "ShapeFilesToolStripMenuItem1")
+            Dim poly = DirectCast(Member(f, "DORVANEXMap"), GMapControl).Overlays.Single(Function(o) o.Id = "Shapes").Polygons.Single()
+            Assert.Equal("7", poly.Tag)
+            Assert.Equal("8,-80 9,-79 8,-79 8,-80", String.Join(" ", poly.Points.Select(Function(p) p.Lat & "," & p.Lng)))
+        Finally
+            CloseAll(f)
+        End Try
+    End Sub
+
+    <Fact> Public Sub J73_Market_QC_report_LAGAS_and_JPCST_lists_the_checked_outlets_errors()
+        Db.Exec("delete from PRODS where REF_PROD in (3, 4)", "insert into PRODS (REF_PROD, ABREVIACION, MODELED) values (3, 'EE', 1), (4, 'GNV', 1)")
+        For Each mdl In {"LAGAS", "JPCST"}
+            Dim f = OpenMain(mdl)
+            Try
+                ' The JPCST pass compares P1_VOL, TYPE_OF_OPERATION and TYPE_BUSINESS_LK of every outlet.
+                Db.Exec("update OUTL set P1_VOL=coalesce(P1_VOL,0), TYPE_OF_OPERATION=coalesce(TYPE_OF_OPERATION,6), TYPE_BUSINESS_LK=coalesce(TYPE_BUSINESS_LK,0)",
+                        "update OUTL set P1_VOL=10, TYPE_BUSINESS_LK=1 where OUTL_ID in (9101, 9102)")
+                Assert.Equal({"Error cheched has finished."}.Length, Db.Boxes(Sub() Click(f, "CheckMarketErrorsToolStripMenuItem")).Count)
+                Dim csv = File.ReadAllText(Dir & "Quality_Control_Run.CSV")
+                Assert.StartsWith("Error Messages for TestMkt", csv)
+                Assert.Contains(If(mdl = "LAGAS", "0- 9101: Outlet is open but no lot size front indicated| LOTFRONT", "0,9101,,9101,Outlet does not have Lot Size - Depth,LOT_DEPTH_RANGE_LK"), csv)
+                Assert.DoesNotContain("9102", csv)
+            Finally
+                CloseAll(f)
+            End Try
+        Next
     End Sub
 
     <Fact> Public Sub J74_J75_KML_exports_mark_closed_outlets_and_name_outlets_by_id()
@@ -363,6 +533,41 @@ Public Class MainFormsTests
             End Using
             Db.Boxes(Sub() Ctl(Of Button)(f, "btnSubirPreciosPR").PerformClick())
             Assert.Equal(850, CInt(Db.Scalar("select PRICE from PRICE where OUTL_ID=9101")))
+        Finally
+            Db.Boxes(Sub() f.Dispose())
+        End Try
+    End Sub
+
+    <Fact> Public Sub J125_J126_PR_and_Panama_workbooks_matched_and_prices_uploaded()
+        Db.Exec("delete from OUTL where ID between 9130 and 9139", "delete from PRICE where OUTL_ID between 9130 and 9139",
+                "insert into OUTL (ID, OUTL_ID, PRICE_ID, MUNICIPIO, P1_BR_NAME) values (9130,9130,777,'X','PUMA'),(9131,9131,778,'CAGUAS','PUMA'),(9132,9132,778,'PONCE','PUMA'),(9133,9133,555,'Y','PUMA')")
+        Dim book As New NPOI.HSSF.UserModel.HSSFWorkbook()
+        Dim pr = book.CreateSheet("Hoja1")
+        For Each v In {(4, 777, "X", 345.9), (5, 778, "Caguas", 300.0), (6, 778, "PONCE", 310.0)}
+            Dim r = pr.CreateRow(v.Item1)
+            r.CreateCell(0).SetCellValue("PR") : r.CreateCell(1).SetCellValue(v.Item2) : r.CreateCell(2).SetCellValue(v.Item2)
+            r.CreateCell(3).SetCellValue(v.Item3) : r.CreateCell(4).SetCellValue("PUMA") : r.CreateCell(9).SetCellValue(v.Item4) : r.CreateCell(12).SetCellValue("2020-05-01")
+        Next
+        Using fs = File.Create(Dir & "pr.xls") : book.Write(fs) : End Using
+        book = New NPOI.HSSF.UserModel.HSSFWorkbook()
+        Dim pa = book.CreateSheet("Panama")
+        pa.CreateRow(2).CreateCell(1).SetCellValue("COD TERPEL") : pa.GetRow(2).CreateCell(2).SetCellValue("COD SPDS")
+        pa.CreateRow(3).CreateCell(2).SetCellValue("555") : pa.GetRow(3).CreateCell(9).SetCellValue("2020-06-01") : pa.GetRow(3).CreateCell(11).SetCellValue(2.899)
+        Using fs = File.Create(Dir & "pa.xls") : book.Write(fs) : End Using
+        Dim f As New frmImportPrices
+        f.Show()
+        Try
+            For Each w In {("pr.xls", "btnPonerOUTL", "btnSubirPreciosChile"), ("pa.xls", "Button4", "Button3")}
+                Ctl(Of TextBox)(f, "TextBox2").Text = Dir & w.Item1
+                Assert.Equal({"Done"}.Length, Db.Boxes(Sub() Ctl(Of Button)(f, w.Item2).PerformClick()).Count)
+                Assert.Equal({"finish"}.Length, Db.Boxes(Sub() Ctl(Of Button)(f, w.Item3).PerformClick()).Count)
+            Next
+            Using fs = File.OpenRead(Dir & "pr.xls")
+                Dim sh = New NPOI.HSSF.UserModel.HSSFWorkbook(fs).GetSheetAt(0)
+                Assert.Equal({9130.0, 9131.0, 9132.0}, {4, 5, 6}.Select(Function(k) sh.GetRow(k).GetCell(14).NumericCellValue))
+            End Using
+            Assert.Equal("9130:1:3459:2020-05-01,9131:1:3000:2020-05-01,9132:1:3100:2020-05-01,9133:1:2899:2020-06-01",
+                         Db.Scalar("select group_concat(concat(OUTL_ID,':',PRODUCT_ID,':',PRICE,':',date(DATE1)) order by OUTL_ID) from PRICE where OUTL_ID between 9130 and 9139").ToString)
         Finally
             Db.Boxes(Sub() f.Dispose())
         End Try
