@@ -75,6 +75,7 @@ Public Class TacticTests
         Db.Exec("delete from OUTL_TAC where TACTIC_ID between 9100 and 9199 or TACTIC_ID in (select TACTIC_ID from TACTIC where TACTIC_DESC like 'T9 %')",
                 "delete from VVSR_TAC where TACTIC_ID between 9100 and 9199 or TACTIC_ID in (select TACTIC_ID from TACTIC where TACTIC_DESC like 'T9 %')",
                 "delete from TACTIC where TACTIC_ID between 9100 and 9199 or TACTIC_DESC like 'T9 %'",
+                "delete from VVSR where TACTIC_ID=0", ' a run reads the whole market: the tactics run in a market of their own
                 "delete from CR where TACTIC_ID between 9100 and 9199",
                 "delete from AREAS_COORDINATES where Area_ID in (select AREA_ID from AREAS where OUTL_ID=91001)", "delete from AREAS where OUTL_ID=91001",
                 "insert into TACTIC (TACTIC_ID, UserID, TACTIC_DESC, TACTIC_DATE, Level1, Level2, RAN, RUN_ERROR) values (9101,0,'T9 Alpha','2020-01-02','T9 Tests','Sub',0,''),(9102,0,'T9 Beta','2020-01-01','T9 Tests','Sub',0,'')",
