@@ -282,7 +282,7 @@ Partial Public Class frmOnePAGER_JP1
         dt.ColumnCount = 2
         dt.Columns(0).Width = 450
         ' The second column holds field 2 of each entry. It is kept in the grid but hidden.
-        dt.Columns(1).Width = 0
+        dt.Columns(1).Width = dt.Columns(1).MinimumWidth
 
         For Each r As DataGridViewRow In dt.Rows
             r.Cells(0).Value = Errorlist_JP(r.Index, 1)

@@ -303,6 +303,7 @@ Partial Class frmOnePAGER_JP1
         Me.TabPage1.Text = "Location-Traffic"
         Me.TabPage1.Name = "TabPage1"
         Me.DataGridView1.ReadOnly = True
+        Me.DataGridView1.AllowUserToAddRows = False
         Me.DataGridView1.Name = "DataGridView1"
         Me.txtOUTL_ID.Tag = "#outl_ID"
         Me.txtOUTL_ID.Name = "txtOUTL_ID"

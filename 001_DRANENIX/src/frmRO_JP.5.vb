@@ -127,7 +127,7 @@ Partial Public Class frmRO_JP
             .Columns(0).Width = 450
             ' The zero-width second column holds the field name that the click handlers use to
             ' find the control.
-            .Columns(1).Width = 0
+            .Columns(1).Width = .Columns(1).MinimumWidth
             For Each r As DataGridViewRow In .Rows
 
                 r.Cells(0).Value = Errorlist_JP(r.Index, 1)

@@ -328,6 +328,7 @@ Partial Class frmRO_JP
         Me.Label136 = New System.Windows.Forms.Label()
         Me.SuspendLayout()
         Me.DataGridView1.ReadOnly = True
+        Me.DataGridView1.AllowUserToAddRows = False
         Me.DataGridView1.Name = "DataGridView1"
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.Save.Text = "Guardar"

@@ -168,7 +168,7 @@ Partial Public Class frmTabletGAS
             .RowCount = QCONTROL.Error_Index_Lat
             .ColumnCount = 2
             .Columns(0).Width = 450
-            .Columns(1).Width = 0
+            .Columns(1).Width = .Columns(1).MinimumWidth
             For Each row In .Rows
                 row.Cells(0).Value = QCONTROL.Errorlist_Lat(row.Index, 1)
                 row.Cells(1).Value = QCONTROL.Errorlist_Lat(row.Index, 2)

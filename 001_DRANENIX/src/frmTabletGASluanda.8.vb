@@ -141,7 +141,7 @@ Partial Public Class frmTabletGASluanda
             .RowCount = Error_Index_Lat
             .ColumnCount = 2
             .Columns(0).Width = 450
-            .Columns(1).Width = 0
+            .Columns(1).Width = .Columns(1).MinimumWidth
             Dim dgvr As DataGridViewRow
             For Each dgvr In .Rows
                 dgvr.Cells(0).Value = Errorlist_Lat(dgvr.Index, 1)

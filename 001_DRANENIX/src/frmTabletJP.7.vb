@@ -169,7 +169,7 @@ Partial Public Class frmTabletJP
             .ColumnCount = 2
 
             .Columns(0).Width = 450
-            .Columns(1).Width = 0
+            .Columns(1).Width = .Columns(1).MinimumWidth
 
 
             For Each row As DataGridViewRow In .Rows
