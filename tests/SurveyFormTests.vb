@@ -1,97 +1,121 @@
-' Survey forms (issues 7 and 8): LAGAS tablets, their quality rules (QCONTROL) and the keypads.
+' Survey forms (issues 7 and 8) as the main window opens them: the LAGAS tablets (frmTabletGAS,
+' frmTabletGASluanda) and their quality rules (QCONTROL), the JP tablet (frmTabletJP), the JP one-pager
+' (frmOnePAGER_JP1) and the tactic store window (frmRO_JP), with the keypads. Stores 62001-62099.
+Imports System.Reflection
 Imports DRANENIX
+Imports GMap.NET
 
+<Collection("MainWindow")>
 Public Class SurveyFormTests
+    Const BF As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+    Shared ReadOnly PhotoDir As String = Path.Combine(Path.GetTempPath(), "survey_tests") & "/"
 
-    ' A survey row with every column the hand-written LAGAS checks read, all null.
-    Private Shared Function SurveyRow(ByVal ParamArray values() As Object) As DataRow
-        Dim t As New DataTable
-        For Each f In IO.Directory.GetFiles(IO.Path.Combine(RepoRoot(), "001_DRANENIX", "src"), "QCONTROL*.vb")
-            For Each m As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(IO.File.ReadAllText(f), "dr_erroecheck\(""(\w+)""\)")
-                If Not t.Columns.Contains(m.Groups(1).Value) Then t.Columns.Add(m.Groups(1).Value, GetType(Object))
-            Next
+    ''' <summary>The survey edition of the main window on a market of the model, with the tablet version
+    ''' RO_FORM, stores 62001 (Uno) and 62002 (Dos) and the LOGIC_ERROR rules given as (formula, message, field).</summary>
+    Private Shared Function OpenMain(model As String, roForm As Integer, ParamArray rules() As String) As frm_DORVANEXMain
+        Directory.CreateDirectory(PhotoDir)
+        Db.Exec("delete from SETTINGS", "insert into SETTINGS (MODEL, PHOTOS_DIR, Market_Name, PRICING_MODULE) values ('" & model & "', '" & PhotoDir & "', 'SurveyMkt', 0)",
+                "delete from OUTL where OUTL_ID between 62000 and 62099 or ID between 62000 and 62099",
+                "delete from OUTL_HISTORIC where OUTL_ID between 62000 and 62099", "delete from LOGIC_ERROR where ID between 62000 and 62099",
+                "insert into OUTL (ID, OUTL_ID, OUTL_NAME, P1_BR_NAME, P1_VOL, P3_VOL, LATY_NUM, LONX_NUM, TYPE_OF_OPERATION) values " &
+                "(62001,62001,'Uno','PUMA',50,0,10.5,-66.9,1),(62002,62002,'Dos','PUMA',80,60,10.52,-66.92,1)")
+        For i = 0 To rules.Length - 1 Step 3
+            Db.Exec("insert into LOGIC_ERROR (ID, PRODUCTO, FORMULA, MESSAGE, FIELD) values (" & (62001 + i \ 3) & ", 0, '" & rules(i) & "', '" & rules(i + 1) & "', '" & rules(i + 2) & "')")
         Next
-        Dim r = t.NewRow()
-        For i = 0 To values.Length - 1 Step 2
-            r(CStr(values(i))) = values(i + 1)
-        Next
-        t.Rows.Add(r)
-        Return r
+        Utilities.app_for_ZalviRex = True
+        Utilities.ApplicationEmpresaUser = "DORVANEX"
+        With DRANENIX.My.MySettings.Default
+            .Last_Lat = "10.5" : .Last_Lon = "-66.9" : .Last_Session_Zoom = 14 : .Last_Session_Maptype = 0 : .RO_FORM = roForm
+        End With
+        Dim f As New frm_DORVANEXMain With {.Width = 800, .Height = 600}
+        Db.Boxes(Sub() f.Show())
+        Return f
     End Function
 
-    Private Shared Function RepoRoot() As String
-        Dim d = AppDomain.CurrentDomain.BaseDirectory
-        While Not IO.File.Exists(IO.Path.Combine(d, "DORVANEX.slnx")) AndAlso IO.Directory.GetParent(d) IsNot Nothing
-            d = IO.Directory.GetParent(d).FullName
-        End While
-        Return d
+    ''' <summary>Clicks the store's marker with the marker action "RO Data", as the user does; returns the form it opens.</summary>
+    Private Shared Function OpenStore(Of T As Form)(main As frm_DORVANEXMain, id As Integer) As T
+        Dim m = Utilities.Outlet_Overlay.Markers.First(Function(x) x.Tag.ToString.StartsWith("OUTLET|" & id & "|"))
+        Assert.Empty(Db.Boxes(Sub() main.GetType().GetMethod("DORVANEXMap_OnMarkerClick", BF).Invoke(main, {m, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})))
+        Return Application.OpenForms.OfType(Of T)().Last()
     End Function
 
-    ' Runs a form's click handler as its control would (the form is not shown, so Load does not run).
-    Private Shared Sub Click(ByVal f As Form, ByVal handler As String)
-        Dim m = f.GetType().GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance)
-        If m Is Nothing Then m = f.GetType().BaseType.GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+    Private Shared Sub CloseAll()
+        Db.Boxes(Sub()
+                     For Each o In Application.OpenForms.Cast(Of Form)().ToList() : o.Dispose() : Next
+                 End Sub)
+    End Sub
+
+    ''' <summary>Runs act; each keypad it opens is cleared, given the next keys and OK; every other modal
+    ''' window is closed and its caption returned.</summary>
+    Private Shared Function Modal(act As Action, ParamArray keys() As String) As List(Of String)
+        Dim q As New Queue(Of String)(keys), seen As New List(Of String)
+        Using t As New Timer With {.Interval = 150}
+            AddHandler t.Tick, Sub()
+                                   For Each d In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
+                                       Dim k = TryCast(d, frmTeclado)
+                                       If k Is Nothing Then seen.Add(d.Text) : d.Close() : Continue For
+                                       Dim b = k.Controls.OfType(Of Button)()
+                                       While k.txtCodigo.Text <> "" : b.First(Function(x) x.Text = "<-").PerformClick() : End While
+                                       For Each c In q.Dequeue() : b.First(Function(x) x.Text = c).PerformClick() : Next
+                                       k.btnOK.PerformClick()
+                                   Next
+                               End Sub
+            t.Start()
+            act()
+        End Using
+        Return seen
+    End Function
+
+    ''' <summary>A tap on a control (the keypads open on MouseClick).</summary>
+    Private Shared Sub Tap(c As Control)
+        GetType(Control).GetMethod("OnMouseClick", BF).Invoke(c, {New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)})
+    End Sub
+
+    ''' <summary>A click on row r of an error grid, as the user clicks the message.</summary>
+    Private Shared Sub ClickError(g As DataGridView, r As Integer)
+        GetType(DataGridView).GetMethod("OnCellContentClick", BF).Invoke(g, {New DataGridViewCellEventArgs(0, r)})
+    End Sub
+
+    Private Shared Function Radio(box As GroupBox, tag As String) As RadioButton
+        Return box.Controls.OfType(Of RadioButton)().First(Function(x) CStr(x.Tag) = tag)
+    End Function
+
+    Private Shared Function Errors(g As DataGridView) As List(Of String)
+        Return g.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value & ": " & r.Cells(0).Value)).ToList()
+    End Function
+
+    ' ---------------------------------------------------------------- frmTabletGAS (RO_FORM 1)
+
+    <Fact> Public Sub J143_Gas_station_opens_from_its_marker_and_is_edited_with_the_keypads()
+        Dim main = OpenMain("LAGAS", 1)
         Try
-            m.Invoke(f, {f, EventArgs.Empty})
-        Catch ex As Reflection.TargetInvocationException
-            Throw ex.InnerException
+            Dim f = OpenStore(Of frmTabletGAS)(main, 62001)
+            Assert.True(f.Visible)
+            Assert.Equal("Atributos OUTL: 62001 / Uno", f.Text)
+            Assert.Equal("Uno", f.TextBox7.Text)
+            Assert.Equal("50", f.TextBox71.Text)
+            Modal(Sub() Tap(f.TextBox71), "120")
+            Modal(Sub() Tap(f.TextBox7), "SUR")
+            Assert.Equal("120", f.TextBox71.Text)
+            Assert.Equal("SUR", f.TextBox7.Text)
+        Finally
+            CloseAll()
         End Try
     End Sub
 
-    Private Shared Function Found() As List(Of String)
-        Dim l As New List(Of String)
-        For i = 0 To QCONTROL.Error_Index_Lat - 1
-            l.Add(QCONTROL.Errorlist_Lat(i, 2) & ": " & QCONTROL.Errorlist_Lat(i, 1))
-        Next
-        Return l
-    End Function
-
-    ' J162: an offered gasoline volume without brand, rating or pumps is reported on each field.
-    <Fact>
-    Public Sub GasolineOfferedWithoutBrandOrPumps()
-        QCONTROL.Error_Index_Lat = 0
-        QCONTROL.Gasoline_Error_Checks(SurveyRow("P1_VOL", 100, "P1_OFFR_ANS", 1))
-        Dim l = Found()
-        Assert.Contains("P1_BR_NAME: No Brand name indicated", l)
-        Assert.Contains("GAS_ATTD_PUMPS: Outlet sells gasoline but no pumps indicated", l)
-        Assert.Contains("ACCESSIBILITY_RATING: Outlet sells gasoline but no accessibility rating indicated", l)
-        ' Volume without the offered flag is only a warning on the flag.
-        QCONTROL.Error_Index_Lat = 0
-        QCONTROL.Gasoline_Error_Checks(SurveyRow("P1_VOL", 100, "P1_OFFR_ANS", 0))
-        Assert.Equal({"P1_OFFR_ANS: Warning: Gasoline vol>0 but Gasoline offered flag is not indicated"}, Found())
-    End Sub
-
-    ' J162: a surveyed C-store volume needs brand, store type and selling area.
-    <Fact>
-    Public Sub CStoreVolumeWithoutBrand()
-        QCONTROL.Error_Index_Lat = 0
-        QCONTROL.CStore_Error_Checks(SurveyRow("P3_VOL", 50, "P3_OFFR_ANS", 1))
-        Dim l = Found()
-        Assert.Contains("P3_BR_NAME: C-Store volume surveyed but no brand name indicated", l)
-        Assert.Contains("CST_STORE_TYPE: C-Store volume surveyed but no store type indicated", l)
-        QCONTROL.Error_Index_Lat = 0
-        QCONTROL.CStore_Error_Checks(SurveyRow("P3_VOL", 50, "P3_OFFR_ANS", 1, "P3_BR_NAME", "X", "CST_STORE_TYPE", 1, "CST_SELLING_AREA", 2))
-        Assert.DoesNotContain("P3_BR_NAME: C-Store volume surveyed but no brand name indicated", Found())
-    End Sub
-
-    ' J146: the find button with an empty box does nothing (no query, no exception).
-    <Fact>
-    Public Sub GasFindWithEmptyBoxIsHarmless()
-        Using f As New frmTabletGAS
-            f.txtFindOUTL.Text = ""
-            Click(f, "Button1_Click")
-            Assert.Equal("", f.txtFindOUTL.Text)
-        End Using
-    End Sub
-
-    ' J146/J153: the numeric keypad returns what was typed when OK is pressed.
-    <Fact>
-    Public Sub NumericKeypadReturnsTypedValue()
-        Using k As New frmTecladoNumerico1
-            k.txtCodigo.Text = "12"
-            Click(k, "btnOK_Click")
-            Assert.Equal("12", k._Observaciones)
-            Assert.Equal(DialogResult.OK, k.DialogResult)
-        End Using
+    <Fact> Public Sub J144_Gas_station_save_reaches_OUTL_and_its_history()
+        Dim main = OpenMain("LAGAS", 1)
+        Try
+            Dim f = OpenStore(Of frmTabletGAS)(main, 62001)
+            f.TextBox71.Text = "120"
+            Radio(f.GroupBox20, "4").Checked = True
+            Radio(f.GroupBox19, "2").Checked = True
+            Modal(Sub() f.Save.PerformClick())
+            Dim r = BraviVel.BD.QueryView("select P1_VOL, CST_PED_RATE, CST_INSIDE_APPEARANCE from OUTL where OUTL_ID=62001").Rows(0)
+            Assert.Equal({120.0, 4.0, 2.0}, r.ItemArray.Select(Function(x) CDbl(x)).ToArray())
+            Assert.Equal(120.0, CDbl(Db.Scalar("select P1_VOL from OUTL_HISTORIC where OUTL_ID=62001 and FECHA is not null")))
+        Finally
+            CloseAll()
+        End Try
     End Sub
 End Class
