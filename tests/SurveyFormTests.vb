@@ -45,25 +45,40 @@ Public Class SurveyFormTests
                  End Sub)
     End Sub
 
-    ''' <summary>Runs act; each keypad it opens is cleared, given the next keys and OK; every other modal
-    ''' window is closed and its caption returned.</summary>
-    Private Shared Function Modal(act As Action, ParamArray keys() As String) As List(Of String)
-        Dim q As New Queue(Of String)(keys), seen As New List(Of String)
+    ''' <summary>Runs act answering each modal window it opens, in turn, with the next answer: keys (a string) are
+    ''' typed on a keypad (cleared first) or put in a dialog's text box, then OK/Yes is pressed; an Action(Of Form)
+    ''' is run on the window; with no answer left the window is closed. Returns the captions.</summary>
+    Private Shared Function Modal(act As Action, ParamArray answers() As Object) As List(Of String)
+        Dim q As New Queue(Of Object)(answers), seen As New List(Of String), busy As New HashSet(Of Form)
         Using t As New Timer With {.Interval = 150}
             AddHandler t.Tick, Sub()
-                                   For Each d In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
-                                       Dim k = TryCast(d, frmTeclado)
-                                       If k Is Nothing Then seen.Add(d.Text) : d.Close() : Continue For
-                                       Dim b = k.Controls.OfType(Of Button)()
-                                       While k.txtCodigo.Text <> "" : b.First(Function(x) x.Text = "<-").PerformClick() : End While
-                                       For Each c In q.Dequeue() : b.First(Function(x) x.Text = c).PerformClick() : Next
-                                       k.btnOK.PerformClick()
+                                   For Each d In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal AndAlso busy.Add(x)).ToList()
+                                       seen.Add(d.Text)
+                                       Dim a = If(q.Count > 0, q.Dequeue(), Nothing), k = TryCast(d, frmTeclado)
+                                       Dim b = All(d).OfType(Of Button)()
+                                       If TypeOf a Is Action(Of Form) Then
+                                           CType(a, Action(Of Form))(d)
+                                       ElseIf a Is Nothing Then
+                                           d.Close()
+                                       ElseIf k IsNot Nothing Then
+                                           While k.txtCodigo.Text <> "" : b.First(Function(x) x.Text = "<-").PerformClick() : End While
+                                           For Each c In CStr(a) : b.First(Function(x) x.Text = c).PerformClick() : Next
+                                           k.btnOK.PerformClick()
+                                       Else
+                                           Dim box = All(d).OfType(Of TextBox)().FirstOrDefault()
+                                           If box IsNot Nothing Then box.Text = CStr(a)
+                                           b.First(Function(x) {"OK", "Yes"}.Contains(x.Text.Replace("&", ""))).PerformClick()
+                                       End If
                                    Next
                                End Sub
             t.Start()
             act()
         End Using
         Return seen
+    End Function
+
+    Private Shared Function All(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(All(x)))
     End Function
 
     ''' <summary>A tap on a control (the keypads open on MouseClick).</summary>
@@ -117,5 +132,65 @@ Public Class SurveyFormTests
         Finally
             CloseAll()
         End Try
+    End Sub
+
+    <Fact> Public Sub J145_Gas_station_check_shows_the_matching_rules_and_jumps_to_the_field()
+        Dim main = OpenMain("LAGAS", 1, "OUTL_NAME = ""Uno"" AND P3_VOL < 10", "Tienda sin volumen", "P3_VOL", "P1_VOL > 1000", "Demasiado", "P1_VOL")
+        Db.Exec("insert into LOGIC_ERROR (ID, PRODUCTO, FORMULA, MESSAGE, FIELD) values (62009, 9, 'P1_VOL > 0', 'Product not modeled', 'P1_VOL')")
+        Try
+            Dim f = OpenStore(Of frmTabletGAS)(main, 62001)
+            Assert.Equal({"P3_VOL: Tienda sin volumen"}, Errors(f.DataGridView1))
+            ClickError(f.DataGridView1, 0)
+            Assert.Equal(1, f.TabControl1.SelectedIndex)
+            Assert.Same(f.TextBox67, f.ActiveControl)
+            f.butDORVANEXNext.PerformClick()
+            Assert.Empty(Errors(f.DataGridView1))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact> Public Sub J146_Gas_stations_browse_and_find_with_the_keypads()
+        Dim main = OpenMain("LAGAS", 1)
+        Try
+            Dim f = OpenStore(Of frmTabletGAS)(main, 62001)
+            f.butDORVANEXNext.PerformClick()
+            Assert.Equal("Atributos OUTL: 62002 / Dos", f.Text)
+            f.butDORVANEXPrevious.PerformClick()
+            Assert.Equal("Atributos OUTL: 62001 / Uno", f.Text)
+            f.Button1.PerformClick()
+            Assert.Equal("Atributos OUTL: 62001 / Uno", f.Text)
+            Modal(Sub() Tap(f.txtFindOUTL), "62002")
+            Assert.Equal("62002", f.txtFindOUTL.Text)
+            f.Button1.PerformClick()
+            Assert.Equal("Atributos OUTL: 62002 / Dos", f.Text)
+            Assert.Equal("", f.txtFindOUTL.Text)
+            Modal(Sub() GetType(Control).GetMethod("OnMouseDoubleClick", BF).Invoke(f.cboCVSBrand, {New MouseEventArgs(MouseButtons.Left, 2, 1, 1, 0)}), "BP")
+            Assert.Equal("BP", f.cboCVSBrand.Text)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    ' ---------------------------------------------------------------- QCONTROL (J162)
+
+    ''' <summary>The hand-written LAGAS rules (LogicChecks_LatOld, as the main window's market check runs them)
+    ''' on OUTL rows: the gasoline rules name each missing field, the C-store rules run only where C-store is
+    ''' modeled, and a volume without its offered flag is a warning on the flag.</summary>
+    <Fact> Public Sub J162_LAGAS_rules_name_each_missing_field()
+        Db.Exec("delete from OUTL where ID between 62050 and 62051",
+                "insert into OUTL (ID, OUTL_ID, P1_VOL, P1_OFFR_ANS, P3_VOL, P3_OFFR_ANS, TYPE_OF_OPERATION) values (62050,62050,100,1,50,1,1),(62051,62051,100,0,0,0,1)")
+        Dim rows = BraviVel.BD.QueryView("select * from OUTL where ID between 62050 and 62051 order by ID").Rows
+        Dim found = Function() Enumerable.Range(0, QCONTROL.Error_Index_Lat).Select(Function(i) QCONTROL.Errorlist_Lat(i, 2) & ": " & QCONTROL.Errorlist_Lat(i, 1)).ToList()
+        QCONTROL.LogicChecks_LatOld(rows(0), False, False)
+        Dim l = found()
+        Assert.Contains("P1_BR_NAME: No Brand name indicated", l)
+        Assert.Contains("GAS_ATTD_PUMPS: Outlet sells gasoline but no pumps indicated", l)
+        Assert.DoesNotContain(l, Function(x) x.StartsWith("P3_BR_NAME"))
+        QCONTROL.LogicChecks_LatOld(rows(0), False, True)
+        Assert.Contains("P3_BR_NAME: C-Store volume surveyed but no brand name indicated", found())
+        QCONTROL.LogicChecks_LatOld(rows(1), False, False)
+        Assert.Contains("P1_OFFR_ANS: Warning: Gasoline vol>0 but Gasoline offered flag is not indicated", found())
+        Assert.DoesNotContain("P1_BR_NAME: No Brand name indicated", found())
     End Sub
 End Class
