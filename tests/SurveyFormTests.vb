@@ -14,6 +14,7 @@ Public Class SurveyFormTests
     ''' RO_FORM, stores 62001 (Uno) and 62002 (Dos) and the LOGIC_ERROR rules given as (formula, message, field).</summary>
     Private Shared Function OpenMain(model As String, roForm As Integer, ParamArray rules() As String) As frm_DORVANEXMain
         Directory.CreateDirectory(PhotoDir)
+        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
         Db.Exec("delete from SETTINGS", "insert into SETTINGS (MODEL, PHOTOS_DIR, Market_Name, PRICING_MODULE) values ('" & model & "', '" & PhotoDir & "', 'SurveyMkt', 0)",
                 "delete from OUTL where OUTL_ID between 62000 and 62099 or ID between 62000 and 62099",
                 "delete from OUTL_HISTORIC where OUTL_ID between 62000 and 62099", "delete from LOGIC_ERROR where ID between 62000 and 62099",
@@ -47,7 +48,7 @@ Public Class SurveyFormTests
 
     ''' <summary>Runs act answering each modal window it opens, in turn, with the next answer: keys (a string) are
     ''' typed on a keypad (cleared first) or put in a dialog's text box, then OK/Yes is pressed; an Action(Of Form)
-    ''' is run on the window; with no answer left the window is closed. Returns the captions.</summary>
+    ''' is run on the window (posted, so the boxes it opens are answered too); with no answer left the window is closed. Returns the captions.</summary>
     Private Shared Function Modal(act As Action, ParamArray answers() As Object) As List(Of String)
         Dim q As New Queue(Of Object)(answers), seen As New List(Of String), busy As New HashSet(Of Form)
         Using t As New Timer With {.Interval = 150}
@@ -57,7 +58,7 @@ Public Class SurveyFormTests
                                        Dim a = If(q.Count > 0, q.Dequeue(), Nothing), k = TryCast(d, frmTeclado)
                                        Dim b = All(d).OfType(Of Button)()
                                        If TypeOf a Is Action(Of Form) Then
-                                           CType(a, Action(Of Form))(d)
+                                           d.BeginInvoke(CType(Sub() CType(a, Action(Of Form))(d), MethodInvoker))
                                        ElseIf a Is Nothing Then
                                            d.Close()
                                        ElseIf k IsNot Nothing Then
@@ -165,6 +166,80 @@ Public Class SurveyFormTests
             f.Button1.PerformClick()
             Assert.Equal("Atributos OUTL: 62002 / Dos", f.Text)
             Assert.Equal("", f.txtFindOUTL.Text)
+            Modal(Sub() GetType(Control).GetMethod("OnMouseDoubleClick", BF).Invoke(f.cboCVSBrand, {New MouseEventArgs(MouseButtons.Left, 2, 1, 1, 0)}), "BP")
+            Assert.Equal("BP", f.cboCVSBrand.Text)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    ' ---------------------------------------------------------------- frmTabletGASluanda (RO_FORM 0, new stations)
+
+    <Fact> Public Sub J150_Two_tab_gas_station_opens_from_its_marker_and_is_edited_with_the_keypads()
+        Dim main = OpenMain("LAGAS", 0)
+        Try
+            Dim f = OpenStore(Of frmTabletGASluanda)(main, 62002)
+            Assert.Equal("Atributos OUTL: 62002 / Dos", f.Text)
+            Assert.Equal({"Dos", "80", "PUMA"}, {f.TextBox7.Text, f.TextBox71.Text, f.cboGASBrand.Text})
+            Modal(Sub() Tap(f.TextBox71), "95")
+            Assert.Equal("95", f.TextBox71.Text)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact> Public Sub J151_New_station_from_a_map_click_is_saved_with_its_history()
+        Dim main = OpenMain("LAGAS", 0)
+        Try
+            main.ckbxNewOutlet.Checked = True
+            Dim fill As Action(Of Form) = Sub(d)
+                                              Dim f = DirectCast(d, frmTabletGASluanda)
+                                              f.txtOUTL_ID.Text = "62010" : f.TextBox7.Text = "Nueva" : f.cboGASBrand.Text = "DEFAULT" : f.TextBox71.Text = "70"
+                                              Radio(f.GroupBox20, "3").Checked = True
+                                              f.Save.PerformClick()
+                                              f.Close()
+                                          End Sub
+            Modal(Sub() main.wasClicked(True, 200, 150), fill)
+            Dim pos = main.DORVANEXMap.FromLocalToLatLng(200, 150)
+            Dim r = BraviVel.BD.QueryView("select OUTL_NAME, P1_VOL, P2_BR_NAME, CST_PED_RATE, LATY_NUM, LONX_NUM from OUTL where OUTL_ID=62010").Rows(0)
+            Assert.Equal({"NUEVA", "70", "DEFAULT", "3"}, {CStr(r(0)).ToUpper, CStr(r(1)), CStr(r(2)), CStr(r(3))})
+            Assert.Equal(pos.Lat, CDbl(r("LATY_NUM")), 4)
+            Assert.Equal(pos.Lng, CDbl(r("LONX_NUM")), 4)
+            Assert.Equal(70.0, CDbl(Db.Scalar("select P1_VOL from OUTL_HISTORIC where OUTL_ID=62010")))
+            Assert.Contains(Utilities.Outlet_Overlay.Markers, Function(m) m.Tag.ToString.StartsWith("OUTLET|62010|"))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact> Public Sub J152_Two_tab_check_shows_the_matching_rule_and_a_double_click_jumps_to_the_field()
+        Dim main = OpenMain("LAGAS", 0, "P3_VOL > 50", "Tienda grande", "P3_VOL")
+        Try
+            Dim f = OpenStore(Of frmTabletGASluanda)(main, 62001)
+            Assert.Empty(Errors(f.DataGridView1))
+            f.butDORVANEXNext.PerformClick()
+            f.ErrorCheck.PerformClick()
+            Assert.Equal({"P3_VOL: Tienda grande"}, Errors(f.DataGridView1))
+            GetType(DataGridView).GetMethod("OnCellMouseDoubleClick", BF).Invoke(f.DataGridView1, {New DataGridViewCellMouseEventArgs(0, 0, 1, 1, New MouseEventArgs(MouseButtons.Left, 2, 1, 1, 0))})
+            Assert.Equal(1, f.TabControl1.SelectedIndex)
+            Assert.Same(f.TextBox67, f.ActiveControl)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact> Public Sub J153_Two_tab_stations_browse_and_find_with_the_keypads()
+        Dim main = OpenMain("LAGAS", 0)
+        Try
+            Dim f = OpenStore(Of frmTabletGASluanda)(main, 62001)
+            f.butDORVANEXNext.PerformClick()
+            Assert.Equal("Atributos OUTL: 62002 / Dos", f.Text)
+            f.butDORVANEXPrevious.PerformClick()
+            Assert.Equal("Atributos OUTL: 62001 / Uno", f.Text)
+            f.Button1.PerformClick()
+            Modal(Sub() Tap(f.txtFindOUTL), "62002")
+            f.Button1.PerformClick()
+            Assert.Equal("Atributos OUTL: 62002 / Dos", f.Text)
             Modal(Sub() GetType(Control).GetMethod("OnMouseDoubleClick", BF).Invoke(f.cboCVSBrand, {New MouseEventArgs(MouseButtons.Left, 2, 1, 1, 0)}), "BP")
             Assert.Equal("BP", f.cboCVSBrand.Text)
         Finally
