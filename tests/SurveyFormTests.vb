@@ -247,6 +247,112 @@ Public Class SurveyFormTests
         End Try
     End Sub
 
+    ' ---------------------------------------------------------------- frmTabletJP (JPCST, RO_FORM 2)
+
+    <Fact> Public Sub J155_JP_store_opens_from_its_marker_and_is_edited_with_the_keypads()
+        Dim main = OpenMain("JPCST", 2)
+        Try
+            Dim f = OpenStore(Of frmTabletJP)(main, 62001)
+            Assert.Equal("Atributes CVS: 62001 / Uno", f.Text)
+            Assert.Equal({"Uno", "50", "PUMA", "10.5"}, {f.txtOutlName.Text, f.txtVol.Text, f.cboGASBrand.Text, f.LATY_NUM.Text})
+            Modal(Sub() Tap(f.txtVol), "75")
+            Modal(Sub() Tap(f.txtOutlName), "KITA")
+            Assert.Equal({"75", "KITA"}, {f.txtVol.Text, f.txtOutlName.Text})
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact> Public Sub J156_JP_store_created_from_a_map_click_takes_the_next_free_id()
+        Dim main = OpenMain("JPCST", 2)
+        Db.Exec("insert into OUTL (ID, OUTL_ID, OUTL_NAME) values (62020, 62020, 'Previa')")
+        DRANENIX.My.MySettings.Default.SettingNewSiteID = 62020 : DRANENIX.My.MySettings.Default.SettingNewsiteIdmax = 62030
+        Try
+            main.ckbxNewOutlet.Checked = True
+            Dim id As String = ""
+            Modal(Sub() main.wasClicked(True, 300, 100), New Action(Of Form)(Sub(d)
+                                                                                Dim f = DirectCast(d, frmTabletJP)
+                                                                                id = f.txtOUTL_ID.Text
+                                                                                f.txtOutlName.Text = "Nueva" : f.cboGASBrand.Text = "DEFAULT"
+                                                                                f.Save.PerformClick()
+                                                                                f.Close()
+                                                                            End Sub))
+            Assert.Equal("62021", id)
+            Dim pos = main.DORVANEXMap.FromLocalToLatLng(300, 100)
+            Dim r = BraviVel.BD.QueryView("select OUTL_NAME, P1_BR_NAME, LATY_NUM, LONX_NUM from OUTL where OUTL_ID=62021").Rows(0)
+            Assert.Equal({"Nueva", "DEFAULT"}, {CStr(r(0)), CStr(r(1))})
+            Assert.Equal(pos.Lat, CDbl(r(2)), 4)
+            Assert.Equal(pos.Lng, CDbl(r(3)), 4)
+            Assert.Contains("62021 / Nueva", main.cboOutlets.Items.Cast(Of Object).Select(Function(o) CStr(o)))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact> Public Sub J157_JP_store_save_reaches_OUTL()
+        Dim main = OpenMain("JPCST", 2)
+        Try
+            Dim f = OpenStore(Of frmTabletJP)(main, 62001)
+            f.txtVol.Text = "130" : f.txtOutlName.Text = "Uno Norte"
+            Modal(Sub() f.Save.PerformClick())
+            Dim r = BraviVel.BD.QueryView("select P1_VOL, OUTL_NAME, LAST_MODIFIED from OUTL where OUTL_ID=62001").Rows(0)
+            Assert.Equal({"130", "Uno Norte"}, {CStr(r(0)), CStr(r(1))})
+            Assert.False(IsDBNull(r(2)))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact> Public Sub J158_JP_store_check_shows_only_its_own_rules_and_jumps_to_the_field()
+        Dim main = OpenMain("JPCST", 2, "P1_VOL < 60", "Low sales", "P1_VOL", "OUTL_NAME = ""Dos""", "Other store", "OUTL_NAME")
+        Try
+            Dim f = OpenStore(Of frmTabletJP)(main, 62001)
+            f.ErrorCheck.PerformClick()
+            Assert.Equal({"P1_VOL: Low sales"}, Errors(f.DataGridView1))
+            ClickError(f.DataGridView1, 0)
+            Assert.Equal(1, f.TabControl1.SelectedIndex)
+            f.TabControl1.SelectedIndex = 0
+            GetType(DataGridView).GetMethod("OnCellMouseDoubleClick", BF).Invoke(f.DataGridView1, {New DataGridViewCellMouseEventArgs(0, 0, 1, 1, New MouseEventArgs(MouseButtons.Left, 2, 1, 1, 0))})
+            Assert.Equal(1, f.TabControl1.SelectedIndex)
+            Assert.Same(f.txtVol, f.ActiveControl)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    ''' <summary>Previous/next; this form keeps its find box and button hidden.</summary>
+    <Fact> Public Sub J159_JP_stores_previous_and_next()
+        Dim main = OpenMain("JPCST", 2)
+        Try
+            Dim f = OpenStore(Of frmTabletJP)(main, 62001)
+            f.butDORVANEXNext.PerformClick()
+            Assert.Equal("Atributes CVS: 62002 / Dos", f.Text)
+            Assert.Equal("80", f.txtVol.Text)
+            f.butDORVANEXPrevious.PerformClick()
+            Assert.Equal("Atributes CVS: 62001 / Uno", f.Text)
+            Assert.False(f.txtFindOUTL.Visible)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    ''' <summary>The centre-map handlers of the two-tab and JP tablets (no control starts them) put the main
+    ''' map on the store, latitude first.</summary>
+    <Fact> Public Sub Tablet_centre_map_handlers_put_the_main_map_on_the_store()
+        OpenMain("JPCST", 2)
+        Try
+            For Each f As Form In {New frmTabletGASluanda, New frmTabletJP}
+                f.GetType().GetMethod("iniID").Invoke(f, {62002})
+                f.GetType().GetMethod("ToolStripButton1_Click", BF).Invoke(f, {Nothing, EventArgs.Empty})
+                Assert.Equal(New PointLatLng(10.52, -66.92), DRANENIX.My.MyProject.Forms.frm_DORVANEXMain.DORVANEXMap.Position)
+                DRANENIX.My.MyProject.Forms.frm_DORVANEXMain.DORVANEXMap.Position = New PointLatLng(0, 0)
+                f.Dispose()
+            Next
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
     ' ---------------------------------------------------------------- QCONTROL (J162)
 
     ''' <summary>The hand-written LAGAS rules (LogicChecks_LatOld, as the main window's market check runs them)

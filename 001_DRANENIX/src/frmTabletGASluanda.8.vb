@@ -266,7 +266,7 @@ Partial Public Class frmTabletGASluanda
         If dtPosition.Rows.Count > 0 Then
             dr = dtPosition.Rows(0)
             Try
-                frm_DORVANEXMain.DORVANEXMap.Position = New GMap.NET.PointLatLng(Double.Parse(dr.Item("LONX_NUM")), Double.Parse(dr.Item("LATY_NUM")))
+                frm_DORVANEXMain.DORVANEXMap.Position = New GMap.NET.PointLatLng(Double.Parse(dr.Item("LATY_NUM")), Double.Parse(dr.Item("LONX_NUM")))
             Catch ex As Exception
                 MsgBox(ex.Message)
             End Try

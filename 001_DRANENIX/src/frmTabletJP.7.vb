@@ -193,7 +193,7 @@ Partial Public Class frmTabletJP
                     For Each cntl In .TabPages.Item(i).Controls
                         If TypeName(cntl) = "GroupBox" Then
                             For Each childControl In cntl.Controls
-                                If Strings.Left(cntl.Tag, 1) = "#" Then
+                                If Strings.Left(childControl.Tag, 1) = "#" Then
                                     temp = Strings.Right(childControl.Tag, Len(childControl.Tag) - 1).ToString
                                 ElseIf (childControl.Tag <> Nothing) Then
                                     temp = childControl.Tag
@@ -375,7 +375,7 @@ Partial Public Class frmTabletJP
             dr = result.Rows(0)
             'find outl 
             Try
-                frm_DORVANEXMain.DORVANEXMap.Position = New GMap.NET.PointLatLng(Double.Parse(dr("LONX_NUM")), Double.Parse(dr("LATY_NUM")))
+                frm_DORVANEXMain.DORVANEXMap.Position = New GMap.NET.PointLatLng(Double.Parse(dr("LATY_NUM")), Double.Parse(dr("LONX_NUM")))
             Catch ex As Exception
                 MsgBox(ex.Message)
             End Try
