@@ -353,6 +353,93 @@ Public Class SurveyFormTests
         End Try
     End Sub
 
+    ' ---------------------------------------------------------------- frmOnePAGER_JP1 (JPCST, RO_FORM 0)
+
+    Private Shared Function Press(button As String) As Action(Of Form)
+        Return Sub(d) All(d).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = button).PerformClick()
+    End Function
+
+    <Fact> Public Sub J138_One_pager_opens_from_its_marker_takes_only_digits_and_asks_before_dropping_changes()
+        Dim main = OpenMain("JPCST", 0)
+        Try
+            Dim f = OpenStore(Of frmOnePAGER_JP1)(main, 62001)
+            Assert.Equal("STORE ATRIBUTES: 62001 / Uno", f.Text)
+            Assert.Equal({"50", "62001"}, {f.txtVol.Text, f.txtOUTL_ID.Text})
+            Dim keys = {New KeyPressEventArgs("a"c), New KeyPressEventArgs("7"c)}
+            For Each k In keys : GetType(Control).GetMethod("OnKeyPress", BF).Invoke(f.txtVol, {k}) : Next
+            Assert.Equal({True, False}, keys.Select(Function(k) k.Handled))
+            f.txtVol.Text = "57"
+            Assert.Equal({"Some Changed"}, Modal(Sub() f.Close(), Press("No")))
+            Assert.True(f.Visible)
+            Modal(Sub() f.Close(), Press("Yes"))
+            Assert.False(f.Visible)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact> Public Sub J139_One_pager_save_reaches_OUTL()
+        Dim main = OpenMain("JPCST", 0)
+        Try
+            Dim f = OpenStore(Of frmOnePAGER_JP1)(main, 62001)
+            f.txtVol.Text = "140" : f.CheckBox14.Checked = True
+            Modal(Sub() f.Save.PerformClick())
+            Dim r = BraviVel.BD.QueryView("select P1_VOL, FROZEN_OFFR from OUTL where OUTL_ID=62001").Rows(0)
+            Assert.Equal({"140", "1"}, {CStr(r(0)), CStr(r(1))})
+            Assert.Empty(Modal(Sub() f.Close()))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact> Public Sub J140_One_pager_check_shows_only_its_own_rules_and_jumps_to_the_field()
+        Dim main = OpenMain("JPCST", 0, "P1_VOL < 60", "Low sales", "P1_VOL", "OUTL_NAME = ""Dos""", "Other store", "OUTL_NAME")
+        Try
+            Dim f = OpenStore(Of frmOnePAGER_JP1)(main, 62001)
+            f.ErrorCheck.PerformClick()
+            Assert.Equal({"P1_VOL: Low sales"}, Errors(f.DataGridView1))
+            ClickError(f.DataGridView1, 0)
+            Assert.Equal(1, f.TabControl1.SelectedIndex)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact> Public Sub J141_One_pager_previous_and_next()
+        Dim main = OpenMain("JPCST", 0)
+        Try
+            Dim f = OpenStore(Of frmOnePAGER_JP1)(main, 62001)
+            Assert.True(f.butDORVANEXNext.Visible)
+            f.butDORVANEXNext.PerformClick()
+            Assert.Equal("STORE ATRIBUTES: 62002 / Dos", f.Text)
+            Assert.Equal("80", f.txtVol.Text)
+            f.butDORVANEXPrevious.PerformClick()
+            Assert.Equal("STORE ATRIBUTES: 62001 / Uno", f.Text)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    ''' <summary>Print Preview starts the page; with no printer installed the platform says so and the
+    ''' preview closes (the page itself needs a printer's settings).</summary>
+    <Fact> Public Sub J142_One_pager_print_preview_reports_a_missing_printer()
+        Dim main = OpenMain("JPCST", 0)
+        Try
+            Dim f = OpenStore(Of frmOnePAGER_JP1)(main, 62001)
+            Dim shown As New List(Of String)
+            Modal(Sub() f.PrintPreviewToolStripMenuItem.PerformClick(), New Action(Of Form)(Sub(d) Return),
+                              New Action(Of Form)(Sub(d)
+                                                      shown.Add(CStr(d.GetType().GetField("msgbox_text", BF).GetValue(d)))
+                                                      d.Close()
+                                                      f.PrintPreviewDialog1.Close()
+                                                  End Sub))
+            Assert.Equal({"No printers are installed."}, shown)
+            Assert.False(f.PrintPreviewDialog1.Visible)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
     ' ---------------------------------------------------------------- QCONTROL (J162)
 
     ''' <summary>The hand-written LAGAS rules (LogicChecks_LatOld, as the main window's market check runs them)

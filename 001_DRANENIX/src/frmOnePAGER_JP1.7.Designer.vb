@@ -795,7 +795,6 @@ Partial Class frmOnePAGER_JP1
         Me.txtOUTL_ID.Location = New System.Drawing.Point(160, 942)
         Me.txtOUTL_ID.Size = New System.Drawing.Size(130, 22)
         Me.TabPage1.AutoScroll = True
-        Me.TabPage1.Text = "TabPage1"
         Me.GroupBox16.Location = New System.Drawing.Point(6, 968)
         Me.GroupBox16.PerformLayout()
         Me.TabPage3.Controls.Add(Me.GroupBox20)
@@ -803,7 +802,6 @@ Partial Class frmOnePAGER_JP1
         Me.TabPage3.Controls.Add(Me.GroupBox18)
         Me.TabPage3.Controls.Add(Me.GroupBox17)
         Me.TabPage3.AutoScroll = True
-        Me.TabPage3.Text = "TabPage3"
         Me.GroupBox20.Location = New System.Drawing.Point(6, 6)
         Me.GroupBox20.PerformLayout()
         Me.GroupBox19.Location = New System.Drawing.Point(312, 6)

@@ -1505,7 +1505,6 @@ Partial Class frmRO_JP
         Me.TabPage1.Controls.Add(Me.GroupBox11)
         Me.TabPage1.Controls.Add(Me.GroupBox15)
         Me.TabPage1.AutoScroll = True
-        Me.TabPage1.Text = "TabPage1"
         Me.GroupBox1.Location = New System.Drawing.Point(6, 6)
         Me.GroupBox1.PerformLayout()
         Me.GroupBox6.Location = New System.Drawing.Point(312, 6)
@@ -1530,7 +1529,6 @@ Partial Class frmRO_JP
         Me.TabPage2.Controls.Add(Me.GroupBox4)
         Me.TabPage2.Controls.Add(Me.GroupBox16)
         Me.TabPage2.AutoScroll = True
-        Me.TabPage2.Text = "TabPage2"
         Me.GroupBox7.Location = New System.Drawing.Point(6, 6)
         Me.GroupBox7.PerformLayout()
         Me.GroupBox8.Location = New System.Drawing.Point(312, 6)
@@ -1554,7 +1552,6 @@ Partial Class frmRO_JP
         Me.TabPage3.Controls.Add(Me.GroupBox18)
         Me.TabPage3.Controls.Add(Me.GroupBox17)
         Me.TabPage3.AutoScroll = True
-        Me.TabPage3.Text = "TabPage3"
         Me.GroupBox20.Location = New System.Drawing.Point(6, 6)
         Me.GroupBox20.PerformLayout()
         Me.GroupBox19.Location = New System.Drawing.Point(312, 6)
