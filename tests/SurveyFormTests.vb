@@ -36,7 +36,7 @@ Public Class SurveyFormTests
     ''' <summary>Clicks the store's marker with the marker action "RO Data", as the user does; returns the form it opens.</summary>
     Private Shared Function OpenStore(Of T As Form)(main As frm_DORVANEXMain, id As Integer) As T
         Dim m = Utilities.Outlet_Overlay.Markers.First(Function(x) x.Tag.ToString.StartsWith("OUTLET|" & id & "|"))
-        Assert.Empty(Db.Boxes(Sub() main.GetType().GetMethod("DORVANEXMap_OnMarkerClick", BF).Invoke(main, {m, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})))
+        Assert.Empty(Modal(Sub() main.GetType().GetMethod("DORVANEXMap_OnMarkerClick", BF).Invoke(main, {m, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})))
         Return Application.OpenForms.OfType(Of T)().Last()
     End Function
 
@@ -48,13 +48,15 @@ Public Class SurveyFormTests
 
     ''' <summary>Runs act answering each modal window it opens, in turn, with the next answer: keys (a string) are
     ''' typed on a keypad (cleared first) or put in a dialog's text box, then OK/Yes is pressed; an Action(Of Form)
-    ''' is run on the window (posted, so the boxes it opens are answered too); with no answer left the window is closed. Returns the captions.</summary>
+    ''' is run on the window (posted, so the boxes it opens are answered too); with no answer left the window
+    ''' is closed. Returns the captions (a message box's text).</summary>
     Private Shared Function Modal(act As Action, ParamArray answers() As Object) As List(Of String)
         Dim q As New Queue(Of Object)(answers), seen As New List(Of String), busy As New HashSet(Of Form)
         Using t As New Timer With {.Interval = 150}
             AddHandler t.Tick, Sub()
                                    For Each d In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal AndAlso busy.Add(x)).ToList()
-                                       seen.Add(d.Text)
+                                       Dim text = d.GetType().GetField("msgbox_text", BF)
+                                       seen.Add(If(text Is Nothing, d.Text, CStr(text.GetValue(d))))
                                        Dim a = If(q.Count > 0, q.Dequeue(), Nothing), k = TryCast(d, frmTeclado)
                                        Dim b = All(d).OfType(Of Button)()
                                        If TypeOf a Is Action(Of Form) Then
@@ -369,7 +371,7 @@ Public Class SurveyFormTests
             For Each k In keys : GetType(Control).GetMethod("OnKeyPress", BF).Invoke(f.txtVol, {k}) : Next
             Assert.Equal({True, False}, keys.Select(Function(k) k.Handled))
             f.txtVol.Text = "57"
-            Assert.Equal({"Some Changed"}, Modal(Sub() f.Close(), Press("No")))
+            Assert.Equal({"There is unsaved changes, you want to leave?"}, Modal(Sub() f.Close(), Press("No")))
             Assert.True(f.Visible)
             Modal(Sub() f.Close(), Press("Yes"))
             Assert.False(f.Visible)
@@ -435,6 +437,159 @@ Public Class SurveyFormTests
                                                   End Sub))
             Assert.Equal({"No printers are installed."}, shown)
             Assert.False(f.PrintPreviewDialog1.Visible)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    ' ---------------------------------------------------------------- frmRO_JP (JPCST tactic stores)
+
+    ''' <summary>The JP market's main window with tactic 6201 (stores 62001 altered, 62002 base in OUTL_TAC); the
+    ''' tactic window opens from Tactics > Process and its outlet menu's Edit opens the store (frmRO_JP).</summary>
+    Private Shared Boxes As List(Of String)
+    Private Shared Function OpenTacticStore(main As frm_DORVANEXMain, id As Integer) As frmRO_JP
+        Dim w = Application.OpenForms.OfType(Of TACTIC_MAIN)().LastOrDefault()
+        If w Is Nothing Then
+            main.ProcessToolStripMenuItem.PerformClick()
+            w = Application.OpenForms.OfType(Of TACTIC_MAIN)().Last()
+        End If
+        Dim find As Func(Of Object, Object) = Function(nodes)
+                                                  For Each n In nodes
+                                                      If n.Text = CStr(id) AndAlso CInt(n.Level) = 5 AndAlso CStr(n.Parent.Tag) = "6201" Then Return n
+                                                      Dim m = find(n.Nodes)
+                                                      If m IsNot Nothing Then Return m
+                                                  Next
+                                                  Return Nothing
+                                              End Function
+        Dim node = find(w.MultiColumnTreeView1.Nodes)
+        w.GetType().GetMethod("MCTV_DORVANEX_RightClick_Handle", BF).Invoke(w, {node})
+        Boxes = Modal(Sub() w.TSM_EDIT_TAC.PerformClick())
+        Return Application.OpenForms.OfType(Of frmRO_JP)().Last()
+    End Function
+
+    Private Shared Function OpenTacticMarket(ParamArray rules() As String) As frm_DORVANEXMain
+        Dim main = OpenMain("JPCST", 0, rules)
+        Db.Exec("delete from OUTL_TAC where TACTIC_ID between 6200 and 6299 or OUTL_ID between 62000 and 62099", "delete from TACTIC where TACTIC_ID between 6200 and 6299 or TACTIC_DESC like 'S6 %'",
+                "delete from OUTL_TEMPLATE where PLANTILLA_NAME like 'S6 %'", "update SETTINGS set RUNNNG_TACTIC=0",
+                "insert into TACTIC (TACTIC_ID, UserID, TACTIC_DESC, TACTIC_DATE, Level1, Level2) values (6201, 0, 'S6 Plan', '2020-01-01', 'S6 Tests', 'Sub')",
+                "insert into OUTL_TAC (TACTIC_ID, OUTL_ID, OUTL_NAME, P1_BR_NAME, P1_VOL, TAC_TYPE, LATY_NUM, LONX_NUM, FROZEN_OFFR) values " &
+                "(6201, 62001, 'Uno', 'PUMA', 50, 1, 10.5, -66.9, 1), (6201, 62002, 'Dos', 'PUMA', 80, 0, 10.52, -66.92, 0)")
+        Return main
+    End Function
+
+    <Fact> Public Sub J128_Tactic_store_opens_from_the_tactic_window_and_the_picker_switches_store()
+        Dim main = OpenTacticMarket()
+        Try
+            Dim f = OpenTacticStore(main, 62001)
+            Assert.Empty(Boxes)
+            Assert.Equal("Store Attributes: 62001 / Uno", f.Text)
+            Assert.Equal({"50", "1"}, {f.txtVol.Text, CStr(f.Tipo_Tactica.SelectedIndex)})
+            Assert.True(f.CheckBox14.Checked)
+            f.mycomboicon.SelectedIndex = 1
+            Assert.Equal("Store Attributes: 62002 / Dos", f.Text)
+            Assert.Equal("80", f.txtVol.Text)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact> Public Sub J129_Tactic_store_save_reaches_OUTL_TAC()
+        Dim main = OpenTacticMarket()
+        Try
+            Dim f = OpenTacticStore(main, 62001)
+            f.txtVol.Text = "65" : f.CheckBox14.Checked = False : f.Tipo_Tactica.SelectedIndex = 3
+            Modal(Sub() f.Save.PerformClick())
+            Dim r = BraviVel.BD.QueryView("select P1_VOL, FROZEN_OFFR, TAC_TYPE from OUTL_TAC where TACTIC_ID=6201 order by OUTL_ID").Rows
+            Assert.Equal({"65", "0", "3"}, r(0).ItemArray.Select(Function(x) CStr(x)))
+            Assert.Equal({"80", "0", "0"}, r(1).ItemArray.Select(Function(x) CStr(x)))
+            Assert.Empty(Modal(Sub() f.Close()))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact> Public Sub J130_Tactic_store_check_shows_only_its_own_rules_and_jumps_to_the_field()
+        Dim main = OpenTacticMarket("P1_VOL < 60", "Low sales", "P1_VOL", "OUTL_NAME = ""Dos""", "Other store", "OUTL_NAME")
+        Try
+            Dim f = OpenTacticStore(main, 62001)
+            Assert.Equal({"P1_VOL: Low sales"}, Errors(f.DataGridView1))
+            ClickError(f.DataGridView1, 0)
+            Assert.Same(f.txtVol.Parent.Parent, f.TabControl1.SelectedTab)
+            f.mycomboicon.SelectedIndex = 1
+            f.ErrorCheck.PerformClick()
+            Assert.Equal({"OUTL_NAME: Other store"}, Errors(f.DataGridView1))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact> Public Sub J131_J132_Tactic_store_photo_and_centre_map()
+        Dim main = OpenTacticMarket()
+        File.Delete(PhotoDir & "62001A.JPG")
+        Try
+            Dim f = OpenTacticStore(main, 62001)
+            Assert.Equal({"No Picture available for outlet 62001"}, Modal(Sub() f.Picture.PerformClick()))
+            Using b As New System.Drawing.Bitmap(4, 4) : b.Save(PhotoDir & "62001A.JPG") : End Using
+            f.Picture.PerformClick()
+            Assert.NotNull(Application.OpenForms.OfType(Of MyPhotos1)().LastOrDefault())
+            main.DORVANEXMap.Position = New PointLatLng(0, 0)
+            f.CENTERMAP.PerformClick()
+            Assert.Equal(New PointLatLng(10.5, -66.9), main.DORVANEXMap.Position)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    ''' <summary>Opened on base data (OUTL), the window makes a new tactic of the store; nothing in the program
+    ''' opens it so, hence the form is opened the way the tactic window does, without a tactic.</summary>
+    <Fact> Public Sub J133_Tactic_created_from_a_store()
+        Dim main = OpenTacticMarket()
+        Try
+            Dim f As New frmRO_JP
+            f.INI(main.DORVANEXMap, main)
+            f.iniID(62002)
+            Modal(Sub() f.Show())
+            f.Tipo_Tactica.SelectedIndex = 1
+            Modal(Sub() f.CreateTactic.PerformClick(), "S6 Nueva")
+            Dim id = CInt(Db.Scalar("select TACTIC_ID from TACTIC where TACTIC_DESC='S6 Nueva'"))
+            Dim r = BraviVel.BD.QueryView("select OUTL_ID, P1_VOL, TAC_TYPE from OUTL_TAC where TACTIC_ID=" & id).Rows
+            Assert.Equal({"62002", "80", "1"}, r(0).ItemArray.Select(Function(x) CStr(x)))
+            Assert.False(f.Visible)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact> Public Sub J134_New_store_added_to_a_tactic_takes_the_next_id()
+        Dim main = OpenTacticMarket()
+        Try
+            Dim expected = CInt(Db.Scalar("select max(OUTL_ID) from (select OUTL_ID from OUTL union select OUTL_ID from OUTL_TAC) t")) + 1
+            Utilities.New_EDS = True : Utilities.fX_coord = -66.95 : Utilities.fY_coord = 10.55
+            Dim f = OpenTacticStore(main, 62001)
+            Dim r = BraviVel.BD.QueryView("select OUTL_ID, TAC_TYPE, LATY_NUM, LONX_NUM, P1_VOL from OUTL_TAC where TACTIC_ID=6201 and OUTL_ID>62002").Rows
+            Assert.Equal({CStr(expected), "2", "10.55", "-66.95", "0"}, r(0).ItemArray.Select(Function(x) CStr(x)))
+            Assert.Equal(expected.ToString("N0"), f.txtStore.Text)
+            Assert.False(Utilities.New_EDS)
+        Finally
+            Utilities.New_EDS = False
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact> Public Sub J135_Template_saved_from_one_store_fills_another_and_leaves_its_coordinates()
+        Dim main = OpenTacticMarket()
+        Try
+            Dim f = OpenTacticStore(main, 62001)
+            Modal(Sub() f.TSB_TEMPLATE.PerformClick(), "", "S6 Plantilla")
+            Assert.Equal("50", CStr(Db.Scalar("select P1_VOL from OUTL_TEMPLATE where PLANTILLA_NAME='S6 Plantilla'")))
+            f.mycomboicon.SelectedIndex = 1
+            f.cbo_Templates.Items.Add("S6 Plantilla")
+            Modal(Sub() f.cbo_Templates.SelectedItem = "S6 Plantilla", "")
+            Assert.Equal({"50", "62,002"}, {f.txtVol.Text, f.txtStore.Text})
+            Assert.True(f.CheckBox14.Checked)
+            Modal(Sub() f.Save.PerformClick())
+            Dim r = BraviVel.BD.QueryView("select P1_VOL, FROZEN_OFFR, LATY_NUM, LONX_NUM from OUTL_TAC where TACTIC_ID=6201 and OUTL_ID=62002").Rows(0)
+            Assert.Equal({"50", "1", "10.52", "-66.92"}, r.ItemArray.Select(Function(x) CStr(x)))
         Finally
             CloseAll()
         End Try

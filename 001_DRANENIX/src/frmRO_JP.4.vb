@@ -434,8 +434,8 @@ Partial Public Class frmRO_JP
         dtTemplate = queryDataTable("SELECT * from OUTL_TEMPLATE Where PLantilla_Name=" & """NEW STORE" & """;")
         ndr_ROData = dtTemplate.Rows(0)
         ' New IDs continue past the highest OUTL_ID found in either OUTL or OUTL_TAC, with 0 when
-        ' both are empty. Given a maximum of 120, NEW_OUTL_ID becomes 121 and the row is written
-        ' and read back with OUTL_ID 122.
+        ' both are empty. Given a maximum of 120, the new row is written and read back with OUTL_ID
+        ' 121.
         NEW_OUTL_ID = NZ(queryView("select max(OUTL_ID) from( Select OUTL_ID from OUTL UNION select OUTL_ID from OUTL_TAC) as tab1;").Rows(0).Item(0), 0)
         NEW_OUTL_ID = NEW_OUTL_ID + 1
 
@@ -458,7 +458,7 @@ Partial Public Class frmRO_JP
             End If
         Next i
         insert_SQL = insert_SQL & "OUTL_ID,"
-        myande = myande & (NEW_OUTL_ID + 1) & ","
+        myande = myande & NEW_OUTL_ID & ","
         insert_SQL = insert_SQL & "TACTIC_ID)"
         myande = myande & myTacticID & ")"
         InsertSq = insert_SQL & myande
@@ -476,10 +476,10 @@ Partial Public Class frmRO_JP
         insert_SQL = insert_SQL & "SALES_TWO_YEARS_AGO=0 ,"
         insert_SQL = insert_SQL & "LATY_NUM=" & fY_coord & ","
         insert_SQL = insert_SQL & "LONX_NUM=" & fX_coord & ""
-        insert_SQL = insert_SQL & " where OUTL_ID=" & (NEW_OUTL_ID + 1) & " and TACTIC_ID= " & myTacticID
+        insert_SQL = insert_SQL & " where OUTL_ID=" & NEW_OUTL_ID & " and TACTIC_ID= " & myTacticID
         queryUpdate(insert_SQL)
 
-        dt_ROData = QueryView("SELECT * from OUTL_TAC WHERE OUTL_ID=" & NEW_OUTL_ID + 1 & " AND TACTIC_ID=" & myTacticID & ";")
+        dt_ROData = QueryView("SELECT * from OUTL_TAC WHERE OUTL_ID=" & NEW_OUTL_ID & " AND TACTIC_ID=" & myTacticID & ";")
         dr_ROData = dt_ROData.Rows(0)
         Fill_Form()
 

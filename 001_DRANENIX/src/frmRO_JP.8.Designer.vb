@@ -4,8 +4,9 @@ Partial Class frmRO_JP
     ''' <summary>
     ''' Creates the form's controls. Tags, BCGfield and LookUp name the columns the form's code reads
     ''' and writes; they are those of the same-named controls of the Japan survey layout (frmTabletJP).
-    ''' Input controls for which no column is named there take no part in load and save and stay
-    ''' off the tab pages.
+    ''' The store box txtStore holds OUTL_ID (the column the template save leaves out). Input controls
+    ''' for which no column is named there take no part in load and save and stay off the tab pages, as
+    ''' does the second REGION_CODE combo (ComboDORVANEX4): a new tactic's insert names each column once.
     ''' </summary>
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
@@ -362,7 +363,7 @@ Partial Class frmRO_JP
         Me.ComboDORVANEX14.Name = "ComboDORVANEX14"
         Me.CheckBox6.Text = "CheckBox6"
         Me.CheckBox6.Name = "CheckBox6"
-        Me.cboEX_KANJI_BRAND.Tag = "%EX_KANJI_BRAND"
+        Me.cboEX_KANJI_BRAND.Tag = "EX_KANJI_BRAND"
         Me.cboEX_KANJI_BRAND.Name = "cboEX_KANJI_BRAND"
         Me.Label10.Text = "< 10 M"
         Me.Label10.Name = "Label10"
@@ -403,6 +404,9 @@ Partial Class frmRO_JP
         Me.TextBox4.Tag = "NEW_ADDRESS_KANA_2"
         Me.TextBox4.Name = "TextBox4"
         Me.txtStore.Name = "txtStore"
+        Me.txtStore.Tag = "#OUTL_ID"
+        Me.txtStore.Location = New System.Drawing.Point(6, 504)
+        Me.txtStore.Size = New System.Drawing.Size(130, 22)
         Me.GroupBox6.Name = "GroupBox6"
         Me.ComboBox10.Name = "ComboBox10"
         Me.Label24.Text = "25001-35000"
@@ -1247,7 +1251,6 @@ Partial Class frmRO_JP
         Me.GroupBox20.Size = New System.Drawing.Size(300, 310)
         Me.GroupBox19.Controls.Add(Me.Label130)
         Me.GroupBox19.Controls.Add(Me.ComboDORVANEX3)
-        Me.GroupBox19.Controls.Add(Me.ComboDORVANEX4)
         Me.GroupBox19.Controls.Add(Me.TextBox71)
         Me.GroupBox19.Controls.Add(Me.Label133)
         Me.GroupBox19.Controls.Add(Me.TextBox57)
@@ -1504,6 +1507,7 @@ Partial Class frmRO_JP
         Me.TabPage1.Controls.Add(Me.GroupBox3)
         Me.TabPage1.Controls.Add(Me.GroupBox11)
         Me.TabPage1.Controls.Add(Me.GroupBox15)
+        Me.TabPage1.Controls.Add(Me.txtStore)
         Me.TabPage1.AutoScroll = True
         Me.GroupBox1.Location = New System.Drawing.Point(6, 6)
         Me.GroupBox1.PerformLayout()
@@ -1566,6 +1570,7 @@ Partial Class frmRO_JP
         Dim pnlNoColumn As New System.Windows.Forms.Panel()
         pnlNoColumn.Visible = False
         pnlNoColumn.Controls.Add(Me.CheckBox6)
+        pnlNoColumn.Controls.Add(Me.ComboDORVANEX4)
         pnlNoColumn.Controls.Add(Me.ComboBox10)
         pnlNoColumn.Controls.Add(Me.ComboBox11)
         pnlNoColumn.Controls.Add(Me.ComboBox13)
@@ -1617,7 +1622,6 @@ Partial Class frmRO_JP
         pnlNoColumn.Controls.Add(Me.TextBox70)
         pnlNoColumn.Controls.Add(Me.TextBox73)
         pnlNoColumn.Controls.Add(Me.cboCVSBrand)
-        pnlNoColumn.Controls.Add(Me.txtStore)
         Me.Controls.Add(pnlNoColumn)
         Me.Save.Text = "Save"
         Me.ErrorCheck.Text = "Error Check"
