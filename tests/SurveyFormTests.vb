@@ -40,10 +40,14 @@ Public Class SurveyFormTests
         Return Application.OpenForms.OfType(Of T)().Last()
     End Function
 
+    ''' <summary>Disposes every window and lets the dropped fonts and images be finalized while this thread waits,
+    ''' not while the next test draws (libgdiplus is not safe for that).</summary>
     Private Shared Sub CloseAll()
         Db.Boxes(Sub()
                      For Each o In Application.OpenForms.Cast(Of Form)().ToList() : o.Dispose() : Next
                  End Sub)
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
     End Sub
 
     ''' <summary>Runs act answering each modal window it opens, in turn, with the next answer: keys (a string) are
@@ -77,6 +81,8 @@ Public Class SurveyFormTests
             t.Start()
             act()
         End Using
+        ' Windows shown modally are not disposed by closing; left to the finalizer they fail under Mono.
+        For Each d In busy : d.Dispose() : Next
         Return seen
     End Function
 
@@ -350,6 +356,7 @@ Public Class SurveyFormTests
                 DRANENIX.My.MyProject.Forms.frm_DORVANEXMain.DORVANEXMap.Position = New PointLatLng(0, 0)
                 f.Dispose()
             Next
+            DRANENIX.My.MyProject.Forms.frm_DORVANEXMain.Dispose()
         Finally
             CloseAll()
         End Try
@@ -545,10 +552,12 @@ Public Class SurveyFormTests
     <Fact> Public Sub J133_Tactic_created_from_a_store()
         Dim main = OpenTacticMarket()
         Try
+            Db.Exec("insert into OUTL (ID, OUTL_ID, OUTL_NAME) values (62003, 62003, 'Sin marca')")
             Dim f As New frmRO_JP
             f.INI(main.DORVANEXMap, main)
             f.iniID(62002)
             Modal(Sub() f.Show())
+            Assert.Equal(CInt(Db.Scalar("select count(*) from OUTL")), f.mycomboicon.Items.Count)
             f.Tipo_Tactica.SelectedIndex = 1
             Modal(Sub() f.CreateTactic.PerformClick(), "S6 Nueva")
             Dim id = CInt(Db.Scalar("select TACTIC_ID from TACTIC where TACTIC_DESC='S6 Nueva'"))

@@ -216,9 +216,9 @@ Public Module Utilities
     End Function
 
     ''' <summary>Index in photoList of the image named key (with or without .png); Def when there is none.</summary>
-    Public Function Key_Num(ByVal key As String, Optional ByVal Def As Integer = 0) As Integer
-        Dim k As Integer = photoList.Images.IndexOfKey(key)
-        If k < 0 Then k = photoList.Images.IndexOfKey(key & ".png")
+    Public Function Key_Num(ByVal key As Object, Optional ByVal Def As Integer = 0) As Integer
+        Dim k As Integer = photoList.Images.IndexOfKey(CStr(NZ(key, "")))
+        If k < 0 Then k = photoList.Images.IndexOfKey(NZ(key, "") & ".png")
         Return If(k < 0, Def, k)
     End Function
 
