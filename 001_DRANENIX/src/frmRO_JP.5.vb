@@ -125,7 +125,7 @@ Partial Public Class frmRO_JP
             .RowCount = Error_Index_JP
             .ColumnCount = 2
             .Columns(0).Width = 450
-            ' The zero-width second column holds the field name that the click handlers use to
+            ' The narrowest second column holds the field name that the click handlers use to
             ' find the control.
             .Columns(1).Width = .Columns(1).MinimumWidth
             For Each r As DataGridViewRow In .Rows
