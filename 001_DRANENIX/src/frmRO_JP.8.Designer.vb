@@ -4,8 +4,9 @@ Partial Class frmRO_JP
     ''' <summary>
     ''' Creates the form's controls. Tags, BCGfield and LookUp name the columns the form's code reads
     ''' and writes; they are those of the same-named controls of the Japan survey layout (frmTabletJP).
-    ''' Input controls for which no column is named there take no part in load and save and stay
-    ''' off the tab pages.
+    ''' The store box txtStore holds OUTL_ID (the column the template save leaves out). Input controls
+    ''' for which no column is named there take no part in load and save and stay off the tab pages, as
+    ''' does the second REGION_CODE combo (ComboDORVANEX4): a new tactic's insert names each column once.
     ''' </summary>
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
@@ -328,6 +329,7 @@ Partial Class frmRO_JP
         Me.Label136 = New System.Windows.Forms.Label()
         Me.SuspendLayout()
         Me.DataGridView1.ReadOnly = True
+        Me.DataGridView1.AllowUserToAddRows = False
         Me.DataGridView1.Name = "DataGridView1"
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.Save.Text = "Guardar"
@@ -361,7 +363,7 @@ Partial Class frmRO_JP
         Me.ComboDORVANEX14.Name = "ComboDORVANEX14"
         Me.CheckBox6.Text = "CheckBox6"
         Me.CheckBox6.Name = "CheckBox6"
-        Me.cboEX_KANJI_BRAND.Tag = "%EX_KANJI_BRAND"
+        Me.cboEX_KANJI_BRAND.Tag = "EX_KANJI_BRAND"
         Me.cboEX_KANJI_BRAND.Name = "cboEX_KANJI_BRAND"
         Me.Label10.Text = "< 10 M"
         Me.Label10.Name = "Label10"
@@ -402,6 +404,9 @@ Partial Class frmRO_JP
         Me.TextBox4.Tag = "NEW_ADDRESS_KANA_2"
         Me.TextBox4.Name = "TextBox4"
         Me.txtStore.Name = "txtStore"
+        Me.txtStore.Tag = "#OUTL_ID"
+        Me.txtStore.Location = New System.Drawing.Point(6, 504)
+        Me.txtStore.Size = New System.Drawing.Size(130, 22)
         Me.GroupBox6.Name = "GroupBox6"
         Me.ComboBox10.Name = "ComboBox10"
         Me.Label24.Text = "25001-35000"
@@ -1246,7 +1251,6 @@ Partial Class frmRO_JP
         Me.GroupBox20.Size = New System.Drawing.Size(300, 310)
         Me.GroupBox19.Controls.Add(Me.Label130)
         Me.GroupBox19.Controls.Add(Me.ComboDORVANEX3)
-        Me.GroupBox19.Controls.Add(Me.ComboDORVANEX4)
         Me.GroupBox19.Controls.Add(Me.TextBox71)
         Me.GroupBox19.Controls.Add(Me.Label133)
         Me.GroupBox19.Controls.Add(Me.TextBox57)
@@ -1503,8 +1507,8 @@ Partial Class frmRO_JP
         Me.TabPage1.Controls.Add(Me.GroupBox3)
         Me.TabPage1.Controls.Add(Me.GroupBox11)
         Me.TabPage1.Controls.Add(Me.GroupBox15)
+        Me.TabPage1.Controls.Add(Me.txtStore)
         Me.TabPage1.AutoScroll = True
-        Me.TabPage1.Text = "TabPage1"
         Me.GroupBox1.Location = New System.Drawing.Point(6, 6)
         Me.GroupBox1.PerformLayout()
         Me.GroupBox6.Location = New System.Drawing.Point(312, 6)
@@ -1529,7 +1533,6 @@ Partial Class frmRO_JP
         Me.TabPage2.Controls.Add(Me.GroupBox4)
         Me.TabPage2.Controls.Add(Me.GroupBox16)
         Me.TabPage2.AutoScroll = True
-        Me.TabPage2.Text = "TabPage2"
         Me.GroupBox7.Location = New System.Drawing.Point(6, 6)
         Me.GroupBox7.PerformLayout()
         Me.GroupBox8.Location = New System.Drawing.Point(312, 6)
@@ -1553,7 +1556,6 @@ Partial Class frmRO_JP
         Me.TabPage3.Controls.Add(Me.GroupBox18)
         Me.TabPage3.Controls.Add(Me.GroupBox17)
         Me.TabPage3.AutoScroll = True
-        Me.TabPage3.Text = "TabPage3"
         Me.GroupBox20.Location = New System.Drawing.Point(6, 6)
         Me.GroupBox20.PerformLayout()
         Me.GroupBox19.Location = New System.Drawing.Point(312, 6)
@@ -1568,6 +1570,7 @@ Partial Class frmRO_JP
         Dim pnlNoColumn As New System.Windows.Forms.Panel()
         pnlNoColumn.Visible = False
         pnlNoColumn.Controls.Add(Me.CheckBox6)
+        pnlNoColumn.Controls.Add(Me.ComboDORVANEX4)
         pnlNoColumn.Controls.Add(Me.ComboBox10)
         pnlNoColumn.Controls.Add(Me.ComboBox11)
         pnlNoColumn.Controls.Add(Me.ComboBox13)
@@ -1619,7 +1622,6 @@ Partial Class frmRO_JP
         pnlNoColumn.Controls.Add(Me.TextBox70)
         pnlNoColumn.Controls.Add(Me.TextBox73)
         pnlNoColumn.Controls.Add(Me.cboCVSBrand)
-        pnlNoColumn.Controls.Add(Me.txtStore)
         Me.Controls.Add(pnlNoColumn)
         Me.Save.Text = "Save"
         Me.ErrorCheck.Text = "Error Check"

@@ -141,7 +141,7 @@ Partial Public Class frmTabletGASluanda
             .RowCount = Error_Index_Lat
             .ColumnCount = 2
             .Columns(0).Width = 450
-            .Columns(1).Width = 0
+            .Columns(1).Width = .Columns(1).MinimumWidth
             Dim dgvr As DataGridViewRow
             For Each dgvr In .Rows
                 dgvr.Cells(0).Value = Errorlist_Lat(dgvr.Index, 1)
@@ -266,7 +266,7 @@ Partial Public Class frmTabletGASluanda
         If dtPosition.Rows.Count > 0 Then
             dr = dtPosition.Rows(0)
             Try
-                frm_DORVANEXMain.DORVANEXMap.Position = New GMap.NET.PointLatLng(Double.Parse(dr.Item("LONX_NUM")), Double.Parse(dr.Item("LATY_NUM")))
+                frm_DORVANEXMain.DORVANEXMap.Position = New GMap.NET.PointLatLng(Double.Parse(dr.Item("LATY_NUM")), Double.Parse(dr.Item("LONX_NUM")))
             Catch ex As Exception
                 MsgBox(ex.Message)
             End Try
