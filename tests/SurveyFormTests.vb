@@ -478,7 +478,7 @@ Public Class SurveyFormTests
         Dim main = OpenMain("JPCST", 0, rules)
         Db.Exec("delete from OUTL_TAC where TACTIC_ID between 6200 and 6299 or OUTL_ID between 62000 and 62099", "delete from TACTIC where TACTIC_ID between 6200 and 6299 or TACTIC_DESC like 'S6 %'",
                 "delete from OUTL_TEMPLATE where PLANTILLA_NAME like 'S6 %'", "update SETTINGS set RUNNNG_TACTIC=0",
-                "insert into TACTIC (TACTIC_ID, UserID, TACTIC_DESC, TACTIC_DATE, Level1, Level2) values (6201, 0, 'S6 Plan', '2020-01-01', 'S6 Tests', 'Sub')",
+                "insert into TACTIC (TACTIC_ID, UserID, TACTIC_DESC, TACTIC_DATE, Level1, Level2) values (6201, 0, 'S6 Plan', '2020-01-01', 'S6 Tests', 'S6 Sub')",
                 "insert into OUTL_TAC (TACTIC_ID, OUTL_ID, OUTL_NAME, P1_BR_NAME, P1_VOL, TAC_TYPE, LATY_NUM, LONX_NUM, FROZEN_OFFR) values " &
                 "(6201, 62001, 'Uno', 'PUMA', 50, 1, 10.5, -66.9, 1), (6201, 62002, 'Dos', 'PUMA', 80, 0, 10.52, -66.92, 0)")
         Return main
