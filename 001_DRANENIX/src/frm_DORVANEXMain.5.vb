@@ -271,7 +271,7 @@ Partial Public Class frm_DORVANEXMain
     ''' <summary>
     ''' Only PNG logos whose name without extension matches a brand in one of the four OUTL brand
     ''' columns, or one of the fixed names below, are loaded. This repeats the logo load of Main,
-    ''' which also loads the default logo; run on Load after Main, it emptied photoList.
+    ''' which also loads the default logo, so only Main runs on Load.
     ''' </summary>
     Private Sub frm_Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
