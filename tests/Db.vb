@@ -44,16 +44,19 @@ Public Module Db
         Return seen
     End Function
 
-    ''' <summary>Runs act; each modal window open meanwhile is handed to onModal, which must close it.</summary>
+    ''' <summary>Runs act; each modal window open meanwhile is handed to onModal, which must close it. Windows
+    ''' shown modally are not disposed by closing; left to the finalizer they fail under Mono.</summary>
     Public Sub WhileModal(ByVal act As Action, ByVal onModal As Action(Of Form))
+        Dim seen As New HashSet(Of Form)
         Using t As New Timer With {.Interval = 150}
             AddHandler t.Tick, Sub()
                                    For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
-                                       onModal(f)
+                                       seen.Add(f) : onModal(f)
                                    Next
                                End Sub
             t.Start()
             act()
         End Using
+        For Each f In seen : f.Dispose() : Next
     End Sub
 End Module

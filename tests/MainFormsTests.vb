@@ -42,20 +42,6 @@ Public Class MainFormsTests
         Return Application.OpenForms.OfType(Of T)().LastOrDefault()
     End Function
     ''' <summary>Runs act; each modal form it opens is handed to onModal (which must close it), and disposed at the end.</summary>
-    Private Shared Sub WhileModal(act As Action, onModal As Action(Of Form))
-        Dim seen As New HashSet(Of Form)
-        Using t As New Timer With {.Interval = 200}
-            AddHandler t.Tick, Sub()
-                                   For Each f In Application.OpenForms.Cast(Of Form)().ToList()
-                                       If f.Modal Then seen.Add(f) : onModal(f)
-                                   Next
-                               End Sub
-            t.Start()
-            act()
-        End Using
-        For Each f In seen : f.Dispose() : Next
-    End Sub
-
     ''' <summary>The survey edition of the main window (no licence gate) on a market with outlets 9101 and 9102.</summary>
     Private Shared Function OpenMain(Optional model As String = "LAGAS") As frm_DORVANEXMain
         Db.Exec("delete from SETTINGS", "insert into SETTINGS (MODEL, PHOTOS_DIR, Market_Name, PRICING_MODULE) values ('" & model & "', '" & Dir & "', 'TestMkt', 0)",
@@ -102,7 +88,7 @@ Public Class MainFormsTests
                 Dim n = Utilities.Outlet_Overlay.Markers.Count
                 DirectCast(Member(f, "ckbxNewOutlet"), Object).Checked = True
                 Dim filled = False
-                WhileModal(Sub() f.wasClicked(True, 200, 150),
+                Db.WhileModal(Sub() f.wasClicked(True, 200, 150),
                            Sub(d)
                                If Not d.Controls.Find("txtOUTL_ID", True).Any() Then d.Close()
                                If filled OrElse d.IsDisposed Then Return
@@ -200,7 +186,7 @@ Public Class MainFormsTests
             DirectCast(Member(f, "traf_show"), Object).Checked = True
             Assert.Contains(Utilities.Traffic_Overlay.Markers, Function(x) x.Tag.ToString.StartsWith("TRAFFIC|9150|"))
             DirectCast(Member(f, "tchNewTraffic"), Object).Checked = True
-            WhileModal(Sub() f.wasClicked(True, 100, 100), Sub(d) Ctl(Of Button)(d, "btnSave").PerformClick())
+            Db.WhileModal(Sub() f.wasClicked(True, 100, 100), Sub(d) Ctl(Of Button)(d, "btnSave").PerformClick())
             Dim id = CInt(Db.Scalar("select max(ID) from FLUJOS where ID between 9100 and 9199"))
             Assert.Equal(9151, id)
             Dim m = Utilities.Traffic_Overlay.Markers.Last()
@@ -231,10 +217,10 @@ Public Class MainFormsTests
             DirectCast(Member(f, "ckbxDemographics"), Object).Checked = True
             Assert.Single(Utilities.Demographics_Overlay.Markers.Where(Function(x) x.Tag.ToString.StartsWith("DEMOGRAPHICS|9160|")))
             DirectCast(Member(f, "tchNewDemographics"), Object).Checked = True
-            WhileModal(Sub() f.wasClicked(True, 50, 50), Sub(d) d.Close())
+            Db.WhileModal(Sub() f.wasClicked(True, 50, 50), Sub(d) d.Close())
             Assert.Equal(9160, CInt(Db.Scalar("select max(DMD_ID) from D where DMD_ID between 9100 and 9199")))
             DirectCast(Member(f, "tchNewDemographics"), Object).Checked = True
-            WhileModal(Sub() f.wasClicked(True, 50, 50), Sub(d) Ctl(Of Button)(d, "btnSave").PerformClick())
+            Db.WhileModal(Sub() f.wasClicked(True, 50, 50), Sub(d) Ctl(Of Button)(d, "btnSave").PerformClick())
             Dim m = Utilities.Demographics_Overlay.Markers.Last()
             Assert.StartsWith("DEMOGRAPHICS|9161|", m.Tag.ToString)
             DirectCast(Member(f, "ckbxMoveDemographic"), Object).Checked = True
@@ -327,7 +313,7 @@ Public Class MainFormsTests
             Assert.Equal(map.Width, Ctl(Of PictureBox)(Opened(Of StaticImage)(), "picMap").Image.Width)
             Click(f, "StreetViewDORVANEX")
             Assert.Equal(map.Position.Lat, Ctl(Of GMapControl)(Opened(Of frmStreetView)(), "viewMap").Position.Lat, 6)
-            WhileModal(Sub() Click(f, "StreetViewGoogle"), Sub(d)
+            Db.WhileModal(Sub() Click(f, "StreetViewGoogle"), Sub(d)
                                                                Ctl(Of GMapControl)(d, "viewMap").Position = New PointLatLng(10.75, -66.25)
                                                                d.Close()
                                                            End Sub)
@@ -349,7 +335,7 @@ Public Class MainFormsTests
         Dim f = OpenMain()
         Try
             ' The file dialog gets the path and Save; the "Image saved" box is closed.
-            WhileModal(Sub() Click(f, "SaveWindowToClicpboardToolStripMenuItem"),
+            Db.WhileModal(Sub() Click(f, "SaveWindowToClicpboardToolStripMenuItem"),
                        Sub(d)
                            Dim fileBox = All(d).OfType(Of ComboBox).FirstOrDefault(Function(c) c.Text = "DORVANEX Image")
                            If fileBox Is Nothing Then d.Close() : Return

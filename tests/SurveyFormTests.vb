@@ -56,33 +56,26 @@ Public Class SurveyFormTests
     ''' is closed. Returns the captions (a message box's text).</summary>
     Private Shared Function Modal(act As Action, ParamArray answers() As Object) As List(Of String)
         Dim q As New Queue(Of Object)(answers), seen As New List(Of String), busy As New HashSet(Of Form)
-        Using t As New Timer With {.Interval = 150}
-            AddHandler t.Tick, Sub()
-                                   For Each d In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal AndAlso busy.Add(x)).ToList()
-                                       Dim text = d.GetType().GetField("msgbox_text", BF)
-                                       seen.Add(If(text Is Nothing, d.Text, CStr(text.GetValue(d))))
-                                       Dim a = If(q.Count > 0, q.Dequeue(), Nothing), k = TryCast(d, frmTeclado)
-                                       Dim b = All(d).OfType(Of Button)()
-                                       If TypeOf a Is Action(Of Form) Then
-                                           d.BeginInvoke(CType(Sub() CType(a, Action(Of Form))(d), MethodInvoker))
-                                       ElseIf a Is Nothing Then
-                                           d.Close()
-                                       ElseIf k IsNot Nothing Then
-                                           While k.txtCodigo.Text <> "" : b.First(Function(x) x.Text = "<-").PerformClick() : End While
-                                           For Each c In CStr(a) : b.First(Function(x) x.Text = c).PerformClick() : Next
-                                           k.btnOK.PerformClick()
-                                       Else
-                                           Dim box = All(d).OfType(Of TextBox)().FirstOrDefault()
-                                           If box IsNot Nothing Then box.Text = CStr(a)
-                                           b.First(Function(x) {"OK", "Yes"}.Contains(x.Text.Replace("&", ""))).PerformClick()
-                                       End If
-                                   Next
-                               End Sub
-            t.Start()
-            act()
-        End Using
-        ' Windows shown modally are not disposed by closing; left to the finalizer they fail under Mono.
-        For Each d In busy : d.Dispose() : Next
+        Db.WhileModal(act, Sub(d)
+                               If Not busy.Add(d) Then Return
+                               Dim text = d.GetType().GetField("msgbox_text", BF)
+                               seen.Add(If(text Is Nothing, d.Text, CStr(text.GetValue(d))))
+                               Dim a = If(q.Count > 0, q.Dequeue(), Nothing), k = TryCast(d, frmTeclado)
+                               Dim b = All(d).OfType(Of Button)()
+                               If TypeOf a Is Action(Of Form) Then
+                                   d.BeginInvoke(CType(Sub() CType(a, Action(Of Form))(d), MethodInvoker))
+                               ElseIf a Is Nothing Then
+                                   d.Close()
+                               ElseIf k IsNot Nothing Then
+                                   While k.txtCodigo.Text <> "" : b.First(Function(x) x.Text = "<-").PerformClick() : End While
+                                   For Each c In CStr(a) : b.First(Function(x) x.Text = c).PerformClick() : Next
+                                   k.btnOK.PerformClick()
+                               Else
+                                   Dim box = All(d).OfType(Of TextBox)().FirstOrDefault()
+                                   If box IsNot Nothing Then box.Text = CStr(a)
+                                   b.First(Function(x) {"OK", "Yes"}.Contains(x.Text.Replace("&", ""))).PerformClick()
+                               End If
+                           End Sub)
         Return seen
     End Function
 

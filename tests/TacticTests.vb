@@ -27,21 +27,15 @@ Public Class TacticTests
     ''' Returns the captions.</summary>
     Private Shared Function Answer(act As Action, ParamArray answers() As Object) As List(Of String)
         Dim seen As New List(Of String), q As New Queue(Of Object)(answers)
-        Using t As New Timer With {.Interval = 150}
-            AddHandler t.Tick, Sub()
-                                   For Each dlg In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
-                                       seen.Add(dlg.Text)
-                                       Dim a As Object = If(q.Count > 0, q.Dequeue(), Nothing)
-                                       Dim box = Controls(dlg).FirstOrDefault(Function(x) (TypeOf x Is TextBox AndAlso Not CType(x, TextBox).ReadOnly) OrElse (TypeOf x Is ComboBox AndAlso CType(x, ComboBox).DropDownStyle = ComboBoxStyle.DropDown))
-                                       If TypeOf a Is String AndAlso box IsNot Nothing Then box.Text = a
-                                       If TypeOf a Is Action(Of Form) Then CType(a, Action(Of Form))(dlg)
-                                       Dim b = Controls(dlg).OfType(Of Button)().FirstOrDefault(Function(x) {"Yes", "OK", "Migrate"}.Contains(x.Text.Replace("&", "")))
-                                       If b IsNot Nothing Then b.PerformClick() Else dlg.Close()
-                                   Next
-                               End Sub
-            t.Start()
-            act()
-        End Using
+        Db.WhileModal(act, Sub(dlg)
+                               seen.Add(dlg.Text)
+                               Dim a As Object = If(q.Count > 0, q.Dequeue(), Nothing)
+                               Dim box = Controls(dlg).FirstOrDefault(Function(x) (TypeOf x Is TextBox AndAlso Not CType(x, TextBox).ReadOnly) OrElse (TypeOf x Is ComboBox AndAlso CType(x, ComboBox).DropDownStyle = ComboBoxStyle.DropDown))
+                               If TypeOf a Is String AndAlso box IsNot Nothing Then box.Text = a
+                               If TypeOf a Is Action(Of Form) Then CType(a, Action(Of Form))(dlg)
+                               Dim b = Controls(dlg).OfType(Of Button)().FirstOrDefault(Function(x) {"Yes", "OK", "Migrate"}.Contains(x.Text.Replace("&", "")))
+                               If b IsNot Nothing Then b.PerformClick() Else dlg.Close()
+                           End Sub)
         Return seen
     End Function
 
