@@ -74,8 +74,8 @@ Public Class TacticTests
                 "delete from AREAS_COORDINATES where Area_ID in (select AREA_ID from AREAS where OUTL_ID=91001)", "delete from AREAS where OUTL_ID=91001",
                 "insert into TACTIC (TACTIC_ID, UserID, TACTIC_DESC, TACTIC_DATE, Level1, Level2, RAN, RUN_ERROR) values (9101,0,'T9 Alpha','2020-01-02','T9 Tests','Sub',0,''),(9102,0,'T9 Beta','2020-01-01','T9 Tests','Sub',0,'')",
                 "insert into OUTL_TAC (TACTIC_ID, OUTL_ID, OUTL_NAME, P1_BR_NAME, TAC_TYPE, QC_ERRORS, LATY_NUM, LONX_NUM, TYPE_OF_OPERATION, TYPE_LOCATION) values (9101,91001,'North','BR',2,0,10.1,-70.1,1,1),(9102,91002,'South','BR',0,1,10.2,-70.2,1,1)",
-                "insert into VVSR_TAC (TACTIC_ID, OUTL_ID, Ref_Prod, OUTL_NAME, BR_NAME, LOC_VOL, CALC_VOL, Diff, LATY_NUM, LONX_NUM) values (9101,91001,1,'North','BR',90,100,5,10.1,-70.1),(9102,91001,1,'North','BR',70,80,0,10.1,-70.1)",
-                "update SETTINGS set RUNNNG_TACTIC=0")
+                "insert into VVSR_TAC (TACTIC_ID, OUTL_ID, Ref_Prod, OUTL_NAME, BR_NAME, LOC_VOL, CALC_VOL, Diff, CALC_AFT_CIERRE, LATY_NUM, LONX_NUM) values (9101,91001,1,'North','BR',90,100,5,120,10.1,-70.1),(9102,91001,1,'North','BR',70,80,0,80,10.1,-70.1)",
+                "insert ignore into OUTL (ID, OUTL_ID, LATY_NUM, LONX_NUM) values (91003, 91003, 10.11, -70.11)", "update SETTINGS set RUNNNG_TACTIC=0")
         DRANENIX.Utilities.app_for_ZalviRex = True
         DRANENIX.Utilities.Active_Product = 1
         DRANENIX.Utilities.MODEL = "LAGAS" ' the market's model and version, as the main window loads them
@@ -89,7 +89,7 @@ Public Class TacticTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each o In Application.OpenForms.Cast(Of Form)().ToList()
+        For Each o In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot main).ToList()
             o.Close()
         Next
         main.Dispose()
@@ -134,20 +134,33 @@ Public Class TacticTests
     End Sub
 
     <Fact> Public Sub J84_RunWritesResultsMarksRunAndUnlocks()
-        Db.Exec("delete from VVSR_TAC where TACTIC_ID=9101")
+        ' COM_IMP as db/schema.sql creates it: the run drops and re-creates it without a message.
+        Dim schema = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "db", "schema.sql"))
+        Db.Exec("delete from VVSR_TAC where TACTIC_ID=9101", "drop table if exists COM_IMP", Text.RegularExpressions.Regex.Match(schema, "CREATE TABLE IF NOT EXISTS com_imp [^;]*").Value)
         Pick("T9 Alpha")
-        Answer(Sub() Click(w, "Ejecutar_Tactic_TSB"), "Yes")
+        Assert.Equal({"Running..."}, Answer(Sub() Click(w, "Ejecutar_Tactic_TSB"), "Yes"))
         Assert.Equal(1, CInt(Db.Scalar("select RAN from TACTIC where TACTIC_ID=9101")))
         Assert.Equal(1, Rows("VVSR_TAC where TACTIC_ID=9101 and OUTL_ID=91001 and Ref_Prod=1 and AREA_SCR is not null"))
         Assert.Equal(0, CInt(Db.Scalar("select RUNNNG_TACTIC from SETTINGS")))
     End Sub
 
-    <Fact> Public Sub J85_RunCheckedTactics()
+    <Fact> Public Sub J85_J89_RunCheckedTacticsAndCompareThem()
+        ' Market outlet 91003 lies beside 9101's new site, whose surveyed volume the closed system spreads.
+        Db.Exec("update PRODS set Closed_Prod=1 where REF_PROD=1", "update OUTL_TAC set P1_VOL=200 where TACTIC_ID=9101",
+                "insert into VVSR (OUTL_ID, TACTIC_ID, Ref_Prod, OUTL_NAME, BR_NAME, LATY_NUM, LONX_NUM, Tac_Type, Survey_Vol, CALC_VOL, yhat_a, BC_SCR) values (91003,0,1,'East','BR',10.11,-70.11,0,300,300,1,1)")
         Node(tree.Nodes, "T9 Alpha").Checked = True
         Node(tree.Nodes, "T9 Beta").Checked = True
         Answer(Sub() Click(w, "RunSelectedToolStripMenuItem1"), "Yes")
         Assert.Equal(2, Rows("TACTIC where TACTIC_ID in (9101,9102) and RAN=1"))
         Assert.Equal(0, CInt(Db.Scalar("select RUNNNG_TACTIC from SETTINGS")))
+        Click(w, "TS_btn_Compare_Tacticss")
+        Dim c = Application.OpenForms.OfType(Of DRANENIX.frmCompare2tactics)().Last()
+        c.Tactic1.SelectedValue = 9101
+        c.Tactic2.SelectedValue = 9102
+        Dim east = c.Grid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CInt(r.Cells("OUTL_ID").Value) = 91003)
+        Assert.Equal(CDbl(Db.Scalar("select CALC_AFT_CIERRE from VVSR_TAC where TACTIC_ID=9101 and OUTL_ID=91003")), CDbl(east.Cells("VOL_1").Value))
+        Assert.NotEqual(0.0, CDbl(east.Cells("DIFF").Value))
+        c.Close()
     End Sub
 
     <Fact> Public Sub J86_RunWhileLockedIsRefusedUntilUnlocked()
@@ -180,15 +193,6 @@ Public Class TacticTests
         Assert.Equal("T9 Alpha", main.TS_TXT_ACTIVE_CASE.Text)
     End Sub
 
-    <Fact> Public Sub J89_CompareTwoTactics()
-        Click(w, "TS_btn_Compare_Tacticss")
-        Dim c = Application.OpenForms.OfType(Of DRANENIX.frmCompare2tactics)().Last()
-        c.Tactic1.SelectedValue = 9101
-        c.Tactic2.SelectedValue = 9102
-        Assert.Equal(-20.0, CDbl(c.Grid.Rows(0).Cells("DIFF").Value))
-        c.Close()
-    End Sub
-
     <Fact> Public Sub J92_TradeAreaSavesThePolygon()
         Pick("T9 Alpha")
         Answer(Sub() Click(w, "ToolStripButton4"), "80")
@@ -203,7 +207,7 @@ Public Class TacticTests
         np.Close()
         Pick("T9 Alpha")
         Click(w, "TacticReviewToolStripMenuItem")
-        Assert.Equal(100.0, CDbl(Opened(Of DRANENIX.MARKET_REVIEW)().Grid.Rows(0).Cells("TACTIC_VOL").Value))
+        Assert.Equal(120.0, CDbl(Opened(Of DRANENIX.MARKET_REVIEW)().Grid.Rows(0).Cells("TACTIC_VOL").Value))
         Click(w, "MarketAnalisysToolStripMenuItem")
         Assert.Equal(1, Opened(Of DRANENIX.TreeViewCSTtactic)().Tree.Nodes(0).Nodes.Count)
         Click(w, "RealVolToolStripMenuItem")
@@ -237,7 +241,9 @@ Public Class TacticTests
         Assert.Null(Node(tree.Nodes, "T9 Beta"))
     End Sub
 
-    <Fact> Public Sub J102_QuadWindows()
+    <Fact> Public Sub J102_QuadWindowsOnTheProductTheSessionStartsOn()
+        DRANENIX.Utilities.Active_Product = 0 ' a new session: the main window's start sets it
+        Db.Boxes(Sub() main.Show())
         Pick("T9 Alpha")
         Click(w, "QuadToolStripMenuItem")
         Assert.Equal(1, CInt(Opened(Of DRANENIX.frmQuad1)().Grid.Rows(0).Cells("QUAD").Value))

@@ -1,4 +1,4 @@
-''' <summary>Compares two tactics: the volume of each outlet and product in both, and the difference.</summary>
+''' <summary>Compares two tactics: the volume each one's run left for every outlet and product, and the difference.</summary>
 Public Class frmCompare2tactics
     Inherits TacticGridForm
     Public WithEvents Tactic1 As New ComboBox With {.Dock = DockStyle.Top, .DropDownStyle = ComboBoxStyle.DropDownList}
@@ -18,6 +18,6 @@ Public Class frmCompare2tactics
 
     Private Sub Compare(sender As Object, e As EventArgs)
         If Tactic1.SelectedValue Is Nothing Or Tactic2.SelectedValue Is Nothing Then Exit Sub
-        Grid.DataSource = TacRows("Select a.OUTL_ID, a.OUTL_NAME, a.Ref_Prod, a.CALC_VOL AS VOL_1, b.CALC_VOL AS VOL_2, b.CALC_VOL-a.CALC_VOL AS DIFF From VVSR_TAC a Join VVSR_TAC b On b.OUTL_ID=a.OUTL_ID And b.Ref_Prod=a.Ref_Prod Where a.TACTIC_ID=@p0 And b.TACTIC_ID=@p1 Order by a.Ref_Prod, a.OUTL_ID", Tactic1.SelectedValue, Tactic2.SelectedValue)
+        Grid.DataSource = TacRows("Select a.OUTL_ID, a.OUTL_NAME, a.Ref_Prod, a.CALC_AFT_CIERRE AS VOL_1, b.CALC_AFT_CIERRE AS VOL_2, b.CALC_AFT_CIERRE-a.CALC_AFT_CIERRE AS DIFF From VVSR_TAC a Join VVSR_TAC b On b.OUTL_ID=a.OUTL_ID And b.Ref_Prod=a.Ref_Prod Where a.TACTIC_ID=@p0 And b.TACTIC_ID=@p1 Order by a.Ref_Prod, a.OUTL_ID", Tactic1.SelectedValue, Tactic2.SelectedValue)
     End Sub
 End Class

@@ -242,10 +242,16 @@ Partial Public Class frm_DORVANEXMain
 
             End With
 
+            DT_TEMP = BD.QueryView("select REF_PROD, ABREVIACION from PRODS where MODELED = 1 ")
+            ' The session starts on the first modeled product, the one the status bar names as active;
+            ' the survey version, which offers no choice of product, starts on it too.
+            If DT_TEMP.Rows.Count > 0 Then
+                Active_Product = DT_TEMP.Rows(0)("REF_PROD")
+                Active_Product_Name = DT_TEMP.Rows(0)("ABREVIACION")
+            End If
             If app_for_ZalviRex Then
                 ' do nothing
             Else
-                DT_TEMP = BD.QueryView("select REF_PROD, ABREVIACION from PRODS where MODELED = 1 ")
 
                 Dim DT_PRODS As DataRow
 
