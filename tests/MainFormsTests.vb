@@ -365,15 +365,16 @@ Public Class MainFormsTests
     End Sub
 
     <Fact> Public Sub J46_J62_Translations_and_Memory_Test_menu_items_run_their_code()
-        Db.Exec("delete from TRANSLATIONS where TEXTO='Trade Area'", "insert into TRANSLATIONS (TEXTO, English) values ('Trade Area', 'Zona TA')")
+        Db.Exec("delete from TRANSLATIONS where TEXTO in ('Trade Area', 'Clear')", "insert into TRANSLATIONS (TEXTO, English) values ('Trade Area', 'Zona TA'), ('Clear', 'Limpiar')")
         Dim f = OpenMain()
         Try
             Click(f, "TranslationsToolStripMenuItem")
             Assert.Equal("Zona TA", DirectCast(Member(f, "TradeAreaToolStripMenuItem"), ToolStripItem).Text)
+            Assert.Equal("Limpiar", DirectCast(Member(f, "ClearToolStripMenuItem"), ToolStripItem).Text) ' the last menu, after the map-type boxes
             Assert.Equal({"Current Memory Usage"}, Db.Boxes(Sub() Click(f, "tsmcallMemoryTest")).ToArray())
         Finally
             CloseAll(f)
-            Db.Exec("delete from TRANSLATIONS where TEXTO='Trade Area'")
+            Db.Exec("delete from TRANSLATIONS where TEXTO in ('Trade Area', 'Clear')")
         End Try
     End Sub
 
@@ -422,15 +423,17 @@ Public Class MainFormsTests
     <Fact> Public Sub J69_Shape_file_regions_drawn_where_their_coordinates_are()
         Dim folder = Path.Combine(Dir, "Markets2014", "Panama", "Administrative Areas", "PAN_adm")
         Directory.CreateDirectory(folder)
-        Dim ring = New NetTopologySuite.Geometries.GeometryFactory().CreatePolygon({New NetTopologySuite.Geometries.Coordinate(-80, 8), New NetTopologySuite.Geometries.Coordinate(-79, 9), New NetTopologySuite.Geometries.Coordinate(-79, 8), New NetTopologySuite.Geometries.Coordinate(-80, 8)})
+        ' Region 7 has two parts: each is drawn as a polygon of its own points.
+        Dim gf = New NetTopologySuite.Geometries.GeometryFactory()
+        Dim parts = {-80, -70}.Select(Function(x) gf.CreatePolygon({New NetTopologySuite.Geometries.Coordinate(x, 8), New NetTopologySuite.Geometries.Coordinate(x + 1, 9), New NetTopologySuite.Geometries.Coordinate(x + 1, 8), New NetTopologySuite.Geometries.Coordinate(x, 8)})).ToArray()
         Dim attrs As New NetTopologySuite.Features.AttributesTable From {{"ID_2", 7}, {"NAME", "Uno"}, {"NAME_2", "Grupo"}}
-        NetTopologySuite.IO.Esri.Shapefile.WriteAllFeatures({New NetTopologySuite.Features.Feature(ring, attrs)}, Path.Combine(folder, "PAN_adm2.shp"))
+        NetTopologySuite.IO.Esri.Shapefile.WriteAllFeatures({New NetTopologySuite.Features.Feature(gf.CreateMultiPolygon(parts), attrs)}, Path.Combine(folder, "PAN_adm2.shp"))
         Dim f = OpenMain()
         Try
             Click(f, "ShapeFilesToolStripMenuItem1")
-            Dim poly = DirectCast(Member(f, "DORVANEXMap"), GMapControl).Overlays.Single(Function(o) o.Id = "Shapes").Polygons.Single()
-            Assert.Equal("7", poly.Tag)
-            Assert.Equal("8,-80 9,-79 8,-79 8,-80", String.Join(" ", poly.Points.Select(Function(p) p.Lat & "," & p.Lng)))
+            Dim polys = DirectCast(Member(f, "DORVANEXMap"), GMapControl).Overlays.Single(Function(o) o.Id = "Shapes").Polygons
+            Assert.Equal({"7", "7"}, polys.Select(Function(p) CStr(p.Tag)))
+            Assert.Equal({"8,-80 9,-79 8,-79 8,-80", "8,-70 9,-69 8,-69 8,-70"}, polys.Select(Function(q) String.Join(" ", q.Points.Select(Function(p) p.Lat & "," & p.Lng))))
         Finally
             CloseAll(f)
         End Try
@@ -500,7 +503,7 @@ Public Class MainFormsTests
         End Try
     End Sub
 
-    <Fact> Public Sub J123_J126_Chile_workbook_outlets_matched_and_prices_uploaded()
+    <Fact> Public Sub J57_J123_J126_Load_Edit_opens_the_price_import_Chile_workbook_outlets_matched_and_prices_uploaded()
         Db.Exec("delete from OUTL_Match_Precios where outl_id=9101", "delete from PRICE where OUTL_ID=9101",
                 "insert into OUTL_Match_Precios (id, outl_id, region, title, address) values (1, 9101, 'RM', 'T', 'Av Uno 10')")
         Dim book As New NPOI.HSSF.UserModel.HSSFWorkbook()
@@ -509,8 +512,9 @@ Public Class MainFormsTests
         r.CreateCell(0).SetCellValue("RM") : r.CreateCell(1).SetCellValue("Gasolina 93") : r.CreateCell(3).SetCellValue("Av Uno 10")
         r.CreateCell(4).SetCellValue("2020-05-01") : r.CreateCell(5).SetCellValue("-") : r.CreateCell(6).SetCellValue(850)
         Using fs = File.Create(Dir & "precios.xls") : book.Write(fs) : End Using
-        Dim f As New frmImportPrices
-        f.Show()
+        Dim m = OpenMain()
+        Click(m, "LoadEditToolStripMenuItem")
+        Dim f = Opened(Of frmImportPrices)()
         Try
             Ctl(Of TextBox)(f, "TextBox2").Text = Dir & "precios.xls"
             Assert.Equal({"Done"}.Length, Db.Boxes(Sub() Ctl(Of Button)(f, "butonPonerPR").PerformClick()).Count)
@@ -520,7 +524,7 @@ Public Class MainFormsTests
             Db.Boxes(Sub() Ctl(Of Button)(f, "btnSubirPreciosPR").PerformClick())
             Assert.Equal(850, CInt(Db.Scalar("select PRICE from PRICE where OUTL_ID=9101")))
         Finally
-            Db.Boxes(Sub() f.Dispose())
+            CloseAll(m)
         End Try
     End Sub
 

@@ -126,7 +126,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J6_ZoomButtonsAndArrowKeysMoveTheMap()
+    Public Sub J6_ZoomButtonsArrowKeysAndDoubleClickMoveTheMap()
         Open()
         win.tsZoom12.PerformClick()
         win.tsZoomMas.PerformClick()
@@ -138,6 +138,10 @@ Public Class MainWindowTests
         Invoke("Frm_main_KeyUp", win.DORVANEXMap, New KeyEventArgs(Keys.Left))
         Assert.True(win.DORVANEXMap.Position.Lng < before.Lng)
         Assert.StartsWith("( 10.3", win.TS_LATLON_TXT.Text)
+        Dim clicked = win.DORVANEXMap.FromLocalToLatLng(40, 30)
+        GetType(Control).GetMethod("OnMouseDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(win.DORVANEXMap, {New MouseEventArgs(MouseButtons.Left, 2, 40, 30, 0)})
+        Assert.Equal(14.0, win.DORVANEXMap.Zoom)
+        Assert.Equal(clicked, win.DORVANEXMap.Position)
     End Sub
 
     <Fact>

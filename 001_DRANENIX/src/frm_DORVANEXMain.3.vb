@@ -82,8 +82,8 @@ Partial Public Class frm_DORVANEXMain
                 overlay_polys.IsVisibile = True
                 overlay_polys.Polygons.Add(poly)
                 Application.DoEvents()
+                Points_gmap.Clear()
             Next
-            Points_gmap.Clear()
         Next
         DORVANEXMap.Refresh()
     End Sub
@@ -204,7 +204,7 @@ Partial Public Class frm_DORVANEXMain
 
     End Sub
 
-    Private Sub DORVANEXMap_DoubleClick(sender As Object, e As MouseEventArgs)
+    Private Sub DORVANEXMap_DoubleClick(sender As Object, e As MouseEventArgs) Handles DORVANEXMap.MouseDoubleClick
 
         ' Both coordinates are read before the zoom changes, since zooming changes how pixels map
         ' to coordinates.

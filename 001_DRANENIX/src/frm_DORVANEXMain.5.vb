@@ -42,10 +42,9 @@ Partial Public Class frm_DORVANEXMain
                 Dim ms As MenuStrip = c
                 Try
                     Dim tsmi As ToolStripMenuItem
-                    ' Every item here must be a ToolStripMenuItem, because the typed loop variable
-                    ' casts each one; any other item type ends this loop in the empty Catch below
-                    ' and leaves the remaining menus untranslated.
-                    For Each tsmi In ms.Items
+                    ' Only the menu items are translated; the map-type boxes among them are passed
+                    ' over.
+                    For Each tsmi In ms.Items.OfType(Of ToolStripMenuItem)()
                         Try
                             tsmi.Text = Translated_Str(tsmi.Text)
                         Catch ex As Exception

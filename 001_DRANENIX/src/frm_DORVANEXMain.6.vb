@@ -20,6 +20,8 @@ Partial Public Class frm_DORVANEXMain
     End Sub
 
     Private Sub LoadEditToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadEditToolStripMenuItem.Click
+        Dim frm As New frmImportPrices
+        frm.Show(Me)
     End Sub
 
     Private Sub ThematicMapToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ThematicMapToolStripMenuItem.Click
