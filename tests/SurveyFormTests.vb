@@ -97,6 +97,11 @@ Public Class SurveyFormTests
         Return box.Controls.OfType(Of RadioButton)().First(Function(x) CStr(x.Tag) = tag)
     End Function
 
+    ''' <summary>The text of the label on a field's row, left of the field: the caption the user reads for it.</summary>
+    Private Shared Function Beside(c As Control) As String
+        Return c.Parent.Controls.OfType(Of Label)().Where(Function(l) l.Top = c.Top AndAlso l.Right <= c.Left).OrderBy(Function(l) c.Left - l.Right).First().Text
+    End Function
+
     Private Shared Function Errors(g As DataGridView) As List(Of String)
         Return g.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value & ": " & r.Cells(0).Value)).ToList()
     End Function
@@ -367,6 +372,7 @@ Public Class SurveyFormTests
             Dim f = OpenStore(Of frmOnePAGER_JP1)(main, 62001)
             Assert.Equal("STORE ATRIBUTES: 62001 / Uno", f.Text)
             Assert.Equal({"50", "62001"}, {f.txtVol.Text, f.txtOUTL_ID.Text})
+            Assert.Equal({"Frozen Food", "Annual CVS ( 000 )"}, {f.CheckBox14.Text, Beside(f.txtVol)})
             Dim keys = {New KeyPressEventArgs("a"c), New KeyPressEventArgs("7"c)}
             For Each k In keys : GetType(Control).GetMethod("OnKeyPress", BF).Invoke(f.txtVol, {k}) : Next
             Assert.Equal({True, False}, keys.Select(Function(k) k.Handled))

@@ -16,8 +16,11 @@ Partial Class frmOnePAGER_JP1
     ''' <summary>
     ''' Creates the form's controls. Tags, BCGfield and LookUp name the columns the form's code reads
     ''' and writes; they are those of the same-named controls of the Japan survey layout (frmTabletJP).
+    ''' Each field has beside it the text frmTabletJP shows beside its control of the same column (a
+    ''' check box carries that text itself), in rows grouped under frmTabletJP's section titles.
     ''' Input controls for which no column is named there take no part in load and save and stay
-    ''' off the tab pages.
+    ''' off the tab pages, as do the labels no field needs and the second REGION_CODE combo
+    ''' (ComboDORVANEX4), which would write the column again from the second tab.
     ''' </summary>
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
@@ -199,27 +202,16 @@ Partial Class frmOnePAGER_JP1
         Me.CheckBox14.Name = "CheckBox14"
         Me.CheckBox10.Tag = "RAW_NOODLES_OFFR"
         Me.CheckBox10.Name = "CheckBox10"
-        Me.Label92.Text = "Oden"
         Me.Label92.Name = "Label92"
-        Me.Label93.Text = "Lat"
         Me.Label93.Name = "Label93"
-        Me.Label94.Text = "Fried Chicken, Fries"
         Me.Label94.Name = "Label94"
-        Me.Label90.Text = "Mushi-Manju"
         Me.Label90.Name = "Label90"
-        Me.Label84.Text = "Egg"
         Me.Label84.Name = "Label84"
-        Me.Label86.Text = "17. Product Lowest Prices"
         Me.Label86.Name = "Label86"
-        Me.Label87.Text = "18. Fast Food ( CVS Only)"
         Me.Label87.Name = "Label87"
-        Me.Label88.Text = "Other"
         Me.Label88.Name = "Label88"
-        Me.Label78.Text = "13. On-Street Parking"
         Me.Label78.Name = "Label78"
-        Me.Label83.Text = "Milk"
         Me.Label83.Name = "Label83"
-        Me.Label76.Text = "9. No. Entrances"
         Me.Label76.Name = "Label76"
         Me.ComboBox21.Name = "ComboBox21"
         Me.ComboBox22.Name = "ComboBox22"
@@ -229,75 +221,55 @@ Partial Class frmOnePAGER_JP1
         Me.ComboDORVANEX1.LookUp = "SHUKEI_NAME"
         Me.ComboDORVANEX1.Tag = "SHUKEI_CODE"
         Me.ComboDORVANEX1.Name = "ComboDORVANEX1"
-        Me.Label21.Text = "Region"
         Me.Label21.Name = "Label21"
-        Me.Label15.Text = "Shukei Name"
         Me.Label15.Name = "Label15"
-        Me.CheckBox6.Text = "CheckBox6"
         Me.CheckBox6.Name = "CheckBox6"
         Me.CheckBox37.Tag = "service_ticket_sales"
         Me.CheckBox37.Name = "CheckBox37"
-        Me.Label80.Text = "Rice"
         Me.Label80.Name = "Label80"
         Me.CheckBox12.Tag = "fresh_brewed_coffee_OFFR"
         Me.CheckBox12.Name = "CheckBox12"
-        Me.Label79.Text = "20. License for Required Items"
         Me.Label79.Name = "Label79"
         Me.CheckBox11.Tag = "fresh_baked_bread_OFFR"
         Me.CheckBox11.Name = "CheckBox11"
-        Me.Label77.Text = "Tobacco"
         Me.Label77.Name = "Label77"
         Me.CheckBox9.Tag = "Kei_goods_OFFR"
         Me.CheckBox9.Name = "CheckBox9"
-        Me.Label20.Text = "35001-45000"
         Me.Label20.Name = "Label20"
         Me.CheckBox8.Tag = "fresh_rice_ball_OFFR"
         Me.CheckBox8.Name = "CheckBox8"
-        Me.Label16.Text = "11-15M"
         Me.Label16.Name = "Label16"
         Me.CheckBox7.Tag = "fresh_Lunch_box_OFFR"
         Me.CheckBox7.Name = "CheckBox7"
-        Me.Label3.Text = "Company ID"
         Me.Label3.Name = "Label3"
         Me.ComboDORVANEX15.Name = "ComboDORVANEX15"
-        Me.Label81.Text = "Bread"
         Me.Label81.Name = "Label81"
         Me.TextBox1.Tag = "NEW_ADDRESS_3"
         Me.TextBox1.Name = "TextBox1"
-        Me.Label82.Text = "Surveyor"
         Me.Label82.Name = "Label82"
         Me.ComboDORVANEX16.Name = "ComboDORVANEX16"
-        Me.Label141.Text = "Bread"
         Me.Label141.Name = "Label141"
-        Me.Label55.Text = "NO SIDESTREET"
         Me.Label55.Name = "Label55"
         Me.ComboDORVANEX17.Name = "ComboDORVANEX17"
         Me.ComboDORVANEX18.Name = "ComboDORVANEX18"
-        Me.Label139.Text = "Bento"
         Me.Label139.Name = "Label139"
         Me.TextBox9.Tag = "#HOTCHEF_WIDTH"
         Me.TextBox9.Name = "TextBox9"
-        Me.Label47.Text = "31-40M"
         Me.Label47.Name = "Label47"
         Me.CheckBox29.Tag = "HOTCHEF_EAT_IN"
         Me.CheckBox29.Name = "CheckBox29"
-        Me.Label85.Text = "Bakery"
         Me.Label85.Name = "Label85"
         Me.CheckBox34.Tag = "HOTCHEF_FRESH_COFFEE"
         Me.CheckBox34.Name = "CheckBox34"
-        Me.Label89.Text = "Fresh coffee"
         Me.Label89.Name = "Label89"
         Me.CheckBox13.Tag = "HOTCHEF_BAKERY"
         Me.CheckBox13.Name = "CheckBox13"
-        Me.Label134.Text = "Sales"
         Me.Label134.Name = "Label134"
         Me.CheckBox17.Tag = "HOTCHEF_DOOR"
         Me.CheckBox17.Name = "CheckBox17"
-        Me.Label137.Text = "Annual CVS ( 000 )"
         Me.Label137.Name = "Label137"
         Me.TextBox16.Tag = "#HOTCHEF_SALES"
         Me.TextBox16.Name = "TextBox16"
-        Me.Label138.Text = "24. Annual Sales Estimate ( 1000 Yens)"
         Me.Label138.Name = "Label138"
         Me.TabControl1.Name = "TabControl1"
         Me.TabPage1.Text = "Location-Traffic"
@@ -310,57 +282,40 @@ Partial Class frmOnePAGER_JP1
         Me.Form_Header.Text = "NEW STORE ATRIBUTES"
         Me.Form_Header.Name = "Form_Header"
         Me.GroupBox16.Name = "GroupBox16"
-        Me.Label72.Text = "Multimedia Station"
         Me.Label72.Name = "Label72"
         Me.ComboBox18.Name = "ComboBox18"
         Me.ComboBox19.Name = "ComboBox19"
-        Me.Label75.Text = "Front"
         Me.Label75.Name = "Label75"
-        Me.Label71.Text = "Utility Payment"
         Me.Label71.Name = "Label71"
-        Me.Label74.Text = "Liquor"
         Me.Label74.Name = "Label74"
         Me.ComboBox16.Name = "ComboBox16"
         Me.ComboBox17.Name = "ComboBox17"
-        Me.Label73.Text = "19.Special Services"
         Me.Label73.Name = "Label73"
         Me.TabPage3.Text = "Display Size"
         Me.TabPage3.Name = "TabPage3"
         Me.GroupBox20.Name = "GroupBox20"
         Me.ComboBox37.Name = "ComboBox37"
         Me.ComboBox38.Name = "ComboBox38"
-        Me.Label112.Text = "Rice Ball"
         Me.Label112.Name = "Label112"
-        Me.Label114.Text = "Miscellaneous"
         Me.Label114.Name = "Label114"
         Me.ComboBox35.Name = "ComboBox35"
         Me.ComboBox36.Name = "ComboBox36"
-        Me.Label110.Text = "Store ID"
         Me.Label110.Name = "Label110"
-        Me.Label111.Text = "Kei goods"
         Me.Label111.Name = "Label111"
         Me.ComboBox33.Name = "ComboBox33"
         Me.ComboBox34.Name = "ComboBox34"
-        Me.Label107.Text = "Fresh Brewed Coffee"
         Me.Label107.Name = "Label107"
-        Me.Label109.Text = "Address Kanji"
         Me.Label109.Name = "Label109"
         Me.ComboBox31.Name = "ComboBox31"
         Me.ComboBox32.Name = "ComboBox32"
-        Me.Label105.Text = "101-300M"
         Me.Label105.Name = "Label105"
-        Me.Label106.Text = "Service Ticket Sales"
         Me.Label106.Name = "Label106"
         Me.ComboBox30.Name = "ComboBox30"
         Me.ComboBox29.Name = "ComboBox29"
-        Me.Label103.Text = "1-50 M"
         Me.Label103.Name = "Label103"
-        Me.Label104.Text = "51-100 M"
         Me.Label104.Name = "Label104"
-        Me.Label108.Text = "Fresh Baked Bread"
         Me.Label108.Name = "Label108"
         Me.GroupBox19.Name = "GroupBox19"
-        Me.Label130.Text = "Decay curve"
         Me.Label130.Name = "Label130"
         Me.ComboDORVANEX3.LookUp = "CI_CURVE"
         Me.ComboDORVANEX3.Tag = "CI_CURVE"
@@ -370,7 +325,6 @@ Partial Class frmOnePAGER_JP1
         Me.ComboDORVANEX4.Name = "ComboDORVANEX4"
         Me.TextBox71.Tag = "SRVY_DATE"
         Me.TextBox71.Name = "TextBox71"
-        Me.Label133.Text = "Survey Date"
         Me.Label133.Name = "Label133"
         Me.TextBox57.Tag = "DATE_CLOSED"
         Me.TextBox57.Name = "TextBox57"
@@ -378,29 +332,19 @@ Partial Class frmOnePAGER_JP1
         Me.TextBox61.Name = "TextBox61"
         Me.TextBox62.Tag = "DATE_OPENED"
         Me.TextBox62.Name = "TextBox62"
-        Me.Label115.Text = "Luxury Goods"
         Me.Label115.Name = "Label115"
-        Me.Label116.Text = "Seaweeds"
         Me.Label116.Name = "Label116"
-        Me.Label117.Text = "Lon"
         Me.Label117.Name = "Label117"
-        Me.Label119.Text = "Spices"
         Me.Label119.Name = "Label119"
-        Me.Label129.Text = "Two Years Ago"
         Me.Label129.Name = "Label129"
         Me.TextBox26.Name = "TextBox26"
-        Me.Label123.Text = "Raw Noodles"
         Me.Label123.Name = "Label123"
-        Me.Label125.Text = "Date Closed"
         Me.Label125.Name = "Label125"
         Me.TextBox68.Name = "TextBox68"
-        Me.Label126.Text = "Date Rehab"
         Me.Label126.Name = "Label126"
         Me.TextBox69.Name = "TextBox69"
-        Me.Label127.Text = "Date Opened"
         Me.Label127.Name = "Label127"
         Me.TextBox70.Name = "TextBox70"
-        Me.Label128.Text = "25. Newbuild / Alter / Close"
         Me.Label128.Name = "Label128"
         Me.TextBox63.ReadOnly = True
         Me.TextBox63.Tag = "#SALES_TWO_YEARS_AGO"
@@ -411,13 +355,9 @@ Partial Class frmOnePAGER_JP1
         Me.txtVol.ReadOnly = True
         Me.txtVol.Tag = "#P1_VOL"
         Me.txtVol.Name = "txtVol"
-        Me.Label120.Text = "Beverages, Water"
         Me.Label120.Name = "Label120"
-        Me.Label121.Text = "Ice Cream"
         Me.Label121.Name = "Label121"
-        Me.Label122.Text = "Frozen Food"
         Me.Label122.Name = "Label122"
-        Me.Label124.Text = "22. Products Offered"
         Me.Label124.Name = "Label124"
         Me.GroupBox18.Name = "GroupBox18"
         Me.ComboDORVANEX13.Name = "ComboDORVANEX13"
@@ -428,25 +368,15 @@ Partial Class frmOnePAGER_JP1
         Me.ComboDORVANEX8.Name = "ComboDORVANEX8"
         Me.ComboDORVANEX7.Name = "ComboDORVANEX7"
         Me.ComboDORVANEX6.Name = "ComboDORVANEX6"
-        Me.Label131.Text = "Last Year"
         Me.Label131.Name = "Label131"
-        Me.Label99.Text = "Subway / Jr / Private Rail"
         Me.Label99.Name = "Label99"
-        Me.Label100.Text = "School ( not Elem / Mid)"
         Me.Label100.Name = "Label100"
-        Me.Label101.Text = "Hospital"
         Me.Label101.Name = "Label101"
-        Me.Label102.Text = "None"
         Me.Label102.Name = "Label102"
-        Me.Label91.Text = "Cooked Noodles"
         Me.Label91.Name = "Label91"
-        Me.Label95.Text = "Hamburgers/HotDogs"
         Me.Label95.Name = "Label95"
-        Me.Label96.Text = "Major Parking Facility "
         Me.Label96.Name = "Label96"
-        Me.Label97.Text = "Other"
         Me.Label97.Name = "Label97"
-        Me.Label98.Text = "21. Outlet Proximity To: "
         Me.Label98.Name = "Label98"
         Me.GroupBox17.Name = "GroupBox17"
         Me.CheckBox22.Tag = "MISC_GOODS_OFFR"
@@ -466,387 +396,181 @@ Partial Class frmOnePAGER_JP1
         Me.butDORVANEXPrevious.Name = "butDORVANEXPrevious"
         Me.butDORVANEXNext.Text = "butDORVANEXNext"
         Me.butDORVANEXNext.Name = "butDORVANEXNext"
-        Me.chbLicenseRice.Text = "chbLicenseRice"
         Me.chbLicenseRice.Name = "chbLicenseRice"
-        Me.lblLicenseRice.Text = "lblLicenseRice"
         Me.lblLicenseRice.Name = "lblLicenseRice"
-        Me.GroupBox16.Controls.Add(Me.Label72)
-        Me.GroupBox16.Controls.Add(Me.Label75)
-        Me.GroupBox16.Controls.Add(Me.Label71)
-        Me.GroupBox16.Controls.Add(Me.Label74)
-        Me.GroupBox16.Controls.Add(Me.Label73)
-        Me.Label72.Location = New System.Drawing.Point(6, 18)
-        Me.Label72.Size = New System.Drawing.Size(150, 22)
-        Me.Label75.Location = New System.Drawing.Point(6, 44)
-        Me.Label75.Size = New System.Drawing.Size(150, 22)
-        Me.Label71.Location = New System.Drawing.Point(6, 70)
-        Me.Label71.Size = New System.Drawing.Size(150, 22)
-        Me.Label74.Location = New System.Drawing.Point(6, 96)
-        Me.Label74.Size = New System.Drawing.Size(150, 22)
-        Me.Label73.Location = New System.Drawing.Point(6, 122)
-        Me.Label73.Size = New System.Drawing.Size(150, 22)
-        Me.GroupBox16.Size = New System.Drawing.Size(300, 154)
-        Me.GroupBox20.Controls.Add(Me.Label112)
-        Me.GroupBox20.Controls.Add(Me.Label114)
-        Me.GroupBox20.Controls.Add(Me.Label110)
-        Me.GroupBox20.Controls.Add(Me.Label111)
-        Me.GroupBox20.Controls.Add(Me.Label107)
-        Me.GroupBox20.Controls.Add(Me.Label109)
-        Me.GroupBox20.Controls.Add(Me.Label105)
-        Me.GroupBox20.Controls.Add(Me.Label106)
-        Me.GroupBox20.Controls.Add(Me.Label103)
-        Me.GroupBox20.Controls.Add(Me.Label104)
-        Me.GroupBox20.Controls.Add(Me.Label108)
-        Me.Label112.Location = New System.Drawing.Point(6, 18)
-        Me.Label112.Size = New System.Drawing.Size(150, 22)
-        Me.Label114.Location = New System.Drawing.Point(6, 44)
-        Me.Label114.Size = New System.Drawing.Size(150, 22)
-        Me.Label110.Location = New System.Drawing.Point(6, 70)
-        Me.Label110.Size = New System.Drawing.Size(150, 22)
-        Me.Label111.Location = New System.Drawing.Point(6, 96)
-        Me.Label111.Size = New System.Drawing.Size(150, 22)
-        Me.Label107.Location = New System.Drawing.Point(6, 122)
-        Me.Label107.Size = New System.Drawing.Size(150, 22)
-        Me.Label109.Location = New System.Drawing.Point(6, 148)
-        Me.Label109.Size = New System.Drawing.Size(150, 22)
-        Me.Label105.Location = New System.Drawing.Point(6, 174)
-        Me.Label105.Size = New System.Drawing.Size(150, 22)
-        Me.Label106.Location = New System.Drawing.Point(6, 200)
-        Me.Label106.Size = New System.Drawing.Size(150, 22)
-        Me.Label103.Location = New System.Drawing.Point(6, 226)
-        Me.Label103.Size = New System.Drawing.Size(150, 22)
-        Me.Label104.Location = New System.Drawing.Point(6, 252)
-        Me.Label104.Size = New System.Drawing.Size(150, 22)
-        Me.Label108.Location = New System.Drawing.Point(6, 278)
-        Me.Label108.Size = New System.Drawing.Size(150, 22)
-        Me.GroupBox20.Size = New System.Drawing.Size(300, 310)
-        Me.GroupBox19.Controls.Add(Me.Label130)
-        Me.GroupBox19.Controls.Add(Me.ComboDORVANEX3)
-        Me.GroupBox19.Controls.Add(Me.ComboDORVANEX4)
-        Me.GroupBox19.Controls.Add(Me.TextBox71)
-        Me.GroupBox19.Controls.Add(Me.Label133)
-        Me.GroupBox19.Controls.Add(Me.TextBox57)
-        Me.GroupBox19.Controls.Add(Me.TextBox61)
-        Me.GroupBox19.Controls.Add(Me.TextBox62)
-        Me.GroupBox19.Controls.Add(Me.Label115)
-        Me.GroupBox19.Controls.Add(Me.Label116)
-        Me.GroupBox19.Controls.Add(Me.Label117)
-        Me.GroupBox19.Controls.Add(Me.Label119)
-        Me.GroupBox19.Controls.Add(Me.Label129)
-        Me.GroupBox19.Controls.Add(Me.Label123)
-        Me.GroupBox19.Controls.Add(Me.Label125)
-        Me.GroupBox19.Controls.Add(Me.Label126)
-        Me.GroupBox19.Controls.Add(Me.Label127)
-        Me.GroupBox19.Controls.Add(Me.Label128)
-        Me.GroupBox19.Controls.Add(Me.TextBox63)
-        Me.GroupBox19.Controls.Add(Me.TextBox64)
-        Me.GroupBox19.Controls.Add(Me.txtVol)
-        Me.GroupBox19.Controls.Add(Me.Label120)
-        Me.GroupBox19.Controls.Add(Me.Label121)
-        Me.GroupBox19.Controls.Add(Me.Label122)
-        Me.GroupBox19.Controls.Add(Me.Label124)
-        Me.Label130.Location = New System.Drawing.Point(6, 18)
-        Me.Label130.Size = New System.Drawing.Size(150, 22)
-        Me.ComboDORVANEX3.Location = New System.Drawing.Point(160, 18)
-        Me.ComboDORVANEX3.Size = New System.Drawing.Size(130, 22)
-        Me.ComboDORVANEX4.Location = New System.Drawing.Point(6, 44)
-        Me.ComboDORVANEX4.Size = New System.Drawing.Size(130, 22)
-        Me.TextBox71.Location = New System.Drawing.Point(6, 70)
-        Me.TextBox71.Size = New System.Drawing.Size(130, 22)
-        Me.Label133.Location = New System.Drawing.Point(6, 96)
-        Me.Label133.Size = New System.Drawing.Size(150, 22)
-        Me.TextBox57.Location = New System.Drawing.Point(160, 96)
-        Me.TextBox57.Size = New System.Drawing.Size(130, 22)
-        Me.TextBox61.Location = New System.Drawing.Point(6, 122)
-        Me.TextBox61.Size = New System.Drawing.Size(130, 22)
-        Me.TextBox62.Location = New System.Drawing.Point(6, 148)
-        Me.TextBox62.Size = New System.Drawing.Size(130, 22)
-        Me.Label115.Location = New System.Drawing.Point(6, 174)
-        Me.Label115.Size = New System.Drawing.Size(150, 22)
-        Me.Label116.Location = New System.Drawing.Point(6, 200)
-        Me.Label116.Size = New System.Drawing.Size(150, 22)
-        Me.Label117.Location = New System.Drawing.Point(6, 226)
-        Me.Label117.Size = New System.Drawing.Size(150, 22)
-        Me.Label119.Location = New System.Drawing.Point(6, 252)
-        Me.Label119.Size = New System.Drawing.Size(150, 22)
-        Me.Label129.Location = New System.Drawing.Point(6, 278)
-        Me.Label129.Size = New System.Drawing.Size(150, 22)
-        Me.Label123.Location = New System.Drawing.Point(6, 304)
-        Me.Label123.Size = New System.Drawing.Size(150, 22)
-        Me.Label125.Location = New System.Drawing.Point(6, 330)
-        Me.Label125.Size = New System.Drawing.Size(150, 22)
-        Me.Label126.Location = New System.Drawing.Point(6, 356)
-        Me.Label126.Size = New System.Drawing.Size(150, 22)
-        Me.Label127.Location = New System.Drawing.Point(6, 382)
-        Me.Label127.Size = New System.Drawing.Size(150, 22)
-        Me.Label128.Location = New System.Drawing.Point(6, 408)
-        Me.Label128.Size = New System.Drawing.Size(150, 22)
-        Me.TextBox63.Location = New System.Drawing.Point(160, 408)
-        Me.TextBox63.Size = New System.Drawing.Size(130, 22)
-        Me.TextBox64.Location = New System.Drawing.Point(6, 434)
-        Me.TextBox64.Size = New System.Drawing.Size(130, 22)
-        Me.txtVol.Location = New System.Drawing.Point(6, 460)
-        Me.txtVol.Size = New System.Drawing.Size(130, 22)
-        Me.Label120.Location = New System.Drawing.Point(6, 486)
-        Me.Label120.Size = New System.Drawing.Size(150, 22)
-        Me.Label121.Location = New System.Drawing.Point(6, 512)
-        Me.Label121.Size = New System.Drawing.Size(150, 22)
-        Me.Label122.Location = New System.Drawing.Point(6, 538)
-        Me.Label122.Size = New System.Drawing.Size(150, 22)
-        Me.Label124.Location = New System.Drawing.Point(6, 564)
-        Me.Label124.Size = New System.Drawing.Size(150, 22)
-        Me.GroupBox19.Size = New System.Drawing.Size(300, 596)
-        Me.GroupBox18.Controls.Add(Me.Label131)
-        Me.GroupBox18.Controls.Add(Me.Label99)
-        Me.GroupBox18.Controls.Add(Me.Label100)
-        Me.GroupBox18.Controls.Add(Me.Label101)
-        Me.GroupBox18.Controls.Add(Me.Label102)
-        Me.GroupBox18.Controls.Add(Me.Label91)
-        Me.GroupBox18.Controls.Add(Me.Label95)
-        Me.GroupBox18.Controls.Add(Me.Label96)
-        Me.GroupBox18.Controls.Add(Me.Label97)
-        Me.GroupBox18.Controls.Add(Me.Label98)
-        Me.Label131.Location = New System.Drawing.Point(6, 18)
-        Me.Label131.Size = New System.Drawing.Size(150, 22)
-        Me.Label99.Location = New System.Drawing.Point(6, 44)
-        Me.Label99.Size = New System.Drawing.Size(150, 22)
-        Me.Label100.Location = New System.Drawing.Point(6, 70)
-        Me.Label100.Size = New System.Drawing.Size(150, 22)
-        Me.Label101.Location = New System.Drawing.Point(6, 96)
-        Me.Label101.Size = New System.Drawing.Size(150, 22)
-        Me.Label102.Location = New System.Drawing.Point(6, 122)
-        Me.Label102.Size = New System.Drawing.Size(150, 22)
-        Me.Label91.Location = New System.Drawing.Point(6, 148)
-        Me.Label91.Size = New System.Drawing.Size(150, 22)
-        Me.Label95.Location = New System.Drawing.Point(6, 174)
-        Me.Label95.Size = New System.Drawing.Size(150, 22)
-        Me.Label96.Location = New System.Drawing.Point(6, 200)
-        Me.Label96.Size = New System.Drawing.Size(150, 22)
-        Me.Label97.Location = New System.Drawing.Point(6, 226)
-        Me.Label97.Size = New System.Drawing.Size(150, 22)
-        Me.Label98.Location = New System.Drawing.Point(6, 252)
-        Me.Label98.Size = New System.Drawing.Size(150, 22)
-        Me.GroupBox18.Size = New System.Drawing.Size(300, 284)
-        Me.GroupBox17.Controls.Add(Me.CheckBox22)
-        Me.GroupBox17.Controls.Add(Me.CheckBox21)
-        Me.GroupBox17.Controls.Add(Me.CheckBox20)
-        Me.CheckBox22.Location = New System.Drawing.Point(6, 18)
-        Me.CheckBox22.Size = New System.Drawing.Size(130, 22)
-        Me.CheckBox21.Location = New System.Drawing.Point(6, 44)
-        Me.CheckBox21.Size = New System.Drawing.Size(130, 22)
-        Me.CheckBox20.Location = New System.Drawing.Point(6, 70)
-        Me.CheckBox20.Size = New System.Drawing.Size(130, 22)
-        Me.GroupBox17.Size = New System.Drawing.Size(300, 102)
-        Me.TabPage1.Controls.Add(Me.CheckBox19)
-        Me.TabPage1.Controls.Add(Me.CheckBox18)
-        Me.TabPage1.Controls.Add(Me.CheckBox16)
-        Me.TabPage1.Controls.Add(Me.CheckBox15)
-        Me.TabPage1.Controls.Add(Me.CheckBox14)
-        Me.TabPage1.Controls.Add(Me.CheckBox10)
-        Me.TabPage1.Controls.Add(Me.Label92)
-        Me.TabPage1.Controls.Add(Me.Label93)
-        Me.TabPage1.Controls.Add(Me.Label94)
-        Me.TabPage1.Controls.Add(Me.Label90)
-        Me.TabPage1.Controls.Add(Me.Label84)
-        Me.TabPage1.Controls.Add(Me.Label86)
-        Me.TabPage1.Controls.Add(Me.Label87)
-        Me.TabPage1.Controls.Add(Me.Label88)
-        Me.TabPage1.Controls.Add(Me.Label78)
-        Me.TabPage1.Controls.Add(Me.Label83)
-        Me.TabPage1.Controls.Add(Me.Label76)
-        Me.TabPage1.Controls.Add(Me.ComboDORVANEX14)
-        Me.TabPage1.Controls.Add(Me.ComboDORVANEX1)
-        Me.TabPage1.Controls.Add(Me.Label21)
-        Me.TabPage1.Controls.Add(Me.Label15)
-        Me.TabPage1.Controls.Add(Me.CheckBox37)
-        Me.TabPage1.Controls.Add(Me.Label80)
-        Me.TabPage1.Controls.Add(Me.CheckBox12)
-        Me.TabPage1.Controls.Add(Me.Label79)
-        Me.TabPage1.Controls.Add(Me.CheckBox11)
-        Me.TabPage1.Controls.Add(Me.Label77)
-        Me.TabPage1.Controls.Add(Me.CheckBox9)
-        Me.TabPage1.Controls.Add(Me.Label20)
-        Me.TabPage1.Controls.Add(Me.CheckBox8)
-        Me.TabPage1.Controls.Add(Me.Label16)
-        Me.TabPage1.Controls.Add(Me.CheckBox7)
-        Me.TabPage1.Controls.Add(Me.Label3)
-        Me.TabPage1.Controls.Add(Me.Label81)
-        Me.TabPage1.Controls.Add(Me.TextBox1)
-        Me.TabPage1.Controls.Add(Me.Label82)
-        Me.TabPage1.Controls.Add(Me.Label141)
-        Me.TabPage1.Controls.Add(Me.Label55)
-        Me.TabPage1.Controls.Add(Me.Label139)
-        Me.TabPage1.Controls.Add(Me.TextBox9)
-        Me.TabPage1.Controls.Add(Me.Label47)
-        Me.TabPage1.Controls.Add(Me.CheckBox29)
-        Me.TabPage1.Controls.Add(Me.Label85)
-        Me.TabPage1.Controls.Add(Me.CheckBox34)
-        Me.TabPage1.Controls.Add(Me.Label89)
-        Me.TabPage1.Controls.Add(Me.CheckBox13)
-        Me.TabPage1.Controls.Add(Me.Label134)
-        Me.TabPage1.Controls.Add(Me.CheckBox17)
-        Me.TabPage1.Controls.Add(Me.Label137)
-        Me.TabPage1.Controls.Add(Me.TextBox16)
-        Me.TabPage1.Controls.Add(Me.Label138)
-        Me.TabPage1.Controls.Add(Me.txtOUTL_ID)
-        Me.TabPage1.Controls.Add(Me.GroupBox16)
-        Me.CheckBox19.Location = New System.Drawing.Point(6, 6)
-        Me.CheckBox19.Size = New System.Drawing.Size(130, 22)
-        Me.CheckBox18.Location = New System.Drawing.Point(6, 32)
-        Me.CheckBox18.Size = New System.Drawing.Size(130, 22)
-        Me.CheckBox16.Location = New System.Drawing.Point(6, 58)
-        Me.CheckBox16.Size = New System.Drawing.Size(130, 22)
-        Me.CheckBox15.Location = New System.Drawing.Point(6, 84)
-        Me.CheckBox15.Size = New System.Drawing.Size(130, 22)
-        Me.CheckBox14.Location = New System.Drawing.Point(6, 110)
-        Me.CheckBox14.Size = New System.Drawing.Size(130, 22)
-        Me.CheckBox10.Location = New System.Drawing.Point(6, 136)
-        Me.CheckBox10.Size = New System.Drawing.Size(130, 22)
-        Me.Label92.Location = New System.Drawing.Point(6, 162)
-        Me.Label92.Size = New System.Drawing.Size(150, 22)
-        Me.Label93.Location = New System.Drawing.Point(6, 188)
-        Me.Label93.Size = New System.Drawing.Size(150, 22)
-        Me.Label94.Location = New System.Drawing.Point(6, 214)
-        Me.Label94.Size = New System.Drawing.Size(150, 22)
-        Me.Label90.Location = New System.Drawing.Point(6, 240)
-        Me.Label90.Size = New System.Drawing.Size(150, 22)
-        Me.Label84.Location = New System.Drawing.Point(6, 266)
-        Me.Label84.Size = New System.Drawing.Size(150, 22)
-        Me.Label86.Location = New System.Drawing.Point(6, 292)
-        Me.Label86.Size = New System.Drawing.Size(150, 22)
-        Me.Label87.Location = New System.Drawing.Point(6, 318)
-        Me.Label87.Size = New System.Drawing.Size(150, 22)
-        Me.Label88.Location = New System.Drawing.Point(6, 344)
-        Me.Label88.Size = New System.Drawing.Size(150, 22)
-        Me.Label78.Location = New System.Drawing.Point(6, 370)
-        Me.Label78.Size = New System.Drawing.Size(150, 22)
-        Me.Label83.Location = New System.Drawing.Point(6, 396)
-        Me.Label83.Size = New System.Drawing.Size(150, 22)
-        Me.Label76.Location = New System.Drawing.Point(6, 422)
-        Me.Label76.Size = New System.Drawing.Size(150, 22)
-        Me.ComboDORVANEX14.Location = New System.Drawing.Point(160, 422)
-        Me.ComboDORVANEX14.Size = New System.Drawing.Size(130, 22)
-        Me.ComboDORVANEX1.Location = New System.Drawing.Point(6, 448)
-        Me.ComboDORVANEX1.Size = New System.Drawing.Size(130, 22)
-        Me.Label21.Location = New System.Drawing.Point(6, 474)
-        Me.Label21.Size = New System.Drawing.Size(150, 22)
-        Me.Label15.Location = New System.Drawing.Point(6, 500)
-        Me.Label15.Size = New System.Drawing.Size(150, 22)
-        Me.CheckBox37.Location = New System.Drawing.Point(160, 500)
-        Me.CheckBox37.Size = New System.Drawing.Size(130, 22)
-        Me.Label80.Location = New System.Drawing.Point(6, 526)
-        Me.Label80.Size = New System.Drawing.Size(150, 22)
-        Me.CheckBox12.Location = New System.Drawing.Point(160, 526)
-        Me.CheckBox12.Size = New System.Drawing.Size(130, 22)
-        Me.Label79.Location = New System.Drawing.Point(6, 552)
-        Me.Label79.Size = New System.Drawing.Size(150, 22)
-        Me.CheckBox11.Location = New System.Drawing.Point(160, 552)
-        Me.CheckBox11.Size = New System.Drawing.Size(130, 22)
-        Me.Label77.Location = New System.Drawing.Point(6, 578)
-        Me.Label77.Size = New System.Drawing.Size(150, 22)
-        Me.CheckBox9.Location = New System.Drawing.Point(160, 578)
-        Me.CheckBox9.Size = New System.Drawing.Size(130, 22)
-        Me.Label20.Location = New System.Drawing.Point(6, 604)
-        Me.Label20.Size = New System.Drawing.Size(150, 22)
-        Me.CheckBox8.Location = New System.Drawing.Point(160, 604)
-        Me.CheckBox8.Size = New System.Drawing.Size(130, 22)
-        Me.Label16.Location = New System.Drawing.Point(6, 630)
-        Me.Label16.Size = New System.Drawing.Size(150, 22)
-        Me.CheckBox7.Location = New System.Drawing.Point(160, 630)
-        Me.CheckBox7.Size = New System.Drawing.Size(130, 22)
-        Me.Label3.Location = New System.Drawing.Point(6, 656)
-        Me.Label3.Size = New System.Drawing.Size(150, 22)
-        Me.Label81.Location = New System.Drawing.Point(6, 682)
-        Me.Label81.Size = New System.Drawing.Size(150, 22)
-        Me.TextBox1.Location = New System.Drawing.Point(160, 682)
-        Me.TextBox1.Size = New System.Drawing.Size(130, 22)
-        Me.Label82.Location = New System.Drawing.Point(6, 708)
-        Me.Label82.Size = New System.Drawing.Size(150, 22)
-        Me.Label141.Location = New System.Drawing.Point(6, 734)
-        Me.Label141.Size = New System.Drawing.Size(150, 22)
-        Me.Label55.Location = New System.Drawing.Point(6, 760)
-        Me.Label55.Size = New System.Drawing.Size(150, 22)
-        Me.Label139.Location = New System.Drawing.Point(6, 786)
-        Me.Label139.Size = New System.Drawing.Size(150, 22)
-        Me.TextBox9.Location = New System.Drawing.Point(160, 786)
-        Me.TextBox9.Size = New System.Drawing.Size(130, 22)
-        Me.Label47.Location = New System.Drawing.Point(6, 812)
-        Me.Label47.Size = New System.Drawing.Size(150, 22)
-        Me.CheckBox29.Location = New System.Drawing.Point(160, 812)
-        Me.CheckBox29.Size = New System.Drawing.Size(130, 22)
-        Me.Label85.Location = New System.Drawing.Point(6, 838)
-        Me.Label85.Size = New System.Drawing.Size(150, 22)
-        Me.CheckBox34.Location = New System.Drawing.Point(160, 838)
-        Me.CheckBox34.Size = New System.Drawing.Size(130, 22)
-        Me.Label89.Location = New System.Drawing.Point(6, 864)
-        Me.Label89.Size = New System.Drawing.Size(150, 22)
-        Me.CheckBox13.Location = New System.Drawing.Point(160, 864)
-        Me.CheckBox13.Size = New System.Drawing.Size(130, 22)
-        Me.Label134.Location = New System.Drawing.Point(6, 890)
-        Me.Label134.Size = New System.Drawing.Size(150, 22)
-        Me.CheckBox17.Location = New System.Drawing.Point(160, 890)
-        Me.CheckBox17.Size = New System.Drawing.Size(130, 22)
-        Me.Label137.Location = New System.Drawing.Point(6, 916)
-        Me.Label137.Size = New System.Drawing.Size(150, 22)
-        Me.TextBox16.Location = New System.Drawing.Point(160, 916)
-        Me.TextBox16.Size = New System.Drawing.Size(130, 22)
-        Me.Label138.Location = New System.Drawing.Point(6, 942)
-        Me.Label138.Size = New System.Drawing.Size(150, 22)
-        Me.txtOUTL_ID.Location = New System.Drawing.Point(160, 942)
-        Me.txtOUTL_ID.Size = New System.Drawing.Size(130, 22)
+        Me.Label110.Text = "Store ID"
+        Me.Label110.Location = New System.Drawing.Point(6, 6)
+        Me.Label110.Size = New System.Drawing.Size(140, 22)
+        Me.txtOUTL_ID.Location = New System.Drawing.Point(150, 6)
+        Me.txtOUTL_ID.Size = New System.Drawing.Size(150, 22)
+        Me.Label109.Text = "Address Kanji"
+        Me.Label109.Location = New System.Drawing.Point(6, 32)
+        Me.Label109.Size = New System.Drawing.Size(140, 22)
+        Me.TextBox1.Location = New System.Drawing.Point(150, 32)
+        Me.TextBox1.Size = New System.Drawing.Size(150, 22)
+        Me.Label15.Text = "Shukei Name"
+        Me.Label15.Location = New System.Drawing.Point(6, 58)
+        Me.Label15.Size = New System.Drawing.Size(140, 22)
+        Me.ComboDORVANEX1.Location = New System.Drawing.Point(150, 58)
+        Me.ComboDORVANEX1.Size = New System.Drawing.Size(150, 22)
+        Me.Label21.Text = "Region"
+        Me.Label21.Location = New System.Drawing.Point(6, 84)
+        Me.Label21.Size = New System.Drawing.Size(140, 22)
+        Me.ComboDORVANEX14.Location = New System.Drawing.Point(150, 84)
+        Me.ComboDORVANEX14.Size = New System.Drawing.Size(150, 22)
+        Me.GroupBox16.Text = "23. Hot Chef - Seicomart Only"
+        Me.CheckBox17.Text = "Entrance"
+        Me.CheckBox17.Location = New System.Drawing.Point(6, 20)
+        Me.CheckBox17.Size = New System.Drawing.Size(294, 22)
+        Me.CheckBox13.Text = "Bakery"
+        Me.CheckBox13.Location = New System.Drawing.Point(6, 46)
+        Me.CheckBox13.Size = New System.Drawing.Size(294, 22)
+        Me.CheckBox34.Text = "Fresh coffee"
+        Me.CheckBox34.Location = New System.Drawing.Point(6, 72)
+        Me.CheckBox34.Size = New System.Drawing.Size(294, 22)
+        Me.CheckBox29.Text = "Eat-In"
+        Me.CheckBox29.Location = New System.Drawing.Point(6, 98)
+        Me.CheckBox29.Size = New System.Drawing.Size(294, 22)
+        Me.Label3.Text = "Width"
+        Me.Label3.Location = New System.Drawing.Point(6, 124)
+        Me.Label3.Size = New System.Drawing.Size(140, 22)
+        Me.TextBox9.Location = New System.Drawing.Point(150, 124)
+        Me.TextBox9.Size = New System.Drawing.Size(150, 22)
+        Me.Label134.Text = "Sales"
+        Me.Label134.Location = New System.Drawing.Point(6, 150)
+        Me.Label134.Size = New System.Drawing.Size(140, 22)
+        Me.TextBox16.Location = New System.Drawing.Point(150, 150)
+        Me.TextBox16.Size = New System.Drawing.Size(150, 22)
+        Me.GroupBox16.Controls.AddRange(New System.Windows.Forms.Control() {Me.CheckBox17, Me.CheckBox13, Me.CheckBox34, Me.CheckBox29, Me.Label3, Me.TextBox9, Me.Label134, Me.TextBox16})
+        Me.GroupBox16.Location = New System.Drawing.Point(314, 6)
+        Me.GroupBox16.Size = New System.Drawing.Size(306, 178)
+        Me.GroupBox18.Text = "20. License for Required Items"
+        Me.chbLicenseRice.Text = "Rice"
+        Me.chbLicenseRice.Location = New System.Drawing.Point(6, 20)
+        Me.chbLicenseRice.Size = New System.Drawing.Size(294, 22)
+        Me.GroupBox18.Controls.AddRange(New System.Windows.Forms.Control() {Me.chbLicenseRice})
+        Me.GroupBox18.Location = New System.Drawing.Point(314, 190)
+        Me.GroupBox18.Size = New System.Drawing.Size(306, 48)
+        Me.TabPage1.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label110, Me.txtOUTL_ID, Me.Label109, Me.TextBox1, Me.Label15, Me.ComboDORVANEX1, Me.Label21, Me.ComboDORVANEX14,
+            Me.GroupBox16, Me.GroupBox18})
         Me.TabPage1.AutoScroll = True
-        Me.GroupBox16.Location = New System.Drawing.Point(6, 968)
-        Me.GroupBox16.PerformLayout()
-        Me.TabPage3.Controls.Add(Me.GroupBox20)
-        Me.TabPage3.Controls.Add(Me.GroupBox19)
-        Me.TabPage3.Controls.Add(Me.GroupBox18)
-        Me.TabPage3.Controls.Add(Me.GroupBox17)
+        Me.GroupBox17.Text = "22. Products Offered"
+        Me.CheckBox10.Text = "Raw Noodles"
+        Me.CheckBox10.Location = New System.Drawing.Point(6, 20)
+        Me.CheckBox10.Size = New System.Drawing.Size(294, 22)
+        Me.CheckBox14.Text = "Frozen Food"
+        Me.CheckBox14.Location = New System.Drawing.Point(6, 46)
+        Me.CheckBox14.Size = New System.Drawing.Size(294, 22)
+        Me.CheckBox15.Text = "Ice Cream"
+        Me.CheckBox15.Location = New System.Drawing.Point(6, 72)
+        Me.CheckBox15.Size = New System.Drawing.Size(294, 22)
+        Me.CheckBox16.Text = "Beverages, Water"
+        Me.CheckBox16.Location = New System.Drawing.Point(6, 98)
+        Me.CheckBox16.Size = New System.Drawing.Size(294, 22)
+        Me.CheckBox18.Text = "Sweets"
+        Me.CheckBox18.Location = New System.Drawing.Point(6, 124)
+        Me.CheckBox18.Size = New System.Drawing.Size(294, 22)
+        Me.CheckBox19.Text = "Spices"
+        Me.CheckBox19.Location = New System.Drawing.Point(6, 150)
+        Me.CheckBox19.Size = New System.Drawing.Size(294, 22)
+        Me.CheckBox20.Text = "Seaweeds"
+        Me.CheckBox20.Location = New System.Drawing.Point(6, 176)
+        Me.CheckBox20.Size = New System.Drawing.Size(294, 22)
+        Me.CheckBox21.Text = "Luxury Goods"
+        Me.CheckBox21.Location = New System.Drawing.Point(6, 202)
+        Me.CheckBox21.Size = New System.Drawing.Size(294, 22)
+        Me.CheckBox22.Text = "Miscellaneous"
+        Me.CheckBox22.Location = New System.Drawing.Point(6, 228)
+        Me.CheckBox22.Size = New System.Drawing.Size(294, 22)
+        Me.CheckBox7.Text = "Lunch box"
+        Me.CheckBox7.Location = New System.Drawing.Point(6, 254)
+        Me.CheckBox7.Size = New System.Drawing.Size(294, 22)
+        Me.CheckBox8.Text = "Rice Ball"
+        Me.CheckBox8.Location = New System.Drawing.Point(6, 280)
+        Me.CheckBox8.Size = New System.Drawing.Size(294, 22)
+        Me.CheckBox9.Text = "Kei goods"
+        Me.CheckBox9.Location = New System.Drawing.Point(6, 306)
+        Me.CheckBox9.Size = New System.Drawing.Size(294, 22)
+        Me.CheckBox11.Text = "Fresh Baked Bread"
+        Me.CheckBox11.Location = New System.Drawing.Point(6, 332)
+        Me.CheckBox11.Size = New System.Drawing.Size(294, 22)
+        Me.CheckBox12.Text = "Fresh Brewed Coffee"
+        Me.CheckBox12.Location = New System.Drawing.Point(6, 358)
+        Me.CheckBox12.Size = New System.Drawing.Size(294, 22)
+        Me.CheckBox37.Text = "Service Ticket Sales"
+        Me.CheckBox37.Location = New System.Drawing.Point(6, 384)
+        Me.CheckBox37.Size = New System.Drawing.Size(294, 22)
+        Me.GroupBox17.Controls.AddRange(New System.Windows.Forms.Control() {Me.CheckBox10, Me.CheckBox14, Me.CheckBox15, Me.CheckBox16, Me.CheckBox18, Me.CheckBox19, Me.CheckBox20, Me.CheckBox21,
+            Me.CheckBox22, Me.CheckBox7, Me.CheckBox8, Me.CheckBox9, Me.CheckBox11, Me.CheckBox12, Me.CheckBox37})
+        Me.GroupBox17.Location = New System.Drawing.Point(6, 6)
+        Me.GroupBox17.Size = New System.Drawing.Size(306, 412)
+        Me.GroupBox19.Text = "24. Annual Sales Estimate ( 1000 Yens)"
+        Me.Label137.Text = "Annual CVS ( 000 )"
+        Me.Label137.Location = New System.Drawing.Point(6, 20)
+        Me.Label137.Size = New System.Drawing.Size(140, 22)
+        Me.txtVol.Location = New System.Drawing.Point(150, 20)
+        Me.txtVol.Size = New System.Drawing.Size(150, 22)
+        Me.Label131.Text = "Last Year"
+        Me.Label131.Location = New System.Drawing.Point(6, 46)
+        Me.Label131.Size = New System.Drawing.Size(140, 22)
+        Me.TextBox64.Location = New System.Drawing.Point(150, 46)
+        Me.TextBox64.Size = New System.Drawing.Size(150, 22)
+        Me.Label129.Text = "Two Years Ago"
+        Me.Label129.Location = New System.Drawing.Point(6, 72)
+        Me.Label129.Size = New System.Drawing.Size(140, 22)
+        Me.TextBox63.Location = New System.Drawing.Point(150, 72)
+        Me.TextBox63.Size = New System.Drawing.Size(150, 22)
+        Me.GroupBox19.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label137, Me.txtVol, Me.Label131, Me.TextBox64, Me.Label129, Me.TextBox63})
+        Me.GroupBox19.Location = New System.Drawing.Point(314, 6)
+        Me.GroupBox19.Size = New System.Drawing.Size(306, 100)
+        Me.GroupBox20.Text = "25. Newbuild / Alter / Close"
+        Me.Label127.Text = "Date Opened"
+        Me.Label127.Location = New System.Drawing.Point(6, 20)
+        Me.Label127.Size = New System.Drawing.Size(140, 22)
+        Me.TextBox62.Location = New System.Drawing.Point(150, 20)
+        Me.TextBox62.Size = New System.Drawing.Size(150, 22)
+        Me.Label126.Text = "Date Rehab"
+        Me.Label126.Location = New System.Drawing.Point(6, 46)
+        Me.Label126.Size = New System.Drawing.Size(140, 22)
+        Me.TextBox61.Location = New System.Drawing.Point(150, 46)
+        Me.TextBox61.Size = New System.Drawing.Size(150, 22)
+        Me.Label125.Text = "Date Closed"
+        Me.Label125.Location = New System.Drawing.Point(6, 72)
+        Me.Label125.Size = New System.Drawing.Size(140, 22)
+        Me.TextBox57.Location = New System.Drawing.Point(150, 72)
+        Me.TextBox57.Size = New System.Drawing.Size(150, 22)
+        Me.Label133.Text = "Survey Date"
+        Me.Label133.Location = New System.Drawing.Point(6, 98)
+        Me.Label133.Size = New System.Drawing.Size(140, 22)
+        Me.TextBox71.Location = New System.Drawing.Point(150, 98)
+        Me.TextBox71.Size = New System.Drawing.Size(150, 22)
+        Me.Label130.Text = "Decay curve"
+        Me.Label130.Location = New System.Drawing.Point(6, 124)
+        Me.Label130.Size = New System.Drawing.Size(140, 22)
+        Me.ComboDORVANEX3.Location = New System.Drawing.Point(150, 124)
+        Me.ComboDORVANEX3.Size = New System.Drawing.Size(150, 22)
+        Me.GroupBox20.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label127, Me.TextBox62, Me.Label126, Me.TextBox61, Me.Label125, Me.TextBox57, Me.Label133, Me.TextBox71,
+            Me.Label130, Me.ComboDORVANEX3})
+        Me.GroupBox20.Location = New System.Drawing.Point(314, 112)
+        Me.GroupBox20.Size = New System.Drawing.Size(306, 152)
+        Me.TabPage3.Controls.AddRange(New System.Windows.Forms.Control() {Me.GroupBox17, Me.GroupBox19, Me.GroupBox20})
         Me.TabPage3.AutoScroll = True
-        Me.GroupBox20.Location = New System.Drawing.Point(6, 6)
-        Me.GroupBox20.PerformLayout()
-        Me.GroupBox19.Location = New System.Drawing.Point(312, 6)
-        Me.GroupBox19.PerformLayout()
-        Me.GroupBox18.Location = New System.Drawing.Point(618, 6)
-        Me.GroupBox18.PerformLayout()
-        Me.GroupBox17.Location = New System.Drawing.Point(618, 278)
-        Me.GroupBox17.PerformLayout()
         Me.TabControl1.Controls.Add(Me.TabPage1)
         Me.TabControl1.Controls.Add(Me.TabPage3)
         Dim pnlNoColumn As New System.Windows.Forms.Panel()
         pnlNoColumn.Visible = False
-        pnlNoColumn.Controls.Add(Me.CheckBox6)
-        pnlNoColumn.Controls.Add(Me.ComboBox16)
-        pnlNoColumn.Controls.Add(Me.ComboBox17)
-        pnlNoColumn.Controls.Add(Me.ComboBox18)
-        pnlNoColumn.Controls.Add(Me.ComboBox19)
-        pnlNoColumn.Controls.Add(Me.ComboBox21)
-        pnlNoColumn.Controls.Add(Me.ComboBox22)
-        pnlNoColumn.Controls.Add(Me.ComboBox29)
-        pnlNoColumn.Controls.Add(Me.ComboBox30)
-        pnlNoColumn.Controls.Add(Me.ComboBox31)
-        pnlNoColumn.Controls.Add(Me.ComboBox32)
-        pnlNoColumn.Controls.Add(Me.ComboBox33)
-        pnlNoColumn.Controls.Add(Me.ComboBox34)
-        pnlNoColumn.Controls.Add(Me.ComboBox35)
-        pnlNoColumn.Controls.Add(Me.ComboBox36)
-        pnlNoColumn.Controls.Add(Me.ComboBox37)
-        pnlNoColumn.Controls.Add(Me.ComboBox38)
-        pnlNoColumn.Controls.Add(Me.ComboDORVANEX10)
-        pnlNoColumn.Controls.Add(Me.ComboDORVANEX11)
-        pnlNoColumn.Controls.Add(Me.ComboDORVANEX12)
-        pnlNoColumn.Controls.Add(Me.ComboDORVANEX13)
-        pnlNoColumn.Controls.Add(Me.ComboDORVANEX15)
-        pnlNoColumn.Controls.Add(Me.ComboDORVANEX16)
-        pnlNoColumn.Controls.Add(Me.ComboDORVANEX17)
-        pnlNoColumn.Controls.Add(Me.ComboDORVANEX18)
-        pnlNoColumn.Controls.Add(Me.ComboDORVANEX6)
-        pnlNoColumn.Controls.Add(Me.ComboDORVANEX7)
-        pnlNoColumn.Controls.Add(Me.ComboDORVANEX8)
-        pnlNoColumn.Controls.Add(Me.ComboDORVANEX9)
-        pnlNoColumn.Controls.Add(Me.TextBox26)
-        pnlNoColumn.Controls.Add(Me.TextBox68)
-        pnlNoColumn.Controls.Add(Me.TextBox69)
-        pnlNoColumn.Controls.Add(Me.TextBox70)
+        pnlNoColumn.Controls.AddRange(New System.Windows.Forms.Control() {Me.CheckBox6, Me.ComboBox21, Me.ComboBox22, Me.ComboBox16, Me.ComboBox17, Me.ComboBox18, Me.ComboBox19, Me.ComboBox29,
+            Me.ComboBox30, Me.ComboBox31, Me.ComboBox32, Me.ComboBox33, Me.ComboBox34, Me.ComboBox35, Me.ComboBox36, Me.ComboBox37,
+            Me.ComboBox38, Me.ComboDORVANEX10, Me.ComboDORVANEX11, Me.ComboDORVANEX12, Me.ComboDORVANEX13, Me.ComboDORVANEX15, Me.ComboDORVANEX16, Me.ComboDORVANEX17,
+            Me.ComboDORVANEX18, Me.ComboDORVANEX4, Me.ComboDORVANEX6, Me.ComboDORVANEX7, Me.ComboDORVANEX8, Me.ComboDORVANEX9, Me.Label100, Me.Label101,
+            Me.Label102, Me.Label103, Me.Label104, Me.Label105, Me.Label106, Me.Label107, Me.Label108, Me.Label111,
+            Me.Label112, Me.Label114, Me.Label115, Me.Label116, Me.Label117, Me.Label119, Me.Label120, Me.Label121,
+            Me.Label122, Me.Label123, Me.Label124, Me.Label128, Me.Label138, Me.Label139, Me.Label141, Me.Label16,
+            Me.Label20, Me.Label47, Me.Label55, Me.Label71, Me.Label72, Me.Label73, Me.Label74, Me.Label75,
+            Me.Label76, Me.Label77, Me.Label78, Me.Label79, Me.Label80, Me.Label81, Me.Label82, Me.Label83,
+            Me.Label84, Me.Label85, Me.Label86, Me.Label87, Me.Label88, Me.Label89, Me.Label90, Me.Label91,
+            Me.Label92, Me.Label93, Me.Label94, Me.Label95, Me.Label96, Me.Label97, Me.Label98, Me.Label99,
+            Me.lblLicenseRice, Me.TextBox26, Me.TextBox68, Me.TextBox69, Me.TextBox70})
         Me.Controls.Add(pnlNoColumn)
         Me.Save.Text = "Save"
         Me.ErrorCheck.Text = "Error Check"
@@ -858,12 +582,7 @@ Partial Class frmOnePAGER_JP1
         Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Save, Me.ErrorCheck, Me.PrintMenu})
         Me.Form_Header.Location = New System.Drawing.Point(8, 28)
         Me.Form_Header.Size = New System.Drawing.Size(500, 22)
-        Me.chbLicenseRice.Location = New System.Drawing.Point(520, 28)
-        Me.chbLicenseRice.Size = New System.Drawing.Size(20, 22)
         Me.chbLicenseRice.Tag = "LICENSE_RICE"
-        Me.lblLicenseRice.Location = New System.Drawing.Point(544, 28)
-        Me.lblLicenseRice.Size = New System.Drawing.Size(120, 22)
-        Me.lblLicenseRice.Text = "Rice"
         Me.butDORVANEXPrevious.Location = New System.Drawing.Point(700, 26)
         Me.butDORVANEXPrevious.Size = New System.Drawing.Size(40, 24)
         Me.butDORVANEXPrevious.Text = "<"
@@ -880,8 +599,6 @@ Partial Class frmOnePAGER_JP1
         Me.Controls.Add(Me.TabControl1)
         Me.Controls.Add(Me.DataGridView1)
         Me.Controls.Add(Me.Form_Header)
-        Me.Controls.Add(Me.chbLicenseRice)
-        Me.Controls.Add(Me.lblLicenseRice)
         Me.Controls.Add(Me.butDORVANEXPrevious)
         Me.Controls.Add(Me.butDORVANEXNext)
         Me.Controls.Add(Me.MenuStrip1)
