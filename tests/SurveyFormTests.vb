@@ -491,6 +491,7 @@ Public Class SurveyFormTests
             Assert.Equal("Store Attributes: 62001 / Uno", f.Text)
             Assert.Equal({"50", "1"}, {f.txtVol.Text, CStr(f.Tipo_Tactica.SelectedIndex)})
             Assert.True(f.CheckBox14.Checked)
+            Assert.Equal({"Uno", "PUMA", "10.5", "-66.9"}, {f.TextBox7.Text, f.cboCVSBrand.Text, f.TextBox2.Text, f.TextBox6.Text})
             f.mycomboicon.SelectedIndex = 1
             Assert.Equal("Store Attributes: 62002 / Dos", f.Text)
             Assert.Equal("80", f.txtVol.Text)
@@ -505,9 +506,9 @@ Public Class SurveyFormTests
             Dim f = OpenTacticStore(main, 62001)
             f.txtVol.Text = "65" : f.CheckBox14.Checked = False : f.Tipo_Tactica.SelectedIndex = 3
             Modal(Sub() f.Save.PerformClick())
-            Dim r = BraviVel.BD.QueryView("select P1_VOL, FROZEN_OFFR, TAC_TYPE from OUTL_TAC where TACTIC_ID=6201 order by OUTL_ID").Rows
-            Assert.Equal({"65", "0", "3"}, r(0).ItemArray.Select(Function(x) CStr(x)))
-            Assert.Equal({"80", "0", "0"}, r(1).ItemArray.Select(Function(x) CStr(x)))
+            Dim r = BraviVel.BD.QueryView("select P1_VOL, FROZEN_OFFR, TAC_TYPE, OUTL_NAME, P1_BR_NAME, LATY_NUM, LONX_NUM from OUTL_TAC where TACTIC_ID=6201 order by OUTL_ID").Rows
+            Assert.Equal({"65", "0", "3", "Uno", "PUMA", "10.5", "-66.9"}, r(0).ItemArray.Select(Function(x) CStr(x)))
+            Assert.Equal({"80", "0", "0"}, r(1).ItemArray.Take(3).Select(Function(x) CStr(x)))
             Assert.Empty(Modal(Sub() f.Close()))
         Finally
             CloseAll()
@@ -560,8 +561,8 @@ Public Class SurveyFormTests
             f.Tipo_Tactica.SelectedIndex = 1
             Modal(Sub() f.CreateTactic.PerformClick(), "S6 Nueva")
             Dim id = CInt(Db.Scalar("select TACTIC_ID from TACTIC where TACTIC_DESC='S6 Nueva'"))
-            Dim r = BraviVel.BD.QueryView("select OUTL_ID, P1_VOL, TAC_TYPE from OUTL_TAC where TACTIC_ID=" & id).Rows
-            Assert.Equal({"62002", "80", "1"}, r(0).ItemArray.Select(Function(x) CStr(x)))
+            Dim r = BraviVel.BD.QueryView("select OUTL_ID, P1_VOL, TAC_TYPE, OUTL_NAME, P1_BR_NAME, LATY_NUM, LONX_NUM from OUTL_TAC where TACTIC_ID=" & id).Rows
+            Assert.Equal({"62002", "80", "1", "Dos", "PUMA", "10.52", "-66.92"}, r(0).ItemArray.Select(Function(x) CStr(x)))
             Assert.False(f.Visible)
         Finally
             CloseAll()
