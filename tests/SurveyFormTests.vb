@@ -590,9 +590,9 @@ Public Class SurveyFormTests
         Try
             Dim f = OpenTacticStore(main, 62001)
             Modal(Sub() f.TSB_TEMPLATE.PerformClick(), "", "S6 Plantilla")
-            Assert.Equal("50", CStr(Db.Scalar("select P1_VOL from OUTL_TEMPLATE where PLANTILLA_NAME='S6 Plantilla'")))
-            f.mycomboicon.SelectedIndex = 1
-            f.cbo_Templates.Items.Add("S6 Plantilla")
+            Modal(Sub() f.Close())
+            f = OpenTacticStore(main, 62002)
+            Assert.Contains("S6 Plantilla", f.cbo_Templates.Items.Cast(Of Object)().Select(Function(x) CStr(x)))
             Modal(Sub() f.cbo_Templates.SelectedItem = "S6 Plantilla", "")
             Assert.Equal({"50", "62,002"}, {f.txtVol.Text, f.txtStore.Text})
             Assert.True(f.CheckBox14.Checked)
