@@ -247,7 +247,7 @@ Partial Public Class frm_DORVANEXMain
             ' the survey version, which offers no choice of product, starts on it too.
             If DT_TEMP.Rows.Count > 0 Then
                 Active_Product = DT_TEMP.Rows(0)("REF_PROD")
-                Active_Product_Name = DT_TEMP.Rows(0)("ABREVIACION")
+                Active_Product_Name = DT_TEMP.Rows(0)("ABREVIACION").ToString
             End If
             If app_for_ZalviRex Then
                 ' do nothing
