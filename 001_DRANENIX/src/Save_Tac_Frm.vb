@@ -1,5 +1,3 @@
-Imports MySql.Data.MySqlClient
-
 ''' <summary>
 ''' Globals of the JP store-attribute window (frmRO_JP) for new stores and new tactics.
 ''' </summary>
@@ -50,22 +48,9 @@ Public Class Save_Tac_Frm
     Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
         Dim name As String = txtName.Text.Trim
         If name = "" Then MsgBox("tactic name cannot be empty") : Exit Sub
-        Using c As New MySqlConnection(BraviVel.BD.getConnecionString())
-            c.Open()
-            Using q As New MySqlCommand("select count(*) from TACTIC where TACTIC_DESC=@n", c)
-                q.Parameters.AddWithValue("@n", name)
-                If CInt(q.ExecuteScalar()) > 0 Then MsgBox("A tactic with this name already exists") : Exit Sub
-            End Using
-            Using q As New MySqlCommand("select ifnull(max(TACTIC_ID),0)+1 from TACTIC", c)
-                New_Tactic_id = CInt(q.ExecuteScalar())
-            End Using
-            Using q As New MySqlCommand("insert into TACTIC (UserID, TACTIC_ID, TACTIC_DESC) values (@u, @id, @n)", c)
-                q.Parameters.AddWithValue("@u", NZ(ApplicationUserID, 0))
-                q.Parameters.AddWithValue("@id", New_Tactic_id)
-                q.Parameters.AddWithValue("@n", name)
-                q.ExecuteNonQuery()
-            End Using
-        End Using
+        If CInt(TacRows("select count(*) from TACTIC where TACTIC_DESC=@p0", name).Rows(0)(0)) > 0 Then MsgBox("A tactic with this name already exists") : Exit Sub
+        New_Tactic_id = NextTacticID()
+        TacExec("insert into TACTIC (UserID, TACTIC_ID, TACTIC_DESC) values (@p0, @p1, @p2)", NZ(ApplicationUserID, 0), New_Tactic_id, name)
         Tactic_File_Name = name
         New_Tactic_File = True
         NB_Cancel_Early = False
