@@ -142,6 +142,7 @@ Public Class Escala
         lenThisUnit = lenScaleRect * totalDimenson
         szLen = g.MeasureString(CStr(lenThisUnit) + " " + unit, Me.fontCustomScale)
         g.DrawString(CStr(lenThisUnit) + " " + unit, Me.fontCustomScale, pen.Brush, New Point(pointTitle.X - CInt(Truncate(szLen.Width)) \ 2, pointTitle.Y - (7 + CInt(Truncate(szLen.Height)))))
+        pen.Dispose()
     End Sub
 
 End Class
