@@ -86,12 +86,13 @@ Module Geocode
     End Sub
 
     Public Function GetLatLon(ByVal addr As String) As String
-        Dim RequestURL As String = "https://maps.googleapis.com/maps/api/geocode/xml?address=" & addr & "&key=YOUR_GOOGLE_API_KEY"
+        Dim RequestURL As String = "https://maps.googleapis.com/maps/api/geocode/xml?address=" & Uri.EscapeDataString(addr) & "&key=YOUR_GOOGLE_API_KEY"
         Dim apiRequest As WebRequest = WebRequest.Create(RequestURL)
         Using apiResponse As HttpWebResponse = apiRequest.GetResponse
             If apiResponse.StatusCode = HttpStatusCode.OK Then
                 Dim XmlData As XDocument = XDocument.Load(apiResponse.GetResponseStream)
                 Dim xlmResult As XElement = XmlData.Element("GeocodeResponse").Element("result")
+                If xlmResult Is Nothing Then Return String.Empty
                 Dim Geo = Class1.NZ(xlmResult.Element("geometry").Element("location"), "")
                 Return Geo.Element("lat").Value.ToString & "," & Geo.Element("lng").Value.ToString
             End If
@@ -106,7 +107,9 @@ Module Geocode
         Dim myLat(14) As Double
         Dim myLng(14) As Double
 
-        For i As Integer = 0 To 20
+        For i As Integer = 0 To R_Table.Rows.Count - 1
+            Array.Clear(myLat, 0, myLat.Length)
+            Array.Clear(myLng, 0, myLng.Length)
             Dim MySites As String = R_Table.Rows(i).Item("Address").ToString
 
             Try
@@ -143,7 +146,7 @@ Module Geocode
                                 marker.ToolTipText = MarkerTip
                                 Utilities.objectsMark.Markers.Add(marker)
                             Else
-                                Dim marker As New GMap.NET.WindowsForms.Markers.GMarkerGoogle(New PointLatLng(myLat(0), myLng(0)), GMap.NET.WindowsForms.Markers.GMarkerGoogleType.green)
+                                Dim marker As New GMap.NET.WindowsForms.Markers.GMarkerGoogle(New PointLatLng(p.Lat, p.Lng), GMap.NET.WindowsForms.Markers.GMarkerGoogleType.green)
                                 marker.ToolTipText = MarkerTip
                                 Utilities.objectsMark.Markers.Add(marker)
                             End If
@@ -157,6 +160,8 @@ Module Geocode
                         Dim myGoogleString As String = GetLatLon(MySites)
                         Dim MyGoo_R() As String = myGoogleString.Split(",")
                         myMap.Position = New PointLatLng(MyGoo_R(0), MyGoo_R(1))
+                        myLat(0) = Double.Parse(MyGoo_R(0), System.Globalization.CultureInfo.InvariantCulture)
+                        myLng(0) = Double.Parse(MyGoo_R(1), System.Globalization.CultureInfo.InvariantCulture)
                         Dim marker As New GMap.NET.WindowsForms.Markers.GMarkerGoogle(New PointLatLng(MyGoo_R(0), MyGoo_R(1)), GMap.NET.WindowsForms.Markers.GMarkerGoogleType.green)
                         marker.ToolTipText = MySites
                         Utilities.objectsMark.Markers.Add(marker)
@@ -164,7 +169,9 @@ Module Geocode
 
                 End If
 
-                BD.QueryUpdate("Update sicom_dorvanex set LATY_NUM=" & myLat(0) & ", LONX_NUM=" & myLng(0) & "Where sicom_dorvanex.sicom_dorvanex_id=" & R_Table.Rows(i).Item("sicom_dorvanex_id").ToString)
+                If myLat(0) <> 0 OrElse myLng(0) <> 0 Then
+                    BD.QueryUpdate("Update sicom_dorvanex set LATY_NUM=" & myLat(0) & ", LONX_NUM=" & myLng(0) & "Where sicom_dorvanex.sicom_dorvanex_id=" & R_Table.Rows(i).Item("sicom_dorvanex_id").ToString)
+                End If
 
             Catch ex As Exception
                 MsgBox(ex.Message)
@@ -182,8 +189,10 @@ Module Geocode
         Dim sr As New System.IO.StreamReader(response.GetResponseStream())
 
         Dim myText As String = sr.ReadToEnd()
+        sr.Close()
+        response.Close()
 
-        myText = "{ 'root': " & myText
+        myText = "{ 'root': " & myText & "}"
 
         Dim doc As System.Xml.XmlDocument = Newtonsoft.Json.JsonConvert.DeserializeXmlNode(myText)
         Dim parentElement As System.Xml.XmlElement = doc.DocumentElement
