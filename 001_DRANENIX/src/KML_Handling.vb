@@ -18,6 +18,7 @@ Module KML_Handling
         Dim MyFileName As String = My.Settings.SettingPermissFolder & "Custom_kml1.kml"
         Dim fs As New FileStream(MyFileName, FileMode.Create, FileAccess.Write)
         Dim sw As New StreamWriter(fs, System.Text.Encoding.UTF8)
+        Try
 
         Dim mystr As String = "<?xml version=""1.0"" encoding=""utf-8"" standalone=""yes""?>" & _
             "      <kml xmlns=""http://earth.google.com/kml/2.0""> " & vbNewLine & _
@@ -88,7 +89,7 @@ Module KML_Handling
         End If
         Dim mybrand As String = ""
         For Each g As Object In R_Table.Rows
-            Dim MyString As String = g("Brand").ToString
+            Dim MyString As String = If(R_Table.Columns.Contains("Brand"), g("Brand").ToString, "")
             If MyString <> "" Then
                 mybrand = g("Brand").ToString
             Else
@@ -96,13 +97,15 @@ Module KML_Handling
             End If
 
             'sWRITE
-            mystr = "     <Placemark>" & vbNewLine & "     <name>" & g(0).ToString.Replace("&", "and") & "/" & g(1) & "        </name>" & vbNewLine & "   <styleUrl> #" & mybrand & "</styleUrl>" & vbNewLine & "     <Point>" & vbNewLine & "       <coordinates>" & g("lonx_num") & "," & g("laty_num") & ",0</coordinates>" & vbNewLine & "     </Point>" & vbNewLine & "   </Placemark>"
+            mystr = "     <Placemark>" & vbNewLine & "     <name>" & g(0).ToString.Replace("&", "and") & "/" & System.Security.SecurityElement.Escape(g(1).ToString) & "        </name>" & vbNewLine & "   <styleUrl> #" & mybrand & "</styleUrl>" & vbNewLine & "     <Point>" & vbNewLine & "       <coordinates>" & g("lonx_num") & "," & g("laty_num") & ",0</coordinates>" & vbNewLine & "     </Point>" & vbNewLine & "   </Placemark>"
             sw.WriteLine(mystr)
         Next
         ''End file 
         mystr = "</Folder>" & vbCr & "  </Document>" & vbCr & "  </kml>"
         sw.WriteLine(mystr)
-        sw.Close()
+        Finally
+            sw.Close()
+        End Try
         MsgBox("Finished: KML has been successfully created.")
     End Sub
 End Module
