@@ -9,6 +9,7 @@ Public Class Poly_Functions
 
     Public Sub DrawPolyline(ByVal _BCGMAP As GMapControl)
         Mymap = _BCGMAP
+        routesOverlay.Routes.Clear()
         Try
             ' Rows of one flow must be contiguous and in seqNum order, because the loop closes a
             ' route whenever Traffic_ID changes.
@@ -38,7 +39,7 @@ Public Class Poly_Functions
                             ' re-added for each flow.
                             .Overlays.Remove(routesOverlay)
                         End If
-                        .Overlays.Add(routesOverlay)
+                        If Not .Overlays.Contains(routesOverlay) Then .Overlays.Add(routesOverlay)
                     End With
                     aRoute.Stroke.Width = 5.0F
                     aRoute.Stroke.Color = Drawing.Color.Purple
@@ -65,7 +66,7 @@ Public Class Poly_Functions
                 If there_is_Routing_Overlay = False Then
                     .Overlays.Remove(routesOverlay)
                 End If
-                .Overlays.Add(routesOverlay)
+                If Not .Overlays.Contains(routesOverlay) Then .Overlays.Add(routesOverlay)
             End With
 
             aRoute.Stroke.Width = 5.0F
@@ -89,7 +90,7 @@ Public Class Poly_Functions
                 If there_is_Routing_Overlay = False Then
                     .Overlays.Remove(routesOverlay)
                 End If
-                .Overlays.Add(routesOverlay)
+                If Not .Overlays.Contains(routesOverlay) Then .Overlays.Add(routesOverlay)
                 .ZoomAndCenterRoute(r)
             End With
 

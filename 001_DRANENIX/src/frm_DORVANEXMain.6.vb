@@ -278,9 +278,11 @@ Partial Public Class frm_DORVANEXMain
         KML_Overlay.Markers.Clear()
     End Sub
 
+    ' One instance, so a second Traffic Theme redraws its routes overlay instead of adding another.
+    Private trafficLines As New Poly_Functions
+
     Private Sub TrafficThemeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrafficThemeToolStripMenuItem.Click
-        Dim pl As New Poly_Functions
-        pl.DrawPolyline(DORVANEXMap)
+        trafficLines.DrawPolyline(DORVANEXMap)
     End Sub
 
 
