@@ -95,7 +95,7 @@ Partial Module QCONTROL
             End If
 
             If NZ(dr_erroecheck("SITE_LOCATION"), -1) = 1 Then    '' INSIDE
-                If NZ(dr_erroecheck("ADDRESS_SECONDARY"), "") = " " Then
+                If NZ(dr_erroecheck("ADDRESS_SECONDARY"), "") <> "" Then
                     Error_Message_Lat = "Secondary street indicated and site location does not require secondary"
                     Fill_In_List(Error_Message_Lat, "ADDRESS_SECONDARY")
                 End If
@@ -123,7 +123,7 @@ Partial Module QCONTROL
 
                 If NZ(dr_erroecheck("ACCESS_TO_3RD_STREET"), 0) = 1 Then
                     Error_Message_Lat = "Inside location should not have access to a third street"
-                    Fill_In_List(Error_Message_Lat, "ADR2_ACCESS_THIRD_STREET")
+                    Fill_In_List(Error_Message_Lat, "ACCESS_TO_3RD_STREET")
                 End If
 
                 If NZ(dr_erroecheck("ACCESS_2_PRIMARY_ST"), 0) = 1 Then
@@ -135,7 +135,7 @@ Partial Module QCONTROL
 
             If NZ(dr_erroecheck("PMT_CRED_CARD_ACCEPTOR"), 0) = 1 And NZ(dr_erroecheck("CREDIT_CARD_BANK"), 0) = 0 Then
                 Error_Message_Lat = "Pay at the pump location is selected but Credit card option is not"
-                Fill_In_List(Error_Message_Lat, "ACCESS_2_PRIMARY_ST")
+                Fill_In_List(Error_Message_Lat, "CREDIT_CARD_BANK")
             End If
 
             If NZ(dr_erroecheck("TYPE_OF_OPERATION"), -1) >= 5 Then
@@ -212,7 +212,7 @@ Partial Module QCONTROL
 
                 If NZ(dr_erroecheck("PMT_CRED_CARD_ACCEPTOR"), 0) = 1 And NZ(dr_erroecheck("CREDIT_CARD_BANK"), 0) = 0 Then
                     Error_Message_Lat = "Outlet has pay at the pump option but no credit cards accepted "
-                    Fill_In_List(Error_Message_Lat, "ACPT_BANK_CARDS")
+                    Fill_In_List(Error_Message_Lat, "CREDIT_CARD_BANK")
                 End If
 
                 ' Per the message, layouts 3 and 4 are starting-gate layouts, where any bypass
@@ -244,11 +244,11 @@ Partial Module QCONTROL
                     Fill_In_List(Error_Message_Lat, "P4_VOL")
                 End If
 
-                ' Arithmetic binds before the comparisons and And, so the five pump counts are
+                ' Arithmetic binds before the comparisons and And, so the attended pump counts are
                 ' summed first. For example, 2 attended gasoline pumps and nothing else gives 2 >
                 ' 0, and with HOURS_ATTD_NOT_OFRD = 24 the record is flagged.
-                If NZ(dr_erroecheck("GAS_ATTD_PUMPS"), 0) + NZ(dr_erroecheck("GAS_SELF_PUMPS"), 0) + NZ(dr_erroecheck("DSL_ATTD_PUMPS"), 0) + _
-                NZ(dr_erroecheck("DSL_SELF_PUMPS"), 0) + NZ(dr_erroecheck("CNG_PUMPS"), 0) > 0 And _
+                If NZ(dr_erroecheck("GAS_ATTD_PUMPS"), 0) + NZ(dr_erroecheck("DSL_ATTD_PUMPS"), 0) + _
+                NZ(dr_erroecheck("CNG_PUMPS"), 0) > 0 And _
                 NZ(dr_erroecheck("HOURS_ATTD_NOT_OFRD"), 0) = 24 Then
                     Error_Message_Lat = "Outlet offers attendant fuel but has no attendant hours open"
                     Fill_In_List(Error_Message_Lat, "HOURS_ATTD_NOT_OFRD")
