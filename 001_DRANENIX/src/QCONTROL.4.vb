@@ -112,7 +112,7 @@ Partial Module QCONTROL
                     NZ(dr_erroecheck("DSL_SELF_GRD2_PRICE"), 0) = 0
             If check = True Then
                 Error_Message_Lat = "Outlet has Diesel Grade 2 fueling positions but no prices indicated"
-                Fill_In_List(Error_Message_Lat, "DSL_ATTD_GRD1_PRICE")
+                Fill_In_List(Error_Message_Lat, "DSL_ATTD_GRD2_PRICE")
             End If
 
             'Error Check 9
@@ -217,7 +217,7 @@ Partial Module QCONTROL
                     ' Worked number: 2 attendant pumps allow up to 8 nozzles; 9 nozzles is flagged
                     ' unless the outlet has multi-hose MPDs.
                     check = NZ(dr_erroecheck("DSL_ATTD_NOZ"), 0) > 4 * NZ(dr_erroecheck("DSL_ATTD_PUMPS"), 0) And _
-                        dr_erroecheck("MULTI_HOSE_MPD") = 0
+                        NZ(dr_erroecheck("MULTI_HOSE_MPD"), 0) = 0
                     If check = True Then
                         Error_Message_Lat = "Outlet does not have Multi Hose MPD and number of Diesel nozzles is too large"
                         Fill_In_List(Error_Message_Lat, "DSL_ATTD_PUMPS")
@@ -255,7 +255,7 @@ Partial Module QCONTROL
                 check = NZ(dr_erroecheck("DSL_ATTD_CANOPY_SFP"), 0) + NZ(dr_erroecheck("DSL_ATTD_NO_CANOPY_SFP"), 0) > NZ(dr_erroecheck("DSL_ATTD_NOZ"), 0)
                 If check = True Then
                     Error_Message_Lat = "The Sum of attendant Diesel fueling positions is > than the attendant number of nozzles"
-                    Fill_In_List(Error_Message_Lat, "DSL_ATTD_CANOPY_SFP ")
+                    Fill_In_List(Error_Message_Lat, "DSL_ATTD_CANOPY_SFP")
                 End If
 
                 'Error Check 5
@@ -269,14 +269,14 @@ Partial Module QCONTROL
 
                 'Error Check 12
                 check = NZ(dr_erroecheck("DSL_ATTD_GRD1_PRICE"), 0) = 0 And _
-                        dr_erroecheck("DSL_ATTD_GRD1_PRICE_POST") = 1
+                        NZ(dr_erroecheck("DSL_ATTD_GRD1_PRICE_POST"), 0) = 1
                 If check = True Then
                     Error_Message_Lat = "Outlet has diesel attendant Grade 1 price posted but no price indicated"
                     Fill_In_List(Error_Message_Lat, "DSL_ATTD_GRD1_PRICE")
                 End If
 
                 check = NZ(dr_erroecheck("DSL_ATTD_GRD2_PRICE"), 0) = 0 And _
-                        dr_erroecheck("DSL_ATTD_GRD2_PRICE_POST") = 1
+                        NZ(dr_erroecheck("DSL_ATTD_GRD2_PRICE_POST"), 0) = 1
                 If check = True Then
                     Error_Message_Lat = "Outlet has diesel attendant Grade 2 price posted but no price indicated"
                     Fill_In_List(Error_Message_Lat, "DSL_ATTD_GRD2_PRICE")
@@ -347,8 +347,8 @@ Partial Module QCONTROL
                 End If
 
                 If Version1 <= 5 Then
-                    check = NZ(dr_erroecheck("DSL_SELF_NOZ"), 0) > 4 * dr_erroecheck("DSL_SELF_PUMPS") And _
-                        dr_erroecheck("MULTI_HOSE_MPD") = 0
+                    check = NZ(dr_erroecheck("DSL_SELF_NOZ"), 0) > 4 * NZ(dr_erroecheck("DSL_SELF_PUMPS"), 0) And _
+                        NZ(dr_erroecheck("MULTI_HOSE_MPD"), 0) = 0
                     If check = True Then
                         Error_Message_Lat = "Outlet does not have Multi Hose MPD and number of nozzles is too large"
                         Fill_In_List(Error_Message_Lat, "DSL_SELF_PUMPS")
@@ -364,8 +364,8 @@ Partial Module QCONTROL
                     End If
                 Else
                     'TYPE_OF_PUMP: 1 if Mech, 0 if Electronic, 3 if Multi-hose MPD
-                    check = NZ(dr_erroecheck("DSL_SELF_NOZ"), 0) > 4 * dr_erroecheck("DSL_SELF_PUMPS") And _
-                        dr_erroecheck("TYPE_OF_PUMP") <> 3
+                    check = NZ(dr_erroecheck("DSL_SELF_NOZ"), 0) > 4 * NZ(dr_erroecheck("DSL_SELF_PUMPS"), 0) And _
+                        NZ(dr_erroecheck("TYPE_OF_PUMP"), 0) <> 3
                     If check = True Then
                         Error_Message_Lat = "Outlet does not have Multi Hose MPD and number of nozzles is too large"
                         Fill_In_List(Error_Message_Lat, "TYPE_OF_PUMP")
@@ -380,10 +380,10 @@ Partial Module QCONTROL
                 End If
 
                 'Error Check 10
-                check = dr_erroecheck("DSL_SELF_CANOPY_SFP") + dr_erroecheck("DSL_SELF_NO_CANOPY_SFP") > dr_erroecheck("DSL_SELF_NOZ")
+                check = NZ(dr_erroecheck("DSL_SELF_CANOPY_SFP"), 0) + NZ(dr_erroecheck("DSL_SELF_NO_CANOPY_SFP"), 0) > NZ(dr_erroecheck("DSL_SELF_NOZ"), 0)
                 If check = True Then
                     Error_Message_Lat = "The Sum of self Diesel fueling positions is > than the self number of nozzles"
-                    Fill_In_List(Error_Message_Lat, "DSL_SELF_CANOPY_SFP ")
+                    Fill_In_List(Error_Message_Lat, "DSL_SELF_CANOPY_SFP")
                 End If
 
                 'Error Check 5
@@ -395,14 +395,14 @@ Partial Module QCONTROL
 
                 'Error Check 12
                 check = NZ(dr_erroecheck("DSL_SELF_GRD1_PRICE"), 0) = 0 And _
-                        dr_erroecheck("DSL_SELF_GRD1_PRICE_POST") = 1
+                        NZ(dr_erroecheck("DSL_SELF_GRD1_PRICE_POST"), 0) = 1
                 If check = True Then
                     Error_Message_Lat = "Outlet has diesel Self Grade 1 price posted but no price indicated"
                     Fill_In_List(Error_Message_Lat, "DSL_SELF_GRD1_PRICE")
                 End If
 
                 check = NZ(dr_erroecheck("DSL_SELF_GRD2_PRICE"), 0) = 0 And _
-                        dr_erroecheck("DSL_SELF_GRD2_PRICE_POST") = 1
+                        NZ(dr_erroecheck("DSL_SELF_GRD2_PRICE_POST"), 0) = 1
                 If check = True Then
                     Error_Message_Lat = "Outlet has diesel Self Grade 2 price posted but no price indicated"
                     Fill_In_List(Error_Message_Lat, "DSL_SELF_GRD2_PRICE")
