@@ -43,7 +43,7 @@ Partial Module QCONTROL
             If NZ(dr_erroecheck("ADDRESS2_TRAFFIC"), 0) = 0 Then
 
                 Error_Message_Lat = "Site Location requires secondary gasoline Traffic "
-                Fill_In_List(Error_Message_Lat, "ADR2_AADT_TRAFF")
+                Fill_In_List(Error_Message_Lat, "ADDRESS2_TRAFFIC")
             End If
             If NZ(dr_erroecheck("p4_offr_ans"), 0) Then
 
@@ -71,7 +71,7 @@ Partial Module QCONTROL
                 If NZ(dr_erroecheck("ADDRESS2_TRAFFIC"), 0) = 0 Then
 
                     Error_Message_Lat = "Site Location requires secondary gasoline Traffic "
-                    Fill_In_List(Error_Message_Lat, "ADR2_AADT_TRAFF")
+                    Fill_In_List(Error_Message_Lat, "ADDRESS2_TRAFFIC")
                 End If
 
                 If NZ(dr_erroecheck("p4_offr_ans"), 0) Then
@@ -192,7 +192,7 @@ Err_Ex:
                 Fill_In_List(Error_Message_Lat, "CNG_CANOPY_SFP")
             End If
 
-            bln_err_chk = NZ(dr_erroecheck("CNG_PRICE"), 0) = 0
+            bln_err_chk = NZ(dr_erroecheck("CNG_PRICE"), 0) = 0 And (NZ(dr_erroecheck("CNG_CANOPY_SFP"), 0) > 0 Or NZ(dr_erroecheck("CNG_NO_CANOPY_SFP"), 0) > 0)
             If bln_err_chk Then
                 Error_Message_Lat = "Outlet has GNV fueling positions but no prices indicated"
                 Fill_In_List(Error_Message_Lat, "CNG_PRICE")
@@ -266,7 +266,7 @@ Err_Ex:
                 bln_err_chk = NZ(dr_erroecheck("CNG_CANOPY_SFP"), 0) + NZ(dr_erroecheck("CNG_NO_CANOPY_SFP"), 0) > NZ(dr_erroecheck("CNG_NOZ"), 0)
                 If bln_err_chk Then
                     Error_Message_Lat = "The Sum of attendant GNV fueling positions is > than the number of attendant nozzles"
-                    Fill_In_List(Error_Message_Lat, "CNG_CANOPY_SFP ")
+                    Fill_In_List(Error_Message_Lat, "CNG_CANOPY_SFP")
                 End If
 
                 ' Each pump supports at most 2 fueling positions. Example: 3 pumps allow 6, so 7
