@@ -59,9 +59,15 @@ Partial Module QCONTROL
                 columnas = columnas
                 ' The formula describes the faulty condition, so any matching outlet row means the
                 ' rule is broken.
-                For Each foVa1 In bc.Select(columnas)
-                    tes = True
-                Next
+                ' A formula that cannot be evaluated is listed with its error text, and the
+                ' remaining rules are still checked.
+                Try
+                    For Each foVa1 In bc.Select(columnas)
+                        tes = True
+                    Next
+                Catch ex As Exception
+                    QCONTROL.Fill_In_List(ex.Message, errr.Rows(LL)(8).ToString())
+                End Try
 
                 If tes Then
 
