@@ -243,18 +243,17 @@ Partial Public Class TACTIC_MAIN
                         Dim tvChild1 As New Syncfusion.Windows.Forms.Tools.MultiColumnTreeView.TreeNodeAdv(ITEM1("Level1").ToString())
                         With tvChild1
                             .Tag = ITEM1("Level1").ToString()
-                            .OpenImage = imageList1.Images(Key_Num("FOLDER", 0))
+                            .OpenImage = imageList1.Images(Key_Num("FOLDER_OPEN", 0))
                             .Height = 30
-                            .ClosedImage = imageList1.Images(Key_Num("FOLDER_OPEN", 0))
+                            .ClosedImage = imageList1.Images(Key_Num("FOLDER", 0))
                         End With
-                        ' The Level2 and tactic filters below put values inside single quotes. An
-                        ' apostrophe in Level1 or Level2 raises an error, and the catch below then
-                        ' stops adding the remaining groups.
+                        ' The Level2 and tactic filters below put values inside single quotes,
+                        ' with any apostrophe in Level1 or Level2 doubled.
                         root.Nodes.Add(tvChild1)
 
                         'second  level Regions********************************************************************************************************************
 
-                        For Each ITEM2 As DataRow In dt2.Select("level1='" & ITEM1("Level1") & "'", "Level2")
+                        For Each ITEM2 As DataRow In dt2.Select("level1='" & ITEM1("Level1").ToString().Replace("'", "''") & "'", "Level2")
 
                             Dim tvChild2 As New Syncfusion.Windows.Forms.Tools.MultiColumnTreeView.TreeNodeAdv(ITEM2("Level2").ToString())
                             With tvChild2
@@ -267,7 +266,7 @@ Partial Public Class TACTIC_MAIN
 
 
                             'Third Level Tactics*************************************************************************
-                            For Each ITEM3 As DataRow In dt_TacList.Select("level1='" & ITEM2("Level1") & "' and level2='" & ITEM2("Level2") & "'")
+                            For Each ITEM3 As DataRow In dt_TacList.Select("level1='" & ITEM2("Level1").ToString().Replace("'", "''") & "' and level2='" & ITEM2("Level2").ToString().Replace("'", "''") & "'")
 
                                 Dim tvChild3 As New Syncfusion.Windows.Forms.Tools.MultiColumnTreeView.TreeNodeAdv(ITEM3("TACTIC_DESC").ToString())
                                 With tvChild3
@@ -395,8 +394,8 @@ Partial Public Class TACTIC_MAIN
                     Next
 
                 Catch ex As Exception
-                    ' Errors from the three queries above reach the outer empty Catch instead. In
-                    ' that case the tree is left with only the root and no message is shown.
+                    ' Errors from the three queries above reach the outer Catch instead, which
+                    ' reports them the same way.
                     MsgBox(ex.Message)
                 End Try
 
@@ -404,8 +403,8 @@ Partial Public Class TACTIC_MAIN
             Else
             End If
 
-        Catch
-
+        Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -473,7 +472,11 @@ Partial Public Class TACTIC_MAIN
                 ' The menu is swapped on mouse down so the right strip is already attached when
                 ' the control opens it for this right-click.
                 clickedNode = MultiColumnTreeView1.GetNodeAtPoint(New Point(e.X, e.Y))
-                MCTV_DORVANEX_RightClick_Handle(clickedNode)
+                If clickedNode Is Nothing Then
+                    MultiColumnTreeView1.ContextMenuStrip = BlankContextMenuStrip1
+                Else
+                    MCTV_DORVANEX_RightClick_Handle(clickedNode)
+                End If
 
             End If
 
