@@ -180,6 +180,11 @@ Continue1:
 
         dp = queryDataTable("Select TACTIC_ID, outl_id, laty_num, lonx_num, Tac_Type From OUTL_TAC Where OUTL_ID=" & OUTL_source & " And TACTIC_ID=" & TAC_ID_SOURCE)
 
+        If dp.Rows.Count = 0 Then
+            MsgBox("Error: No outlet copied or outlet " & OUTL_source & " not found...Outlet was not pasted.")
+            Exit Sub
+        End If
+
         ' Pasting is refused if the destination tactic already has an outlet at the same latitude
         ' and longitude. This check runs before the id checks below.
         Dim dp_ex As DataTable = queryDataTable("Select count(*) From OUTL_TAC Where laty_num=" & dp.Rows(0).Item("laty_num") & " and lonx_num =" & dp.Rows(0).Item("lonx_num") & " And TACTIC_ID=" & Local_Active_TACTIC_ID)
@@ -260,7 +265,9 @@ Continue1:
 
             Dim SQL_Columns As String = ""
             For Each c In dataToinsert.Columns()
-                SQL_Columns = SQL_Columns + " " + c.ColumnName + ","
+                If Not (c.ColumnName = "ID") Then
+                    SQL_Columns = SQL_Columns + " " + c.ColumnName + ","
+                End If
             Next
 
             SQL_Columns = SQL_Columns.Substring(0, SQL_Columns.Length - 1)
