@@ -205,7 +205,7 @@ Partial Public Class TACTIC_MAIN
     Private Sub ToolStripButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Ejecutar_Tactic_TSB.Click
         ' The Tag is tested for an empty value first, then the level, so folder nodes are turned
         ' away before start_run.
-        If (MultiColumnTreeView1.SelectedNode.Tag).ToString.Length = 0 Then
+        If MultiColumnTreeView1.SelectedNode Is Nothing OrElse MultiColumnTreeView1.SelectedNode.Tag Is Nothing OrElse (MultiColumnTreeView1.SelectedNode.Tag).ToString.Length = 0 Then
             MsgBox("Must select a tactic node")
             Exit Sub
         End If
@@ -269,6 +269,10 @@ Partial Public Class TACTIC_MAIN
             TS_BTN_Running.Visible = False
 
         Catch ex As Exception
+            MyProgessBarTactic = Nothing
+            mystatusStripTactic = Nothing
+            Ejecutar_Tactic_TSB.Visible = True
+            TS_BTN_Running.Visible = False
             MsgBox(ex.Message)
         End Try
         Me.Cursor = Cursors.Default
@@ -313,6 +317,7 @@ Partial Public Class TACTIC_MAIN
             Visualize_Markers(Active_Product, _tbAutoComplete, _combEds, _imagelist, "", Local_Active_TACTIC_ID)
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MsgBox(ex.Message)
         End Try
     End Sub
@@ -321,13 +326,15 @@ Partial Public Class TACTIC_MAIN
             Me.Cursor = Cursors.WaitCursor
             If (MessageBox.Show(Me, "Are you sure you want to delete this outlet?  This action cannot be undone... ", "Deleting Tactic...", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes) Then
                 Try
-                    BD.QueryUpdate("Delete from OUTL_TAC Where (OUTL_ID=" & Local_Estacion & ") AND (TACTIC_ID=" & Local_Active_TACTIC_ID & ");")
+                    If BD.QueryUpdate("Delete from OUTL_TAC Where (OUTL_ID=" & Local_Estacion & ") AND (TACTIC_ID=" & Local_Active_TACTIC_ID & ");") = 1 Then
+                        ' Sets RAN to 0 for the tactic once the outlet is deleted.
+                        BD.QueryUpdate("Update TACTIC set RAN=0 where Tactic_ID=" & Local_Active_TACTIC_ID)
+                    End If
                 Catch ex As Exception
                     MsgBox(ex.ToString)
                 End Try
             End If
-            ' Sets RAN to 0 for the tactic and reloads the tree so the change shows.
-            BD.QueryUpdate("Update TACTIC set RAN=0 where Tactic_ID=" & Local_Active_TACTIC_ID)
+            ' Reloads the tree so the change shows.
             Load_TREE("TACTIC_DATE")
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -458,6 +465,7 @@ Partial Public Class TACTIC_MAIN
             MultiColumnTreeView1.EndUpdate()
             MultiColumnTreeView1.Refresh()
         Catch ex As Exception
+            MultiColumnTreeView1.EndUpdate()
             MsgBox(ex.Message)
         End Try
     End Sub
@@ -475,7 +483,7 @@ Partial Public Class TACTIC_MAIN
 
     Private Sub ToolStripButton4_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click
         ''Trade area Defintion
-        If (MultiColumnTreeView1.SelectedNode.Tag).ToString.Length = 0 Then
+        If MultiColumnTreeView1.SelectedNode Is Nothing OrElse MultiColumnTreeView1.SelectedNode.Tag Is Nothing OrElse (MultiColumnTreeView1.SelectedNode.Tag).ToString.Length = 0 Then
             MsgBox("Must select a tactic node")
             Exit Sub
         End If
