@@ -387,7 +387,7 @@ Partial Public Class TACTIC_MAIN
 #End Region
 #Region "Tactic Sync Report"
     Private Sub ToolStripButton5_Click(sender As Object, e As EventArgs) Handles TS_NEW_TAC_SYNC_REPORT.Click
-        If MultiColumnTreeView1.SelectedNode.Tag.ToString.Length = 0 Then
+        If MultiColumnTreeView1.SelectedNode Is Nothing OrElse MultiColumnTreeView1.SelectedNode.Tag Is Nothing OrElse MultiColumnTreeView1.SelectedNode.Tag.ToString.Length = 0 Then
             MsgBox("Must select a tactic node")
         ElseIf MultiColumnTreeView1.SelectedNode.Level <> 4 Then
             MsgBox("Must select a tactic node")
