@@ -108,9 +108,9 @@ Partial Public Class TACTIC_MAIN
                         sql = Strings.Left(sql, Len(sql) - 1) & " ) Select "
                         For Each column As DataColumn In dt6.Columns
                             If column.ColumnName = "TACTIC_ID" Then
-                                ' Each copied row gets the maximum read above plus one in place of
-                                ' its TACTIC_ID, which moves it under the new tactic.
-                                sql &= dt1.Rows(0).Item(0) + 1 & ","
+                                ' Each copied row gets new_id in place of its TACTIC_ID, which
+                                ' moves it under the new tactic.
+                                sql &= new_id & ","
                             ElseIf column.ColumnName = "ID" Then
                             Else
                                 sql &= "`" & column.ColumnName & "`,"
