@@ -34,8 +34,8 @@ Public Class frmImportPrices
 
         app = New Microsoft.Office.Interop.Excel.ApplicationClass()
         libro = app.Workbooks.Open(TextBox2.Text)
-        hoja = libro.Worksheets.Item(TextBox3.Text)
         Try
+            hoja = libro.Worksheets.Item(TextBox3.Text)
             ' The filters below read the table NuevaTabla from this set. Grouping by outl_id,
             ' region, title and address keeps one row per combination.
             Dim data As DataSet = BD.QueryViewDataSet("select id,outl_id, region, title, address from  OUTL_Match_Precios where outl_id>0 group by outl_id,region, title, address")
@@ -56,6 +56,7 @@ Public Class frmImportPrices
                             Dim r = New Rectangle(0, 0, Math.Max(Img.Width, 500), Math.Max(Img.Height, 300))
                             g.FillRectangle(Brushes.White, r)
                             g.DrawImage(Img, New Rectangle(0, 0, Img.Width * 2, Img.Height * 2))
+                            g.Dispose()
 
                             ' The folder setting is joined with no separator, so it must end with
                             ' a path separator. Every row reuses test1.png and deletes it
@@ -68,13 +69,13 @@ Public Class frmImportPrices
                             Else
                                 ' The dollar sign and line breaks are removed so the cell holds
                                 ' only the number.
-                                hoja.Cells(i, 7).value = precioText.ToString.Replace("$", "").Replace(vbCr, "").Replace(vbCrLf, "").Trim
+                                hoja.Cells(i, 7).value = precioText.ToString.Replace("$", "").Replace(vbCr, "").Replace(vbLf, "").Trim
                                 TextBox1.Text = precioText
                             End If
 
-                            Dim resultados = data.Tables("NuevaTabla").Select("Region like '" & hoja.Cells(i, 1).value & "' and " &
-                                                                              " title like '" & hoja.Cells(i, 3).value & "' and " &
-                                                                               " address like '" & hoja.Cells(i, 4).value & "'")
+                            Dim resultados = data.Tables("NuevaTabla").Select("Region like '" & Convert.ToString(hoja.Cells(i, 1).value).Replace("'", "''") & "' and " &
+                                                                              " title like '" & Convert.ToString(hoja.Cells(i, 3).value).Replace("'", "''") & "' and " &
+                                                                               " address like '" & Convert.ToString(hoja.Cells(i, 4).value).Replace("'", "''") & "'")
                             If resultados.Length > 0 Then
                                 hoja.Cells(i, 8).value = resultados(0).Item("outl_id")
                             End If
@@ -102,6 +103,7 @@ Public Class frmImportPrices
                         Dim r = New Rectangle(0, 0, Math.Max(PictureBox1.Image.Width, 500), Math.Max(PictureBox1.Image.Height, 300))
                         g.FillRectangle(Brushes.White, r)
                         g.DrawImage(PictureBox1.Image, New Rectangle(0, 0, PictureBox1.Image.Width * 2, PictureBox1.Image.Height * 2))
+                        g.Dispose()
 
                         bmSource.Save(My.Settings.SettingPermissFolder & "test1.png", ImageFormat.Png)
                         bmSource.Dispose()
@@ -109,13 +111,13 @@ Public Class frmImportPrices
                         Dim precioText As String = fncOCR_Text(My.Settings.SettingPermissFolder & "test1.png")
                         If precioText Is Nothing Then
                         Else
-                            hoja.Cells(i, 7).value = precioText.ToString.Replace("$", "").Replace(vbCr, "").Replace(vbCrLf, "").Trim
+                            hoja.Cells(i, 7).value = precioText.ToString.Replace("$", "").Replace(vbCr, "").Replace(vbLf, "").Trim
                             TextBox1.Text = precioText
                         End If
 
-                        Dim resultados = data.Tables("NuevaTabla").Select("Region like '" & hoja.Cells(i, 1).value & "' and " &
-                                                                          " title like '" & hoja.Cells(i, 3).value & "' and " &
-                                                                           " address like '" & hoja.Cells(i, 4).value & "'")
+                        Dim resultados = data.Tables("NuevaTabla").Select("Region like '" & Convert.ToString(hoja.Cells(i, 1).value).Replace("'", "''") & "' and " &
+                                                                          " title like '" & Convert.ToString(hoja.Cells(i, 3).value).Replace("'", "''") & "' and " &
+                                                                           " address like '" & Convert.ToString(hoja.Cells(i, 4).value).Replace("'", "''") & "'")
                         If resultados.Length > 0 Then
                             hoja.Cells(i, 8).value = resultados(0).Item("outl_id")
                         End If
@@ -184,7 +186,7 @@ Public Class frmImportPrices
     End Function
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        OpenFileDialog1.InitialDirectory = "My Documents:\"
+        OpenFileDialog1.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
         OpenFileDialog1.Filter =
         "Excel files (*.xls)|*.xls|All files (*.*)|*.*"
         ' Index 2 is "All files", so workbooks of any extension are listed.
@@ -215,12 +217,14 @@ Public Class frmImportPrices
         Dim hoja As Excel.Worksheet
 
         app = New Microsoft.Office.Interop.Excel.ApplicationClass()
-        libro = app.Workbooks.Open(TextBox2.Text)
 
         Try
 
 
+            app.Quit()
+            ReleaseComObject(app)
             app = New Microsoft.Office.Interop.Excel.ApplicationClass()
+            libro = app.Workbooks.Open(TextBox2.Text)
             Try
                 ' A missing sheet closes the workbook unsaved and leaves before any lookup.
                 hoja = libro.Worksheets.Item(TextBox3.Text)
@@ -366,8 +370,8 @@ Public Class frmImportPrices
 
                         ' The ",0" suffix is removed before conversion, e.g. "899,0" becomes 899.
                         ' Non-numeric text is reported with its row number and stored as price 0.
-                        If IsNumeric(hoja.Cells(i, 7).Value.ToString.Replace(",0", "")) Then
-                            Dim precio As Integer = CInt(hoja.Cells(i, 7).Value.ToString.Replace(",0", ""))
+                        If IsNumeric(Regex.Replace(hoja.Cells(i, 7).Value.ToString, ",0$", "")) Then
+                            Dim precio As Integer = CInt(Regex.Replace(hoja.Cells(i, 7).Value.ToString, ",0$", ""))
                             nuevaFilaPrecios.Item(3) = precio
                         Else
                             MsgBox("Error con un precio en fila " & i)
@@ -461,6 +465,8 @@ Public Class frmImportPrices
         Try
 
 
+            app.Quit()
+            ReleaseComObject(app)
             app = New Microsoft.Office.Interop.Excel.ApplicationClass()
             libro = app.Workbooks.Open(TextBox2.Text)
             Try
@@ -619,15 +625,17 @@ Public Class frmImportPrices
         app = New Microsoft.Office.Interop.Excel.ApplicationClass()
         Dim dtPrecios As DataTable = BD.QueryView("select OUTL_ID,DATE1,PRODUCT_ID,PRICE from PRICE LIMIT 0 ")
         Try
+            app.Quit()
+            ReleaseComObject(app)
             app = New Microsoft.Office.Interop.Excel.ApplicationClass()
             libro = app.Workbooks.Open(TextBox2.Text)
             hoja = libro.Worksheets.Item(TextBox3.Text)
 
             Dim i As Integer = 5
-            If hoja.Cells(i, 2).Value.ToString = "" Then
+            If Convert.ToString(hoja.Cells(i, 2).Value) = "" Then
                 i = 6
             End If
-            If hoja.Cells(i, 2).Value.ToString = "" Then
+            If Convert.ToString(hoja.Cells(i, 2).Value) = "" Then
                 i = 7
             End If
             Do While Convert.ToString(hoja.Cells(i, 1).Value) <> ""
@@ -811,11 +819,11 @@ Public Class frmImportPrices
             ' ends at the first empty ID.
             Dim i As Integer = 4
 
-            If hoja.Cells(i, CantidadAgregada).Value.ToString = "" Then
+            If Convert.ToString(hoja.Cells(i, CantidadAgregada).Value) = "" Then
                 i = 5
             End If
 
-            If hoja.Cells(i, CantidadAgregada).Value.ToString = "" Then
+            If Convert.ToString(hoja.Cells(i, CantidadAgregada).Value) = "" Then
                 i = 6
             End If
 
@@ -887,11 +895,11 @@ Public Class frmImportPrices
             Dim i As Integer = 4
 
 
-            If hoja.Cells(i, 3).Value.ToString = "" Then
+            If Convert.ToString(hoja.Cells(i, 3).Value) = "" Then
                 i = 5
             End If
 
-            If hoja.Cells(i, 3).Value.ToString = "" Then
+            If Convert.ToString(hoja.Cells(i, 3).Value) = "" Then
                 i = 6
             End If
 
