@@ -29,7 +29,7 @@ Partial Public Class frmOnePAGER_JP1 : Inherits Form
             ' The keys are compared as exact strings. A key that one language has and another
             ' lacks, such as CNG_ACCESS_RATE, falls back to the default list above.
             Select Case Nombre_Array
-                Case "TYPE_OF_OPERATION"
+                Case "TYPE_LOCATION"
                     Dim ArA1(6) As String
                     ArA1(0) = "None"
                     ArA1(1) = "CBD"
@@ -75,7 +75,7 @@ Partial Public Class frmOnePAGER_JP1 : Inherits Form
                     ArA1(4) = "Especialista"
                     ArA1(5) = "Other"
                     Return ArA1
-                Case "TYPE_LOCATION"
+                Case "TYPE_OF_OPERATION", "SITE_LOCATION"
                     Dim ArA1(6) As String
                     Dim ArA2(6) As String
                     ArA1(0) = "None"
@@ -86,7 +86,7 @@ Partial Public Class frmOnePAGER_JP1 : Inherits Form
                     ArA1(5) = "Off Streeet"
                     ArA1(6) = "Especify"
                     ' Assigning to the function name sets the result without leaving the function.
-                    ' Execution runs on to End Function, so this list is what gets returned.
+                    ' Execution runs on to End Function, so this list is what gets returned for SITE_LOCATION.
                     DLookup_Array = ArA1
                     ArA2(0) = "None"
                     ArA2(1) = "Arrendatario"
@@ -95,7 +95,9 @@ Partial Public Class frmOnePAGER_JP1 : Inherits Form
                     ArA2(4) = "Other"
                     ArA2(5) = "Closed"
                     ArA2(6) = "U. Const."
-                Case "CST_INSIDE_APPEARANCE"
+                    If Nombre_Array = "TYPE_OF_OPERATION" Then DLookup_Array = ArA2
+                Case "CST_INSIDE_APPEARANCE", "ADDRESS1_BARRIER", "ADDRESS2_BARRIER", "NEAR_FAR_CORNER", "FORECOURT_LAYOUT", "PAYMENT_LOCATION", _
+                     "LOTFRONT", "LOTDEPTH", "CST_SELLING_AREA", "CST_STORE_TYPE", "CST_GONDOLAS_SIZE", "WSH_FAC_TYPE"
                     Dim ArA(5) As String
                     Dim ArA19(2) As String
                     Dim ArA9(2) As String
@@ -113,8 +115,8 @@ Partial Public Class frmOnePAGER_JP1 : Inherits Form
                     ArA(3) = "Avg"
                     ArA(4) = "> Avg"
                     ArA(5) = "Superior"
-                    ' As with TYPE_LOCATION, this assignment rather than a Return makes the
-                    ' six-step rating scale the result for this key.
+                    ' As with SITE_LOCATION, this assignment rather than a Return makes the
+                    ' six-step rating scale the result for CST_INSIDE_APPEARANCE.
                     DLookup_Array = ArA
                     'Verify MCL business Express
                     ArA19(0) = "None"
@@ -172,6 +174,27 @@ Partial Public Class frmOnePAGER_JP1 : Inherits Form
                     ArA11(0) = "None"
                     ArA11(1) = "Manual"
                     ArA11(2) = "Automatic"
+
+                    Select Case Nombre_Array
+                        Case "ADDRESS1_BARRIER", "ADDRESS2_BARRIER"
+                            DLookup_Array = ArA19
+                        Case "NEAR_FAR_CORNER"
+                            DLookup_Array = ArA9
+                        Case "FORECOURT_LAYOUT"
+                            DLookup_Array = ArA8
+                        Case "PAYMENT_LOCATION"
+                            DLookup_Array = ArA14
+                        Case "LOTFRONT", "LOTDEPTH"
+                            DLookup_Array = ArA6
+                        Case "CST_SELLING_AREA"
+                            DLookup_Array = ArA5
+                        Case "CST_STORE_TYPE"
+                            DLookup_Array = ArA12
+                        Case "CST_GONDOLAS_SIZE"
+                            DLookup_Array = ArA10
+                        Case "WSH_FAC_TYPE"
+                            DLookup_Array = ArA11
+                    End Select
 
             End Select
 
@@ -551,6 +574,37 @@ Partial Public Class frmOnePAGER_JP1 : Inherits Form
             ArA11(1) = "Manual"
             ArA11(2) = "Automatica"
 
+            Select Case Nombre_Array
+                Case "TYPE_LOCATION"
+                    Return ArK
+                Case "HYPERMARKET_TYPE"
+                    Return ArF
+                Case "SITE_LOCATION"
+                    Return ArP
+                Case "TYPE_OF_OPERATION"
+                    Return ArO
+                Case "DSL_ACCESS_RATE", "VISIBILITY_RATING", "CST_PED_RATE", "APPEARANCE_RATING", "CST_INSIDE_APPEARANCE", "ACCESSIBILITY_RATING"
+                    Return ArA
+                Case "ADDRESS1_BARRIER", "ADDRESS2_BARRIER"
+                    Return ArA3
+                Case "NEAR_FAR_CORNER"
+                    Return ArH
+                Case "FORECOURT_LAYOUT"
+                    Return ArI
+                Case "PAYMENT_LOCATION"
+                    Return ArJ
+                Case "LOTFRONT", "LOTDEPTH"
+                    Return ArA1
+                Case "CST_SELLING_AREA"
+                    Return ArA7
+                Case "CST_STORE_TYPE"
+                    Return ArA8
+                Case "CST_GONDOLAS_SIZE"
+                    Return ArA10
+                Case "WSH_FAC_TYPE"
+                    Return ArA11
+            End Select
+
         End If
 
 
@@ -569,6 +623,7 @@ Partial Public Class frmOnePAGER_JP1 : Inherits Form
         ' so every print or preview is exactly one page, and anything past the page edge is cut
         ' off.
         e.Graphics.DrawImage(LoadBMP, 20, 20)
+        LoadBMP.Dispose()
         Me.BackColor = Color.WhiteSmoke
 
     End Sub
