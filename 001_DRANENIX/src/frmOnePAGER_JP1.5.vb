@@ -118,7 +118,7 @@ Partial Public Class frmOnePAGER_JP1
             myRadioButton = CType(cntl, RadioButton)
             ' Only Set the hidden text column of the radios
             If myRadioButton.Tag <> "" Then
-                If myRadioButton.Tag.ToString.Substring(0, 1) <> "" Then
+                If myRadioButton.Tag.ToString.Substring(0, 1) = "*" Then
                     Exit Sub
                 End If
 
