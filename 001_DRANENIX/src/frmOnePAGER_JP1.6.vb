@@ -17,6 +17,7 @@ Partial Public Class frmOnePAGER_JP1
                         For Each c In cntl.Controls 'loop through each control in a groupbox
                             ' A leading "#" in the Tag is stripped before comparing, so "#OUTL_ID"
                             ' matches the field OUTL_ID.
+                            s = ""
                             If Strings.Left(c.Tag, 1) = "#" Then
                                 s = Strings.Right(c.Tag, Len(c.Tag) - 1).ToString
                             ElseIf c.Tag <> Nothing Then
@@ -31,6 +32,7 @@ Partial Public Class frmOnePAGER_JP1
                             End If
                         Next c
                     Else  'not a groupbox
+                        s = ""
                         If Strings.Left(cntl.Tag, 1) = "#" Then
                             s = Strings.Right(cntl.Tag, Len(cntl.Tag) - 1).ToString
                         ElseIf cntl.Tag <> Nothing Then
