@@ -222,7 +222,7 @@ Partial Public Class frmRO_JP
                 If TypeOf cntl Is ComboDORVANEX Then
                     combo = DirectCast(cntl, ComboDORVANEX)
                     combo.Items.Clear()
-                    combo.SelectedIndex = 0
+                    combo.SelectedIndex = -1
 
                 ElseIf TypeOf cntl Is TextBox Then
                     ' Numeric fields are tagged with a leading #, and these reset to 0 instead of
