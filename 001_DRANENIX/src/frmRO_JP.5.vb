@@ -35,8 +35,8 @@ Partial Public Class frmRO_JP
                 End If
                 ' Str always formats with a period as the decimal separator, so the SQL text does
                 ' not depend on the regional settings. For example, 2.5 becomes " 2.5".
-                Update_Str = Update_Str & Strings.Right(cntl.Tag, -1 + Len(cntl.Tag)) & "=" & Str(IIf(IsDBNull(cntl.Text) Or cntl.Text.trim = "", 0, Double.Parse(cntl.Text))) & ", "
-                dr_ROData(Strings.Right(cntl.Tag, -1 + Len(cntl.Tag))) = Str(IIf(IsDBNull(cntl.Text) Or cntl.Text.trim = "", 0, Double.Parse(cntl.Text)))
+                Update_Str = Update_Str & Strings.Right(cntl.Tag, -1 + Len(cntl.Tag)) & "=" & Str(If(IsDBNull(cntl.Text) Or cntl.Text.trim = "", 0, Double.Parse(cntl.Text))) & ", "
+                dr_ROData(Strings.Right(cntl.Tag, -1 + Len(cntl.Tag))) = Str(If(IsDBNull(cntl.Text) Or cntl.Text.trim = "", 0, Double.Parse(cntl.Text)))
             Else
                 Update_Str = Update_Str & cntl.Tag & "=""" & MySqlHelper.EscapeString(cntl.Text) & """, "
                 Try
@@ -183,7 +183,7 @@ Partial Public Class frmRO_JP
                         For Each ctrl As Control In cntl.Controls
                             If Strings.Left(ctrl.Tag, 1) = "#" Then
                                 cntl_name = Strings.Right(ctrl.Tag, Len(ctrl.Tag) - 1).ToString
-                            ElseIf Not ctrl.Tag = Nothing Then
+                            Else
                                 cntl_name = ctrl.Tag
                             End If
                             If cntl_name = DataGridView1(1, e.RowIndex).Value.ToString Then
@@ -194,7 +194,7 @@ Partial Public Class frmRO_JP
                     Else
                         If Strings.Left(cntl.Tag, 1) = "#" Then
                             cntl_name = Strings.Right(cntl.Tag, Len(cntl.Tag) - 1).ToString
-                        ElseIf Not cntl.Tag = Nothing Then
+                        Else
                             cntl_name = cntl.Tag
                         End If
                         If cntl_name = DataGridView1(1, e.RowIndex).Value.ToString Then
