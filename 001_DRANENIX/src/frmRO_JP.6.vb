@@ -143,6 +143,7 @@ Partial Public Class frmRO_JP
             banner = "Create a New Template"
             def_name = "NewName"
             res = InputBox(msg, banner, def_name)
+            If CStr(res) = "" Then Exit Sub
             Dim safeName As String = MySqlHelper.EscapeString(CStr(res))
 
 
@@ -208,6 +209,10 @@ Partial Public Class frmRO_JP
             dt = New DataTable
             strField = ""
             dt = BD.queryDataTable("SELECT * from OUTL_TEMPLATE Where PLantilla_Name=" & Chr(34) & MySqlHelper.EscapeString(cbo_Templates.Text) & Chr(34) & ";")
+            If dt.Rows.Count = 0 Then
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End If
             ' Only the first row is read. Creating a template removes any row with the same name
             ' first, so one row per name is expected.
             dr = dt.Rows(0)
