@@ -167,6 +167,7 @@ Partial Public Class frmTabletGAS
         If frmT.ShowDialog = Windows.Forms.DialogResult.OK Then
             elem.Text = frmT._Observaciones
         End If
+        frmT.Dispose()
         elem.Focus()
     End Sub
 
@@ -182,6 +183,7 @@ Partial Public Class frmTabletGAS
         If frmT.ShowDialog = Windows.Forms.DialogResult.OK Then
             elem.Text = frmT._Observaciones
         End If
+        frmT.Dispose()
         elem.Focus()
     End Sub
 
