@@ -11,10 +11,20 @@ Partial Public Class frmTabletGAS
         Dim arrayList As Array = {"", "", "", "", "Mall"}
         Select Case Language
             Case "English"
+                Dim ListOwnership() As String = {"None", "Arrendatario", "Compania", "Distribuidor", "Other", "Closed", "U. Const.", "Not Included"}
+                Dim List1() As String = {"None", "Total", "Partial"}
+                Dim List2() As String = {"None", "NEAR", "FAR"}
+                Dim List3() As String = {"None", "Paralelo", "Four Square", "SG Fila Unica", "SG Multiplas Filas", "Outros"}
+                Dim List4() As String = {"None", "Pump Island", "Sales Office"}
+                Dim List5() As String = {"None", "20M or Less", "21-30M", "31-40M", "41-60M", "61-100M", "More than 100M"}
+                Dim List6() As String = {"None", "Less than 40", "40-80", "81-120M", "121-160", "More than 160"}
+                Dim List7() As String = {"None", "C. Store", "Snack Shop", "Stand-Alone"}
+                Dim List8() As String = {"None", "Small", "Medium", "Large"}
+                Dim List9() As String = {"None", "Manual", "Automatic"}
                 Select Case Nombre_Array
                     Case "TYPE_OF_OPERATION"
                         Dim List() As String = {"None", "CBD", "City Street", "Rural Rd.", "Mall", "HiperMarket", "Highway"}
-                        arrayList = List
+                        arrayList = ListOwnership
                     Case "DSL_ACCESS_RATE"
                         Dim List() As String = {"None", "Inferior", "< Avg", "Avg", "> Avg", "Superior"}
                         arrayList = List
@@ -33,19 +43,27 @@ Partial Public Class frmTabletGAS
                     Case "TYPE_LOCATION"
                         Dim List() As String = {"None", "Inside", "Corner", "T-Intersection", "At Location", "Off Streeet", "Especify"}
                         arrayList = List
-                        Dim ListOwnership() As String = {"None", "Arrendatario", "Compania", "Distribuidor", "Other", "Closed", "U. Const.", "Not Included"}
                     Case "CST_INSIDE_APPEARANCE"
                         Dim List() As String = {"None", "Inferior", "< Avg", "Avg", "> Avg", "Superior"}
                         arrayList = List
-                        Dim List1() As String = {"None", "Total", "Partial"}
-                        Dim List2() As String = {"None", "NEAR", "FAR"}
-                        Dim List3() As String = {"None", "Paralelo", "Four Square", "SG Fila Unica", "SG Multiplas Filas", "Outros"}
-                        Dim List4() As String = {"None", "Pump Island", "Sales Office"}
-                        Dim List5() As String = {"None", "20M or Less", "21-30M", "31-40M", "41-60M", "61-100M", "More than 100M"}
-                        Dim List6() As String = {"None", "Less than 40", "40-80", "81-120M", "121-160", "More than 160"}
-                        Dim List7() As String = {"None", "C. Store", "Snack Shop", "Stand-Alone"}
-                        Dim List8() As String = {"None", "Small", "Medium", "Large"}
-                        Dim List9() As String = {"None", "Manual", "Automatic"}
+                    Case "ADDRESS1_BARRIER", "ADDRESS2_BARRIER"
+                        arrayList = List1
+                    Case "NEAR_FAR_CORNER"
+                        arrayList = List2
+                    Case "FORECOURT_LAYOUT"
+                        arrayList = List3
+                    Case "PAYMENT_LOCATION"
+                        arrayList = List4
+                    Case "LOTFRONT", "LOTDEPTH"
+                        arrayList = List5
+                    Case "CST_SELLING_AREA"
+                        arrayList = List6
+                    Case "CST_STORE_TYPE"
+                        arrayList = List7
+                    Case "CST_GONDOLAS_SIZE"
+                        arrayList = List8
+                    Case "WSH_FAC_TYPE"
+                        arrayList = List9
                 End Select
             Case "Spanish"
                 ' This is the shared six-step rating scale used by every rating field in Spanish.
@@ -186,6 +204,36 @@ Partial Public Class frmTabletGAS
                 Dim List7p() As String = {" ", "Loja Conv.", "Snack Shop", "Stand-Alone"}
                 Dim List8p() As String = {" ", "Pequeno", "Medio", "Grande"}
                 Dim List9p() As String = {"Nenhum", "Manual", "Automatica"}
+                Select Case Nombre_Array
+                    Case "TYPE_OF_OPERATION"
+                        arrayList = lists
+                    Case "TYPE_LOCATION"
+                        arrayList = listTYPE_LOCATION
+                    Case "HYPERMARKET_TYPE"
+                        arrayList = lista
+                    Case "SITE_LOCATION"
+                        arrayList = listb
+                    Case "DSL_ACCESS_RATE", "CNG_ACCESS_RATE", "GNV_Accesibilidad", "VISIBILITY_RATING", "CST_PED_RATE", "APPEARANCE_RATING", "GNV_APPEARANCE", "CST_INSIDE_APPEARANCE", "ACCESSIBILITY_RATING"
+                        arrayList = listV
+                    Case "ADDRESS1_BARRIER", "ADDRESS2_BARRIER"
+                        arrayList = listAA
+                    Case "NEAR_FAR_CORNER"
+                        arrayList = List2p
+                    Case "FORECOURT_LAYOUT", "Disposicion_Islas_GNV"
+                        arrayList = List3p
+                    Case "PAYMENT_LOCATION"
+                        arrayList = List4p
+                    Case "LOTFRONT", "LOTDEPTH"
+                        arrayList = List5p
+                    Case "CST_SELLING_AREA"
+                        arrayList = List6p
+                    Case "CST_STORE_TYPE"
+                        arrayList = List7p
+                    Case "CST_GONDOLAS_SIZE"
+                        arrayList = List8p
+                    Case "WSH_FAC_TYPE"
+                        arrayList = List9p
+                End Select
         End Select
         Return arrayList
     End Function
@@ -206,6 +254,7 @@ Partial Public Class frmTabletGAS
         ' The offset of 20, 20 is in page units, which by default are hundredths of an inch,
         ' giving a margin of about 0.2 inch from the printable origin.
         e.Graphics.DrawImage(bm, 20, 20)
+        bm.Dispose()
         Me.BackColor = Color.WhiteSmoke
     End Sub
 
