@@ -170,7 +170,7 @@ Partial Public Class frmTabletGAS
                 For Each Gp In cntl.Controls
                     If (TypeOf Gp Is RadioButtonDORVANEX) Then
                         Me.radioDORVANEX = Gp
-                        If radioDORVANEX.BCGfield.Length > 0 Then
+                        If radioDORVANEX.BCGfield.Length > 0 And radioDORVANEX.Checked Then
                             Update_Str = Update_Str & radioDORVANEX.BCGfield & "=" & radioDORVANEX.Tag & ", "
 
                         End If
@@ -189,7 +189,7 @@ Partial Public Class frmTabletGAS
             ElseIf (TypeOf cntl Is RadioButton) Then
                 Me.myRadioButton = cntl
                 If myRadioButton.Tag <> "" Then
-                    If Not myRadioButton.Tag.ToString.Substring(0, 1) = "" Then Exit Function
+                    If myRadioButton.Tag.ToString.Substring(0, 1) = "" Then Exit Function
                     If myRadioButton.Checked = True Then
                         Update_Str = Update_Str & myRadioButton.Tag & "=" & 1 & ", "
                         Me.dr.Item(myRadioButton.Tag) = 1
