@@ -134,6 +134,7 @@ Partial Public Class frmTabletGASluanda
         If oFormTeclado.ShowDialog() = DialogResult.OK Then
             _unTextBox.Text = oFormTeclado._Observaciones
         End If
+        oFormTeclado.Dispose()
         _unTextBox.Focus()
     End Sub
     Private Sub txtTecladoNumericoMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
@@ -145,6 +146,7 @@ Partial Public Class frmTabletGASluanda
         If oFormTeclado.ShowDialog() = DialogResult.OK Then
             _unTextBox.Text = oFormTeclado._Observaciones
         End If
+        oFormTeclado.Dispose()
         _unTextBox.Focus()
     End Sub
 
