@@ -40,7 +40,16 @@ Partial Public Class frmTabletGASluanda
                     Tipo_Array(4) = "Mall"
                     Tipo_Array(5) = "HiperMarket"
                     Tipo_Array(6) = "Highway"
-                    DLookup_Array = Tipo_Array
+                    ReDim Tipo_Estacionamiento_Array(7)
+                    Tipo_Estacionamiento_Array(0) = "None"
+                    Tipo_Estacionamiento_Array(1) = "Arrendatario"
+                    Tipo_Estacionamiento_Array(2) = "Compania"
+                    Tipo_Estacionamiento_Array(3) = "Distribuidor"
+                    Tipo_Estacionamiento_Array(4) = "Other"
+                    Tipo_Estacionamiento_Array(5) = "Closed"
+                    Tipo_Estacionamiento_Array(6) = "U. Const."
+                    Tipo_Estacionamiento_Array(7) = "Not Included"
+                    DLookup_Array = Tipo_Estacionamiento_Array
                 Case "DSL_ACCESS_RATE"
                     ReDim Uso_del_Suelo_Array(5)
                     Uso_del_Suelo_Array(0) = "None"
@@ -96,16 +105,7 @@ Partial Public Class frmTabletGASluanda
                     Tipo_de_Local_Array(6) = "Especify"
                     DLookup_Array = Tipo_de_Local_Array
 
-                    ReDim Tipo_Estacionamiento_Array(7)
-                    Tipo_Estacionamiento_Array(0) = "None"
-                    Tipo_Estacionamiento_Array(1) = "Arrendatario"
-                    Tipo_Estacionamiento_Array(2) = "Compania"
-                    Tipo_Estacionamiento_Array(3) = "Distribuidor"
-                    Tipo_Estacionamiento_Array(4) = "Other"
-                    Tipo_Estacionamiento_Array(5) = "Closed"
-                    Tipo_Estacionamiento_Array(6) = "U. Const."
-                    Tipo_Estacionamiento_Array(7) = "Not Included"
-                Case "CST_INSIDE_APPEARANCE"
+                Case "CST_INSIDE_APPEARANCE", "ADDRESS1_BARRIER", "ADDRESS2_BARRIER", "NEAR_FAR_CORNER", "FORECOURT_LAYOUT", "PAYMENT_LOCATION", "LOTFRONT", "LOTDEPTH", "CST_SELLING_AREA", "CST_STORE_TYPE", "CST_GONDOLAS_SIZE", "WSH_FAC_TYPE"
                     ReDim Apariencia_Exterior_Array(5)
                     Apariencia_Exterior_Array(0) = "None"
                     Apariencia_Exterior_Array(1) = "Inferior"
@@ -169,6 +169,26 @@ Partial Public Class frmTabletGASluanda
                     carwash_array(0) = "None"
                     carwash_array(1) = "Manual"
                     carwash_array(2) = "Automatic"
+                    Select Case Nombre_Array
+                        Case "ADDRESS1_BARRIER", "ADDRESS2_BARRIER"
+                            DLookup_Array = banqueta_Array
+                        Case "NEAR_FAR_CORNER"
+                            DLookup_Array = Near_Far_Array
+                        Case "FORECOURT_LAYOUT"
+                            DLookup_Array = DispIslas_Array
+                        Case "PAYMENT_LOCATION"
+                            DLookup_Array = TypePayment_Array
+                        Case "LOTFRONT", "LOTDEPTH"
+                            DLookup_Array = Lotfront_array
+                        Case "CST_SELLING_AREA"
+                            DLookup_Array = Lotdepth_array
+                        Case "CST_STORE_TYPE"
+                            DLookup_Array = CSTStore_array
+                        Case "CST_GONDOLAS_SIZE"
+                            DLookup_Array = CSTGondolas_array
+                        Case "WSH_FAC_TYPE"
+                            DLookup_Array = carwash_array
+                    End Select
 
             End Select
         ElseIf Utilities.Language = "Spanish" Then
@@ -527,6 +547,37 @@ Partial Public Class frmTabletGASluanda
             carwash_array(0) = "Nenhum"
             carwash_array(1) = "Manual"
             carwash_array(2) = "Automatica"
+
+            Select Case Nombre_Array
+                Case "TYPE_OF_OPERATION"
+                    DLookup_Array = Tipo_Estacionamiento_Array
+                Case "DSL_ACCESS_RATE", "CNG_ACCESS_RATE", "GNV_Accesibilidad", "VISIBILITY_RATING", "CST_PED_RATE", "APPEARANCE_RATING", "GNV_APPEARANCE", "CST_INSIDE_APPEARANCE", "ACCESSIBILITY_RATING"
+                    DLookup_Array = Uso_del_Suelo_Array
+                Case "TYPE_LOCATION"
+                    DLookup_Array = Tipo_de_Local_Array
+                Case "HYPERMARKET_TYPE"
+                    DLookup_Array = Type_Array
+                Case "SITE_LOCATION"
+                    DLookup_Array = Accesso_al_Local_Array
+                Case "ADDRESS1_BARRIER", "ADDRESS2_BARRIER"
+                    DLookup_Array = banqueta_Array
+                Case "NEAR_FAR_CORNER"
+                    DLookup_Array = Near_Far_Array
+                Case "FORECOURT_LAYOUT", "Disposicion_Islas_GNV"
+                    DLookup_Array = DispIslas_Array
+                Case "PAYMENT_LOCATION"
+                    DLookup_Array = TypePayment_Array
+                Case "LOTFRONT", "LOTDEPTH"
+                    DLookup_Array = Lotfront_array
+                Case "CST_SELLING_AREA"
+                    DLookup_Array = Lotdepth_array
+                Case "CST_STORE_TYPE"
+                    DLookup_Array = CSTStore_array
+                Case "CST_GONDOLAS_SIZE"
+                    DLookup_Array = CSTGondolas_array
+                Case "WSH_FAC_TYPE"
+                    DLookup_Array = carwash_array
+            End Select
         End If
     End Function
     ''' <summary>
@@ -545,6 +596,7 @@ Partial Public Class frmTabletGASluanda
         TabPage1.DrawToBitmap(bm, TabPage1.ClientRectangle)
         ' The snapshot is drawn at its own pixel size. It is not scaled to fit the page bounds.
         e.Graphics.DrawImage(bm, 20, 20)
+        bm.Dispose()
         Me.BackColor = Color.WhiteSmoke
     End Sub
 
