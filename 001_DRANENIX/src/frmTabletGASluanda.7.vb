@@ -168,7 +168,7 @@ Partial Public Class frmTabletGASluanda
                 For Each rado As Object In cntl.Controls
                     If TypeOf rado Is RadioButtonDORVANEX Then
                         radioDORVANEX = rado
-                        If radioDORVANEX.BCGfield.Length > 0 Then
+                        If radioDORVANEX.BCGfield.Length > 0 And radioDORVANEX.Checked Then
                             Update_Str = Update_Str & radioDORVANEX.BCGfield & "=" & radioDORVANEX.Tag & ", "
                         End If
                     End If
@@ -184,7 +184,7 @@ Partial Public Class frmTabletGASluanda
             ElseIf TypeOf cntl Is RadioButton Then
                 myRadioButton = DirectCast(cntl, RadioButton)
                 If myRadioButton.Tag <> "" Then
-                    If myRadioButton.Tag.ToString.Substring(0, 1) <> "" Then
+                    If myRadioButton.Tag.ToString.Substring(0, 1) = "" Then
                         Exit Function
                     End If
                     If myRadioButton.Checked Then
