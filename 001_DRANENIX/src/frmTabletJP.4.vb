@@ -269,6 +269,7 @@ Partial Public Class frmTabletJP
         If Teclado.ShowDialog = Windows.Forms.DialogResult.OK Then
             txt.Text = Teclado._Observaciones
         End If
+        Teclado.Dispose()
         txt.Focus()
     End Sub
 
@@ -282,6 +283,7 @@ Partial Public Class frmTabletJP
         If Teclado.ShowDialog = Windows.Forms.DialogResult.OK Then
             txt.Text = Teclado._Observaciones
         End If
+        Teclado.Dispose()
         txt.Focus()
     End Sub
 
