@@ -86,7 +86,7 @@ Partial Public Class frmTabletJP
             ' or "WSH_FAC_TYPE" fall through to the default list when the language is English.
             Select Case Nombre_Array
                 Case "TYPE_OF_OPERATION"
-                    Return TIPO_OPERACION_OPTION
+                    Return TYPE_OF_TRADEMARK
                 Case "DSL_ACCESS_RATE"
                     Return DSL_ACCESS_RATE
                 Case "VISIBILITY_RATING"
@@ -98,6 +98,8 @@ Partial Public Class frmTabletJP
                 Case "HYPERMARKET_TYPE"
                     Return HYPERMARKET_TYPE
                 Case "TYPE_LOCATION"
+                    Return TIPO_OPERACION_OPTION
+                Case "SITE_LOCATION"
                     Return TYPE_OF_LOCATION
 
                 Case "CST_INSIDE_APPEARANCE"
@@ -240,6 +242,7 @@ Partial Public Class frmTabletJP
         ' The snapshot is offset by 20,20 from the page origin. HasMorePages is never set, so
         ' exactly one page prints and anything beyond the printable area is cut off.
         e.Graphics.DrawImage(bmp, 20, 20)
+        bmp.Dispose()
         Me.BackColor = Color.WhiteSmoke
 
         'Zone's box
