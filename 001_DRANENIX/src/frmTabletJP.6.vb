@@ -112,10 +112,10 @@ Partial Public Class frmTabletJP
                     Update_Str = Update_Str & Strings.Right(cntl.Tag, Len(cntl.Tag) - 1) & "=" & comboBox_.SelectedIndex & ", "
                     dr(Strings.Right(cntl.Tag, Len(cntl.Tag) - 1)) = comboBox_.SelectedIndex
                 ElseIf Strings.Left(cntl.Tag, 1) = "%" Then
-                    Update_Str = Update_Str & Strings.Right(cntl.Tag, Len(cntl.Tag) - 1) & "=""" & comboBox_.Text & """, "
+                    Update_Str = Update_Str & Strings.Right(cntl.Tag, Len(cntl.Tag) - 1) & "=""" & comboBox_.Text.Replace("\", "\\").Replace("""", """""") & """, "
                     dr(Strings.Right(cntl.Tag, Len(cntl.Tag) - 1)) = comboBox_.Text.Trim.ToUpper
                 Else
-                    Update_Str = Update_Str & cntl.Tag & "=""" & cntl.Text & """, "
+                    Update_Str = Update_Str & cntl.Tag & "=""" & cntl.Text.Replace("\", "\\").Replace("""", """""") & """, "
                     dr(cntl.Tag) = comboBox_.Text
                 End If
 
@@ -126,7 +126,7 @@ Partial Public Class frmTabletJP
                             Update_Str = Update_Str & Strings.Right(cntl.Tag, Len(cntl.Tag) - 1) & "=" & Str(IIf(IsDBNull(cntl.Text) Or (cntl.Text.trim = ""), 0, cntl.Text)) & ", "
                             dr(Strings.Right(cntl.Tag, Len(cntl.Tag) - 1)) = Str(IIf(IsDBNull(cntl.Text) Or (cntl.Text.trim = ""), 0, cntl.Text))
                         Else
-                            Update_Str = Update_Str & cntl.Tag & "=""" & cntl.Text & """, "
+                            Update_Str = Update_Str & cntl.Tag & "=""" & cntl.Text.Replace("\", "\\").Replace("""", """""") & """, "
                             dr(cntl.Tag) = cntl.Text.Trim.ToUpper
                         End If
                     End If
@@ -159,7 +159,7 @@ Partial Public Class frmTabletJP
             ElseIf TypeOf cntl Is RadioButton Then
                 myRadioButton = cntl
                 If myRadioButton.Tag <> "" Then
-                    If myRadioButton.Tag.ToString.Substring(0, 1) <> "" Then
+                    If myRadioButton.Tag.ToString.Substring(0, 1) = "*" Then
                         Exit Function
                     End If
                     If myRadioButton.Checked Then
