@@ -186,10 +186,10 @@ Partial Public Class frm_DORVANEXMain
             MODEL = CStr(DT_Settings.Rows(0)("MODEL"))
             Market_Name = CStr(DT_Settings.Rows(0)("Market_Name"))
             KML_DIR = CStr(Utilities.NZ(DT_Settings.Rows(0)("KML_DIR"), ""))
-            limit_max_lon = CSng(Utilities.NZ(DT_Settings.Rows(0)("MAX_LON"), ""))
-            limit_min_lon = CSng(Utilities.NZ(DT_Settings.Rows(0)("MIN_LON"), ""))
-            limit_max_lat = CSng(Utilities.NZ(DT_Settings.Rows(0)("MAX_LAT"), ""))
-            limit_min_lat = CSng(Utilities.NZ(DT_Settings.Rows(0)("MIN_LAT"), ""))
+            limit_max_lon = CSng(Utilities.NZ(DT_Settings.Rows(0)("MAX_LON"), limit_max_lon))
+            limit_min_lon = CSng(Utilities.NZ(DT_Settings.Rows(0)("MIN_LON"), limit_min_lon))
+            limit_max_lat = CSng(Utilities.NZ(DT_Settings.Rows(0)("MAX_LAT"), limit_max_lat))
+            limit_min_lat = CSng(Utilities.NZ(DT_Settings.Rows(0)("MIN_LAT"), limit_min_lat))
 
             'modificamos el titulo:
             Me.Text = " DORVANEX NEW ANALYZER " & Market_Name
