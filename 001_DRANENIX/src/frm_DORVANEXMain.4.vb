@@ -49,8 +49,14 @@ Partial Public Class frm_DORVANEXMain
                     Dim frmJPTAB As New frmTabletJP
                     frmJPTAB.INI(True, lat, lng)
                     frmJPTAB.iniID(0)
+                    New_OUTL_ID = 0
                     frmJPTAB.ShowDialog()
                     NewOutl_ID = frmJPTAB.getNew_OUTL_ID(bcode, outlName)
+
+                    If NewOutl_ID = 0 Then
+                        MsgBox("no guardo")
+                        Exit Sub
+                    End If
                 End If
 
                 ' The logo file is named after the brand code. Image.FromFile throws if the file
@@ -153,7 +159,9 @@ Partial Public Class frm_DORVANEXMain
                 Dim p As New GMap.NET.PointLatLng(lat, lng)
                 Dim g1 As New GMap.NET.WindowsForms.GMapPolygon(Utilities.DrawCircleSCB(p, 2), "Circle")
                 Utilities.Circle_Overlay.Polygons.Add(g1)
-                DORVANEXMap.Overlays.Add(Utilities.Circle_Overlay)
+                If Not DORVANEXMap.Overlays.Contains(Utilities.Circle_Overlay) Then
+                    DORVANEXMap.Overlays.Add(Utilities.Circle_Overlay)
+                End If
                 Draw_Circle_Flag = False
             End If
 
