@@ -150,6 +150,10 @@ Namespace GMap.NET.WindowsForms
             Invalidate()
         End Sub
 
+        Public Sub UpdateRouteLocalPosition(route As GMapRoute)
+            Invalidate()
+        End Sub
+
         Public Function ZoomAndCenterMarkers(overlayId As String) As Boolean
             Return ZoomAndCenter(Overlays.Where(Function(o) overlayId Is Nothing OrElse o.Id = overlayId).
                 SelectMany(Function(o) o.Markers).Where(Function(m) m.IsVisible).Select(Function(m) m.Position))

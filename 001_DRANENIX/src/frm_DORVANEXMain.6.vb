@@ -86,6 +86,7 @@ Partial Public Class frm_DORVANEXMain
         ' ShowDialog blocks until the viewer closes. The map is then recentred on the position the
         ' viewer reports.
         DORVANEXMap.Position = New PointLatLng(frm_GView._Latitudes, frm_GView._Longitudes)
+        frm_GView.Dispose()
     End Sub
 
     Private Sub ShapeFilesToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShapeFilesToolStripMenuItem1.Click
@@ -230,24 +231,29 @@ Partial Public Class frm_DORVANEXMain
         Else
             polyLine.Points.Clear()
             polyLine.Points.AddRange(fullRouteReg)
-            ' An empty overlay gets the shape added. Otherwise only its screen position is
+            ' An empty overlay gets the route added. Otherwise only its screen position is
             ' recomputed from the current map view.
-            If polygons.Polygons.Count = 0 Then
-                polygons.Polygons.Add(polygon)
+            If Dist_Overlay.Routes.Count = 0 Then
+                Dist_Overlay.Routes.Add(polyLine)
             Else
-                DORVANEXMap.UpdatePolygonLocalPosition(polygon)
+                DORVANEXMap.UpdateRouteLocalPosition(polyLine)
             End If
 
             DORVANEXMap.Refresh()
         End If
     End Sub
 
+    ' The image last put on the clipboard, which may still read it; freed when the next one replaces it.
+    Private clipImage As Image
+
     Private Sub WindowToClipboardToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WindowToClipboardToolStripMenuItem.Click
         Try
             ' Clipboard failures, for example when another process holds the clipboard, end up in
             ' the catch below.
             Clipboard.Clear()
-            Clipboard.SetImage(DORVANEXMap.ToImage())
+            If clipImage IsNot Nothing Then clipImage.Dispose()
+            clipImage = DORVANEXMap.ToImage()
+            Clipboard.SetImage(clipImage)
         Catch ex As Exception
             MessageBox.Show("Image failed: " + ex.Message, "-DORVANEX-", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
