@@ -6,7 +6,7 @@ Imports MySql.Data.MySqlClient
 Public Module BD
     Dim Cnx As MySqlConnection
     ''' <summary>
-    ''' Connection string last built by a query call or Connect1; it includes the password.
+    ''' Connection string last built by a query call, Export or Connect1; it includes the password.
     ''' </summary>
     Dim s As String
     Dim Name As String
@@ -111,9 +111,9 @@ Public Module BD
             TabletoExport("outl_tac") = "SELECT * FROM `outl_tac` where tactic_id>0;"
             TabletoExport("cr") = "SELECT * FROM `cr` where tactic_id>0;"
             TabletoExport("vvsr_tac") = "SELECT * FROM `vvsr_tac` where tactic_id>0;"
-            ' Connects with s, the string the last query call built, so after ChangeBD a query
-            ' must run first or the backup reads the previous database. If no query has run yet, s
-            ' is Nothing.
+            ' Connects with s, rebuilt here from the current settings, so the backup reads the
+            ' database last chosen with ChangeBD.
+            s = "Data Source=" & SOURCE & ";uid=" & UID & ";Password=" & PWD & ";Database=" & bd & ";default command timeout=300;Port=" & PORT & ";character set=utf8;Connection Timeout=60;"
             Using r As MySql.Data.MySqlClient.MySqlConnection = New MySql.Data.MySqlClient.MySqlConnection(s)
                 Using mycmd As MySql.Data.MySqlClient.MySqlCommand = New MySql.Data.MySqlClient.MySqlCommand()
                     Using mb As MySql.Data.MySqlClient.MySqlBackup = New MySql.Data.MySqlClient.MySqlBackup(mycmd)
@@ -139,7 +139,7 @@ Public Module BD
     End Function
 
     ''' <summary>
-    ''' Takes effect on the next query call, which rebuilds the connection string from these fields.
+    ''' Takes effect on the next query call or Export, which rebuild the connection string from these fields.
     ''' </summary>
     Public Sub ChangeBD(ByVal name As String, ByVal SOURCE1 As String, ByVal UID1 As String, ByVal PWD1 As String, ByVal PORT1 As Integer)
         bd = name
@@ -162,20 +162,22 @@ Public Module BD
             Dim PWD1 As String
             PWD1 = PWD
             PORT1 = PORT
+            Dim ok As Boolean = True
             INI()
             ' Only text starting with "UPD" or "SEL", in any case, is run; anything else does
             ' nothing and still returns True. Text shorter than three characters throws here.
             If (query.Substring(0, 3).ToUpper = "UPD") Then
-                QueryUpdate(query)
+                If QueryUpdate(query) = 0 Then ok = False
             Else
                 If (query.Substring(0, 3).ToUpper = "SEL") Then
                     tb = QueryView(query)
                 End If
             End If
             ' Skipped when anything above throws, which returns False with the INI profile left in
-            ' place. QueryUpdate and QueryView catch their own errors, so a failed query still
-            ' returns True.
+            ' place. A failed update returns False; QueryView catches its own errors, so a failed
+            ' SELECT still returns True.
             ChangeBD(bd1, SOURCE1, UID1, PWD1, PORT1)
+            If Not ok Then Return False
         Catch ex As Exception
             Return False
         End Try
@@ -219,8 +221,7 @@ Public Module BD
 
     Public Function queryDataSet(ByVal Cadena As String) As DataSet
         Try
-            ' Rebuilt from the current settings on each call; s keeps it for getConnecionString
-            ' and Export.
+            ' Rebuilt from the current settings on each call; s keeps it for getConnecionString.
             s = "Data Source=" & SOURCE & ";uid=" & UID & ";Password=" & PWD & ";Database=" & bd & ";default command timeout=300;Port=" & PORT & ";character set=utf8;Connection Timeout=60;"
             Dim Tabla As New DataSet
             Using C As MySqlConnection = New MySqlConnection(s)
