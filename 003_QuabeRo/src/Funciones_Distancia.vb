@@ -50,7 +50,7 @@ Public Module Funciones_Distancia
                         Else
                             maxdist = 5
                         End If
-                    ElseIf Model = "LAGAS" Then
+                    Else
                         If dr_dist!TYPE_LOCATION = 6 Then
                             maxdist = 20
                         Else
@@ -207,8 +207,8 @@ Public Module Funciones_Distancia
 
             If tbCalcRoute.Rows.Count = 0 Then
 
-                ' dr_dist still holds the last row visited by the loops above.
-                If Not IS_It_Chained(dr_dist!OUTL_ID, tactic_ID) Then
+                ' CR holds no pair for this tactic other than the self pairs.
+                If Modelo.TacticSql("select FR_OUTL_ID from CR where FR_OUTL_ID <> TO_OUTL_ID and TACTIC_ID=@t", tactic_ID).Rows.Count = 0 Then
                     MsgBox("there is not CR to run with routing, this is probaly because there is not any OUTL/Store in 5 miles radius.")
                 End If
 
@@ -271,7 +271,9 @@ Public Module Funciones_Distancia
                 ' Lets the form repaint the status text between the blocking route requests.
                 System.Windows.Forms.Application.DoEvents()
             Next
-            Funciones_Distancia.BatchUpdate_CR(tbCalcRouteCR, 0)
+            If Not Funciones_Distancia.BatchUpdate_CR(tbCalcRouteCR, 0) Then
+                Modelo.TacticSql("update CR set CONV_RATE= ORIG_CR where CONV_RATE is null and FR_OUTL_ID <> TO_OUTL_ID and TACTIC_ID=@t", tactic_ID)
+            End If
 
             Modelo.Run_Simulation_2012(MainFormNew, tactic_ID, pBar, stBar, runMany, Language)
         Else
@@ -317,7 +319,7 @@ Public Module Funciones_Distancia
 
     ''' <summary>
     ''' Same pairing as Create_CR_withoutProduct but with a fixed 5-mile limit, outlets from
-    ''' VVSR_PROCESSING for one product, and plain INSERT.
+    ''' VVSR_PROCESSING for one product, and INSERT IGNORE.
     ''' </summary>
     Public Sub Create_CR_OrinalCode(CRProd As Integer, tactic_ID As Integer)
 
@@ -335,20 +337,20 @@ Public Module Funciones_Distancia
 
                     Populate_Latlon_Reference_4_Tactica(dr_dist!OUTL_ID, dr_dist!LATY_NUM, dr_dist!LONX_NUM, CRProd)
 
-                    BD.QueryUpdate("INSERT INTO CR (TACTIC_ID, to_outl_id, Conv_Rate, fr_outl_id) " _
+                    BD.QueryUpdate("INSERT IGNORE INTO CR (TACTIC_ID, to_outl_id, Conv_Rate, fr_outl_id) " _
                                     & "SELECT " & tactic_ID & " AS TACTIC_ID, SITE_ID as to_outl_id, Distance As Conv_Rate, " & dr_dist!OUTL_ID & " as fr_outl_id " _
                                     & "FROM LatLon_Reference " _
                                     & "Where Distance<=5.0")
                     'This call inserts the IDs located within the specific distance to the chained store
 
                     'rutina para insertar las ciudades corridas
-                    BD.QueryUpdate("INSERT INTO CR (TACTIC_ID, fr_outl_id, Conv_Rate, to_outl_id) " _
+                    BD.QueryUpdate("INSERT IGNORE INTO CR (TACTIC_ID, fr_outl_id, Conv_Rate, to_outl_id) " _
                                     & "SELECT " & tactic_ID & " AS TACTIC_ID, SITE_ID as fr_outl_id, Distance As Conv_Rate, " & dr_dist!OUTL_ID & " as to_outl_id " _
                                     & "FROM LatLon_Reference  " _
                                     & "Where Distance<=5.0")
                     'fin rutina
 
-                    BD.QueryUpdate("insert into CR (TACTIC_ID, fr_outl_id, to_outl_id, Conv_Rate) " _
+                    BD.QueryUpdate("insert IGNORE into CR (TACTIC_ID, fr_outl_id, to_outl_id, Conv_Rate) " _
                             & "Values (" & tactic_ID & ", " & dr_dist!OUTL_ID & ", " & dr_dist!OUTL_ID & ", 0)")
                 End If
             Next
@@ -361,7 +363,7 @@ Public Module Funciones_Distancia
                             dist = Distance(Double.Parse(dr_dist!LONX_NUM.ToString()), Double.Parse(dr_dist!LATY_NUM.ToString()), Double.Parse(dr!LONX_NUM.ToString()), Double.Parse(dr!LATY_NUM.ToString()))
 
                             If dist < 5 Then  'if lower than  5 miles add to the CR table the second Outlet as associated store
-                                BD.QueryUpdate("insert into CR (TACTIC_ID, fr_outl_id, to_outl_id, Conv_Rate) " _
+                                BD.QueryUpdate("insert IGNORE into CR (TACTIC_ID, fr_outl_id, to_outl_id, Conv_Rate) " _
                                                 & "Values (" & tactic_ID & ", " & dr_dist!OUTL_ID & ", " & dr!OUTL_ID & ", " & dist & ")")
                             End If
                         End If

@@ -86,7 +86,7 @@ Public Module Modelo
     ''' <summary>
     ''' Runs sql with @t as the tactic and @p0, @p1 ... as the values given; returns its rows.
     ''' </summary>
-    Private Function TacticSql(sql As String, tactic_ID As Integer, ParamArray values() As Object) As DataTable
+    Friend Function TacticSql(sql As String, tactic_ID As Integer, ParamArray values() As Object) As DataTable
         Dim tb As New DataTable
         Using c As New MySqlConnection(BD.getConnecionString)
             Using cmd As New MySqlCommand(sql, c)
