@@ -235,6 +235,8 @@ Public Module Honduras_Var
         If dtMKT.Rows.Count > 0 Then
             ' Only the first MKT row is read.
             drMKT = dtMKT.Rows(0)
+        Else
+            drMKT = dtMKT.NewRow()
         End If
 
         Dim i As Integer
@@ -285,6 +287,8 @@ Public Module Honduras_Var
 
         If dtMKT.Rows.Count > 0 Then
             drMKT = dtMKT.Rows(0)
+        Else
+            drMKT = dtMKT.NewRow()
         End If
 
         Dim i As Integer
