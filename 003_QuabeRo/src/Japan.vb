@@ -269,8 +269,8 @@ Public Module Japan
 
     ''' <summary>
     ''' Copies the outlet and market rows into the module fields. Utilitarios.Version1 is refreshed
-    ''' from the market row only at the very end, so the bread version check below sees the value
-    ''' left by the previous call. Callers run this once before their loop so the first outlet
+    ''' from the market row only at the very end, so the bread version check below reads the version
+    ''' from the market row itself. Callers run this once before their loop so the first outlet
     ''' already sees the current market version.
     ''' </summary>
     Private Function InitGlobalVarsJP() As Object
@@ -304,7 +304,7 @@ Public Module Japan
         SEAWEEDS_OFFR = NZ(drVarScr("SEAWEEDS_OFFR"), 0)
         ' From version 7 bread counts as offered only when the bread gondola size is above 1, not
         ' from the survey flag.
-        If Utilitarios.Version1 >= 7 Then
+        If NZ(drMKT("version"), 0) >= 7 Then
             BREAD_OFFR = If(NZ(drVarScr("GONDOLA_SIZE_BREAD"), 0) > 1, 1, 0)
         Else
             BREAD_OFFR = NZ(drVarScr("BREAD_OFFR"), 0)
@@ -569,7 +569,7 @@ Public Module Japan
                         ' Double quotes in the brand name are doubled so the name stays inside its
                         ' double-quoted SQL literal. Example: a name containing one quote is sent
                         ' with two.
-                        ss = "Update VVSR_PROCESSING Set Fac_Scr =" & P1VS4_x & ", Merch_SCR=" & P1VS5_x & ", Price_SCR=" & P1VS6_x & ", Traffic_SCR=" & P1VS7_x & ", Survey_Vol=" & drVarScr("P1_VOL") & ", Br_Name=""" & Replace(drVarScr("P1_BR_NAME").ToString(), """", """""") & """ where ((OUTL_ID=" & drVarScr("OUTL_ID") & ") And (Ref_Prod=" & k & ") And (TACTIC_ID=" & mytacticid & "));"
+                        ss = "Update VVSR_PROCESSING Set Fac_Scr =" & P1VS4_x & ", Merch_SCR=" & P1VS5_x & ", Price_SCR=" & P1VS6_x & ", Traffic_SCR=" & P1VS7_x & ", Survey_Vol=" & If(IsDBNull(drVarScr("P1_VOL")), "Null", drVarScr("P1_VOL")) & ", Br_Name=""" & Replace(drVarScr("P1_BR_NAME").ToString(), """", """""") & """ where ((OUTL_ID=" & drVarScr("OUTL_ID") & ") And (Ref_Prod=" & k & ") And (TACTIC_ID=" & mytacticid & "));"
                         Call BraviVel.BD.QueryUpdate(ss)
 
                     Catch myEx As Exception
@@ -663,7 +663,7 @@ Public Module Japan
         ' From version 7 opening hours count at half weight.
         If Utilitarios.Version1 >= 7 Then Loc_App_score = 0.5
 
-        s = HoursOpen() * Loc_App_score + Clerk_Service_Pts() + REGISTERS() + SpecialServices() + StoreRatings() + FastFoodOffered() + ItemRatings() + Perishables_Offered() + NonPerishables_Offered() + Novelties_Offered() + Perishables_Offered()
+        s = HoursOpen() * Loc_App_score + Clerk_Service_Pts() + REGISTERS() + SpecialServices() + StoreRatings() + FastFoodOffered() + ItemRatings() + Perishables_Offered() + NonPerishables_Offered() + Novelties_Offered()
 
         '^ Do For all businesses having liquor ^
         If LICENSE_LIQUOR > 0 Then
@@ -1172,7 +1172,7 @@ Public Module Japan
         Else
             ' Before version 6 the brand comparison is exact and case-sensitive.
             x = FF_HOTCHEF
-            If P1_BR_NAME = "SEICOMART" And x = 1 Then
+            If P1_BR_NAME.ToString = "SEICOMART" And x = 1 Then
                 scoreResults = 4
             Else
                 scoreResults = 0
@@ -2010,6 +2010,7 @@ Public Module Japan
             drMKT = dtMKT.Rows(0)
         Else
             MsgBox("Market table is empty.  Execution terminates...")
+            strmWriter.Close()
             Exit Sub
         End If
 
@@ -2069,6 +2070,7 @@ Public Module Japan
             drMKT = dtMKT.Rows(0)
         Else
             MsgBox("Market table is empty.  Execution terminates...")
+            strmWriter.Close()
             Exit Sub
         End If
 
@@ -2130,6 +2132,7 @@ Public Module Japan
             drMKT = dtMKT.Rows(0)
         Else
             MsgBox("Market table is empty.  Execution terminates...")
+            strmWriter.Close()
             Exit Sub
         End If
 
@@ -2192,6 +2195,7 @@ Public Module Japan
             drMKT = dtMKT.Rows(0)
         Else
             MsgBox("Market table is empty.  Execution terminates...")
+            strmWriter.Close()
             Exit Sub
         End If
         'Get the Outlet information
