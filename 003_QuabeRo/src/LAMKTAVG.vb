@@ -34,10 +34,10 @@ Public Module LAMKTAVG
         BD.QueryUpdate("Update MKT Set OIL_CHANGE_AVG=((Select SUM(OIL_CHANGE_VOL) from OUTL WHERE " & Limit_REGION_STR & "  OIL_CHANGE_VOL >0)/(Select count(OIL_CHANGE_VOL) From OUTL WHERE " & Limit_REGION_STR & "  OIL_CHANGE_VOL >0)) ")
         BD.QueryUpdate("Update MKT Set QSR_SALES_AVG=((Select SUM(QSR_SALES) from OUTL WHERE " & Limit_REGION_STR & "  QSR_SALES >0)/(Select count(QSR_SALES) From OUTL WHERE " & Limit_REGION_STR & "  QSR_SALES >0)) ")
 
-        BD.QueryUpdate("Update MKT Set GAS_OBS_VOL_AVG=((Select SUM(P1_VOL) From OUTL)/(Select Count(P1_VOL) From OUTL WHERE " & Limit_REGION_STR & "  P1_VOL >0 And P1_OFFR_ANS=1))")
-        BD.QueryUpdate("Update MKT Set DSL_OBS_VOL_AVG=((Select SUM(P2_VOL) From OUTL)/(Select Count(P2_VOL) From OUTL WHERE " & Limit_REGION_STR & "  P2_VOL >0 And P2_OFFR_ANS=1))")
-        BD.QueryUpdate("Update MKT Set CST_SALES_AVG=((Select SUM(P3_VOL) From OUTL)/(Select Count(P3_VOL) From OUTL WHERE " & Limit_REGION_STR & "  P3_VOL >0 And P3_OFFR_ANS=1))")
-        BD.QueryUpdate("Update MKT Set CNG_OBS_VOL_AVG=((Select SUM(P4_VOL) From OUTL)/(Select Count(P4_VOL) From OUTL WHERE " & Limit_REGION_STR & "  P4_VOL >0 And P4_OFFR_ANS=1))")
+        BD.QueryUpdate("Update MKT Set GAS_OBS_VOL_AVG=((Select SUM(P1_VOL) From OUTL WHERE " & Limit_REGION_STR & "  P1_VOL >0 And P1_OFFR_ANS=1)/(Select Count(P1_VOL) From OUTL WHERE " & Limit_REGION_STR & "  P1_VOL >0 And P1_OFFR_ANS=1))")
+        BD.QueryUpdate("Update MKT Set DSL_OBS_VOL_AVG=((Select SUM(P2_VOL) From OUTL WHERE " & Limit_REGION_STR & "  P2_VOL >0 And P2_OFFR_ANS=1)/(Select Count(P2_VOL) From OUTL WHERE " & Limit_REGION_STR & "  P2_VOL >0 And P2_OFFR_ANS=1))")
+        BD.QueryUpdate("Update MKT Set CST_SALES_AVG=((Select SUM(P3_VOL) From OUTL WHERE " & Limit_REGION_STR & "  P3_VOL >0 And P3_OFFR_ANS=1)/(Select Count(P3_VOL) From OUTL WHERE " & Limit_REGION_STR & "  P3_VOL >0 And P3_OFFR_ANS=1))")
+        BD.QueryUpdate("Update MKT Set CNG_OBS_VOL_AVG=((Select SUM(P4_VOL) From OUTL WHERE " & Limit_REGION_STR & "  P4_VOL >0 And P4_OFFR_ANS=1)/(Select Count(P4_VOL) From OUTL WHERE " & Limit_REGION_STR & "  P4_VOL >0 And P4_OFFR_ANS=1))")
         ' CNG_PRICE is averaged over outlets that sell CNG, meaning P4_VOL above zero and
         ' P4_OFFR_ANS=1.
         BD.QueryUpdate("Update MKT Set CNG_PRICE_AVG=((Select SUM(CNG_PRICE) From OUTL WHERE " & Limit_REGION_STR & "  P4_VOL >0  And P4_OFFR_ANS=1)/(Select Count(P4_VOL) From OUTL WHERE " & Limit_REGION_STR & "  P4_VOL >0 And P4_OFFR_ANS=1))")
