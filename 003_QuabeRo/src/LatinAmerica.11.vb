@@ -50,7 +50,7 @@ Partial Public Module LatinAmerica
         Dim VALUE_8 As Object
         Dim VALUE_9 As Object
 
-        Dim Y As Integer
+        Dim Y As Double
 
         Dim PROD_POINTS As Integer
 
@@ -152,7 +152,7 @@ Partial Public Module LatinAmerica
             PROD_POINTS = 0
 
             ' Y sums the weights of offered products only, so products that are not offered drop
-            ' out of the 200/Y rescale. Y is an Integer, so each weight is rounded as it is added.
+            ' out of the 200/Y rescale. Y is a Double, so each weight is added unrounded.
             If ATTD_GRD1_PRICE > 0 Then
                 Y = Y + PRICE_RATIO_ATTD_GRD1
             End If
@@ -376,9 +376,9 @@ Partial Public Module LatinAmerica
             End If
 
         Catch ex As Exception
-            ' On any error the message is shown, and the points summed before the failure are
-            ' returned.
+            ' On any error the message is shown, and the error is passed on to the caller.
             MsgBox(ex.Message)
+            Throw
         End Try
 
 
