@@ -105,25 +105,24 @@ Partial Public Module LatinAmerica
         Dim ElectricbarScore As Object = 0
 
         ' DEFAULT
-        If USPR1 > 0 Then
-            ' sumweight includes every grade with a station price above zero, even one whose
-            ' market average is zero. Such a grade is never scored, but it still shrinks the other
-            ' grades' share of 200.
+        If USPR1 > 0 And MKTPR1 > 0 Then
+            ' sumweight includes only the grades that are scored, those whose station price and
+            ' market average are both above zero.
             sumweight = sumweight + w1
         End If
-        If USPR2 > 0 Then
+        If USPR2 > 0 And MKTPR2 > 0 Then
             sumweight = sumweight + w2
         End If
-        If USPR3 > 0 Then
+        If USPR3 > 0 And MKTPR3 > 0 Then
             sumweight = sumweight + w3
         End If
-        If SEPR1 > 0 Then
+        If SEPR1 > 0 And SMKTPR1 > 0 Then
             sumweight = sumweight + w1_self
         End If
-        If SEPR2 > 0 Then
+        If SEPR2 > 0 And SMKTPR2 > 0 Then
             sumweight = sumweight + w2_self
         End If
-        If SEPR3 > 0 Then
+        If SEPR3 > 0 And SMKTPR3 > 0 Then
             sumweight = sumweight + w3_self
         End If
 
