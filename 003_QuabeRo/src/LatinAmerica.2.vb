@@ -7,7 +7,7 @@ Partial Public Module LatinAmerica
         Dim ds As New DataSet
         ' All processing rows for this tactic's outlets are loaded once and edited in memory.
         ' Nothing reaches the database until the single batch write after the loop.
-        ds = BraviVel.BD.queryDataSet("Select VVSR_PROCESSING.* From VVSR_PROCESSING inner join OUTL_TAC on (VVSR_PROCESSING.OUTL_ID=OUTL_TAC.OUTL_ID and OUTL_TAC.TACTIC_ID=" & MyTacticID & ") ;")
+        ds = BraviVel.BD.queryDataSet("Select VVSR_PROCESSING.* From VVSR_PROCESSING inner join OUTL_TAC on (VVSR_PROCESSING.OUTL_ID=OUTL_TAC.OUTL_ID and OUTL_TAC.TACTIC_ID=" & MyTacticID & ") Where VVSR_PROCESSING.TACTIC_ID=" & MyTacticID & ";")
         Dim drows() As DataRow
         vsetMKT = "Select * From MKT;"
         dtMKT = BraviVel.BD.queryDataTable(vsetMKT)
@@ -79,6 +79,7 @@ Partial Public Module LatinAmerica
                 MsgBox("ERROR: calculating variables")
             End If
         Catch ex As Exception
+            BraviVel.BD.erroresCount = 1
             MsgBox(ex.Message)
         End Try
         dt.Dispose()
