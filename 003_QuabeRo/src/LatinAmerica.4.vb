@@ -159,7 +159,7 @@ Partial Public Module LatinAmerica
         If FACILITY_SCORE > 126 Then
             FACILITY_SCORE = 126
         End If
-        SCORE_BASE = REVISED_TOTAL_SCORE
+        SCORE_BASE = FACILITY_SCORE
         ' The products score is scaled by the CNG product ratio as a percentage, then by 1.35, and
         ' capped at 138.6. For example, a base of 126 with a ratio of 50 gives 0.01 * 126 * 50 *
         ' 1.35 = 85.05.
