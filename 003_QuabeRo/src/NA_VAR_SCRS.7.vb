@@ -583,7 +583,7 @@ Partial Public Module NA_VAR_SCRS
         'FOURTH RECURSIVE ANCHOR'
 
         If (P1_OFFR_ANS = 0) Then
-            Ropslf_SFGradesOffr = Ropslf_SFGradesOffr + MKT_Gas_Base_SF_Oct1_Prc_AMT
+            Ropslf_SFGradesOffr = Ropslf_SFGradesOffr + MKT_Gas_OCT1_Pct
 
         ElseIf (GAS_SF_OCT1_PRC_AMT > 0) Then
 
@@ -591,7 +591,7 @@ Partial Public Module NA_VAR_SCRS
         End If
 
         If (P1_OFFR_ANS = 0) Then
-            Ropslf_SFGradesOffr = Ropslf_SFGradesOffr + MKT_Gas_Base_SF_Oct2_Prc_AMT
+            Ropslf_SFGradesOffr = Ropslf_SFGradesOffr + MKT_Gas_OCT2_Pct
 
         ElseIf (GAS_SF_OCT2_PRC_AMT > 0) Then
 
@@ -600,7 +600,7 @@ Partial Public Module NA_VAR_SCRS
         End If
 
         If (P1_OFFR_ANS = 0) Then
-            Ropslf_SFGradesOffr = Ropslf_SFGradesOffr + MKT_Gas_Base_SF_Oct3_Prc_AMT
+            Ropslf_SFGradesOffr = Ropslf_SFGradesOffr + MKT_Gas_OCT3_Pct
 
         ElseIf (GAS_SF_OCT3_PRC_AMT > 0) Then
 
@@ -625,7 +625,7 @@ Partial Public Module NA_VAR_SCRS
 
         'FOURTH recurive anchor functions for Ropaut'
         If (P1_OFFR_ANS = 0) Then
-            Ropaut_AUGradesOffr = Ropaut_AUGradesOffr + MKT_Gas_Base_AM_Oct1_Prc_AMT
+            Ropaut_AUGradesOffr = Ropaut_AUGradesOffr + MKT_Gas_OCT1_Pct
 
         ElseIf (GAS_AM_OCT1_PRC_AMT > 0) Then
             Ropaut_AUGradesOffr = Ropaut_AUGradesOffr + MKT_Gas_OCT1_Pct
@@ -633,7 +633,7 @@ Partial Public Module NA_VAR_SCRS
         End If
 
         If (P1_OFFR_ANS = 0) Then
-            Ropaut_AUGradesOffr = Ropaut_AUGradesOffr + MKT_Gas_Base_AM_Oct2_Prc_AMT
+            Ropaut_AUGradesOffr = Ropaut_AUGradesOffr + MKT_Gas_OCT2_Pct
 
         ElseIf (GAS_AM_OCT2_PRC_AMT > 0) Then
             Ropaut_AUGradesOffr = Ropaut_AUGradesOffr + MKT_Gas_OCT2_Pct
@@ -641,7 +641,7 @@ Partial Public Module NA_VAR_SCRS
         End If
 
         If (P1_OFFR_ANS = 0) Then
-            Ropaut_AUGradesOffr = Ropaut_AUGradesOffr + MKT_Gas_Base_AM_Oct3_Prc_AMT
+            Ropaut_AUGradesOffr = Ropaut_AUGradesOffr + MKT_Gas_OCT3_Pct
 
         ElseIf (GAS_AM_OCT3_PRC_AMT > 0) Then
             Ropaut_AUGradesOffr = Ropaut_AUGradesOffr + MKT_Gas_OCT3_Pct
