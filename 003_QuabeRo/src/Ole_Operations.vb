@@ -50,7 +50,7 @@ Module Ole_Operations
         End If
         strCellRange &= strAlphabet.Substring((dt.Columns.Count - 1) Mod intBase, 1)
         ' The range starts at A2, so the header lands on sheet row 2 and row 1 is left free.
-        Dim strRange As String = String.Format("A2:{0}{1}", strCellRange, dt.Rows.Count + 1)
+        Dim strRange As String = String.Format("A2:{0}{1}", strCellRange, dt.Rows.Count + 2)
         'Set the values for the cell range
         obXlsheet.Range(strRange).Value2 = ArrToCopy
         ' This clears only the local ByVal copy; the caller's variable still refers to the sheet.
@@ -73,10 +73,9 @@ Module Ole_Operations
         to_lon *= radian
         ' b is the cosine of the central angle between the two points.
         b = Math.Sin(fr_lat) * Math.Sin(to_lat) + Math.Cos(fr_lat) * Math.Cos(to_lat) * Math.Cos(to_lon - fr_lon)
-        ' Atan alone only returns angles in (-pi/2, pi/2). The second term adds about pi when b <
-        ' 0 and nothing when b > 0. Example: b = -0.5 gives Atan(0.866 / -0.5) = -1.047, plus
-        ' 3.14, which is about 2.093.
-        result = Math.Atan(Math.Sqrt(1 - b * b) / b) + 3.14 * (b - Math.Abs(b)) / (2 * b)
+        ' Atan2 returns the central angle in [0, pi] for any sign of b, including b = 0.
+        ' Example: b = -0.5 gives Atan2(0.866, -0.5), which is about 2.094.
+        result = Math.Atan2(Math.Sqrt(1 - b * b), b)
         result *= 3963
         result = DORVANEXRound(result, 5)
         Return result
@@ -181,7 +180,7 @@ Module Ole_Operations
                     For Each row In tbl_calc.Rows
                         ' Brand names are concatenated into the SQL, so they pass through
                         ' EscapeString.
-                        Insert_Q = " INSERT INTO N_OUTLETS_TYPE_OP (Brand, Data, Product, `1`,`2`,`3`,`4`) VALUES ('" & MySqlHelper.EscapeString(row(0).ToString()) & "', '" & "Number of Outlets" & "', " & prod & " , " & NZ(row(2), 0) & ", " & NZ(row(3), 0) & ", " & NZ(row(4), 0) & ", " &
+                        Insert_Q = " INSERT INTO N_OUTLETS_TYPE_OP (Brand, Data, Product, `1`,`2`,`3`,`4`,`Brand Total`) VALUES ('" & MySqlHelper.EscapeString(row(0).ToString()) & "', '" & "Number of Outlets" & "', " & prod & " , " & NZ(row(2), 0) & ", " & NZ(row(3), 0) & ", " & NZ(row(4), 0) & ", " & NZ(row(5), 0) & ", " &
                                                         NZ(row("a5"), 0) & ") "
                         BD.QueryUpdate(Insert_Q)
 
@@ -217,7 +216,7 @@ Module Ole_Operations
                 tbl_calc = BD.queryDataTable(i_Sql)
                 ' Total volume of all brands for the product. Example: a brand's type-1 volume of
                 ' 500 out of 20000 gives a market share of 2.5.
-                supply_total = BD.QueryView("Select sum(Calc_VOL) From VVSR_TAC Where CALC_VOL>0 And Ref_Prod=" & prod & " And TACTIC_ID=0").Rows(0).Item(0)
+                supply_total = NZ(BD.QueryView("Select sum(Calc_VOL) From VVSR_TAC Where CALC_VOL>0 And Ref_Prod=" & prod & " And TACTIC_ID=0").Rows(0).Item(0), 0)
 
                 For Each row In tbl_calc.Rows
                     If supply_total > 0 Then
@@ -231,9 +230,9 @@ Module Ole_Operations
                 For tactics = 3 To 11
                     tbl_calc.Rows.Clear()
                     tbl_calc.Columns.Clear()
-                    ' ROUND without a digit count keeps whole numbers only, so ratio metrics such
-                    ' as 6 and 11 are stored as integers.
-                    i_Sql = "Select  BR_NAME, Ref_Prod ,  Round(AVG(a1)) as '1', Round(AVG(a2)) as '2', Round(AVG(a3)) as '3', Round(AVG(a4)) as '4', Round(AVG(Brand_Total)) As 'Brand Total'" &
+                    ' ROUND keeps two decimals, so ratio metrics such as 6 and 11 keep their
+                    ' fractional part.
+                    i_Sql = "Select  BR_NAME, Ref_Prod ,  Round(AVG(a1), 2) as '1', Round(AVG(a2), 2) as '2', Round(AVG(a3), 2) as '3', Round(AVG(a4), 2) as '4', Round(AVG(Brand_Total), 2) As 'Brand Total'" &
                " from (" &
                "  SELECT VVSR_TAC.BR_NAME, VVSR_TAC.Ref_Prod, " & Variables(tactics) & " AS `The Value`, " &
                "     IF(OUTL.Type_Of_Operation IN (1)," & Variables(tactics) & ",Null) AS 'a1', " &
