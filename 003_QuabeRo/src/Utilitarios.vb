@@ -96,12 +96,12 @@ Public Module Utilitarios
                 MyData_Product.Columns.Clear()
                 ' Each aN column holds the value only for operation type N and NULL otherwise, so
                 ' each AVG covers one type. Outlets with a type outside 1 to 4 reach no column,
-                ' and a brand with no outlet of a type gets NULL there. ROUND without digits gives
-                ' whole numbers, so ratio metrics come out as 0, 1, 2 and so on. Type_of_Data(J)
+                ' and a brand with no outlet of a type gets NULL there. The averages are not
+                ' rounded, so ratio metrics keep their fractions. Type_of_Data(J)
                 ' is pasted in as raw SQL, so every entry must be a valid expression over VVSR_TAC
                 ' and OUTL columns.
                 Query = "Select  BR_NAME, Ref_Prod ," &
-                    "  Round(AVG(a1)) as '1', Round(AVG(a2)) as '2', Round(AVG(a3)) as '3', Round(AVG(a4)) as '4' " &
+                    "  AVG(a1) as '1', AVG(a2) as '2', AVG(a3) as '3', AVG(a4) as '4' " &
                     " from (  SELECT VVSR_TAC.BR_NAME, VVSR_TAC.Ref_Prod, " &
                     Type_of_Data(J) & " AS `The Value`, " &
                     "     IF(OUTL.Type_Of_Operation IN (1)," & Type_of_Data(J) & ",Null) AS 'a1', " &
@@ -122,11 +122,12 @@ Public Module Utilitarios
                         BD.QueryUpdate(Update)
                         If J = 3 Then
                             ' The row loop runs only when the grouped query found matching
-                            ' VVSR_TAC rows, so this count is at least 1. Market Share is the
-                            ' brand's rounded average volume for a type divided by the number of
-                            ' selling outlets: an average of 3000 over 40 outlets gives 75.
-                            MarketCount = BD.QueryView("Select Count(Calc_VOL) From VVSR_TAC Where CALC_VOL>0 And Ref_Prod=" & I & " And TACTIC_ID=0").Rows(0).Item(0)
-                            Update = " INSERT INTO TYPE_OP_DATA (Brand, Data, Product, CODO,COCO, DODO, OTHER, `Brand Total`)  VALUES ('" & MySqlHelper.EscapeString(DBRow(0).ToString()) & "', 'Market Share', " & I & " , " & Class1.NZ(DBRow(2), 0) / MarketCount & ", " & Class1.NZ(DBRow(3), 0) / MarketCount & ", " & Class1.NZ(DBRow(4), 0) / MarketCount & ", " & Class1.NZ(DBRow(5), 0) / MarketCount & ", " & Class1.NZ(DBRow(1), 0) & ") ;"
+                            ' VVSR_TAC rows, so the product's total volume is above 0. Market Share is
+                            ' the brand's volume for a type divided by the product's total volume over
+                            ' all selling outlets: 3000 out of 40000 gives 0.075.
+                            Dim TotalVol As String = "(Select Sum(Calc_VOL) From VVSR_TAC Where CALC_VOL>0 And Ref_Prod=@p0 And TACTIC_ID=@t)"
+                            Dim ShareRow As DataRow = Modelo.TacticSql("Select Sum(IF(OUTL.Type_Of_Operation IN (1),VVSR_TAC.CALC_VOL,0))/" & TotalVol & ", Sum(IF(OUTL.TYPE_OF_OPERATION IN (2),VVSR_TAC.CALC_VOL,0))/" & TotalVol & ", Sum(IF(OUTL.Type_Of_Operation IN (3),VVSR_TAC.CALC_VOL,0))/" & TotalVol & ", Sum(IF(OUTL.TYPE_OF_OPERATION IN (4),VVSR_TAC.CALC_VOL,0))/" & TotalVol & " FROM VVSR_TAC INNER JOIN OUTL ON VVSR_TAC.OUTL_ID = OUTL.OUTL_ID Where VVSR_TAC.CALC_VOL > 0 And VVSR_TAC.Ref_Prod = @p0 And VVSR_TAC.TACTIC_ID = @t And VVSR_TAC.BR_NAME <=> @p1", 0, I, DBRow(0)).Rows(0)
+                            Update = " INSERT INTO TYPE_OP_DATA (Brand, Data, Product, CODO,COCO, DODO, OTHER, `Brand Total`)  VALUES ('" & MySqlHelper.EscapeString(DBRow(0).ToString()) & "', 'Market Share', " & I & " , " & Class1.NZ(ShareRow(0), 0) & ", " & Class1.NZ(ShareRow(1), 0) & ", " & Class1.NZ(ShareRow(2), 0) & ", " & Class1.NZ(ShareRow(3), 0) & ", " & Class1.NZ(DBRow(1), 0) & ") ;"
                             BD.QueryUpdate(Update)
                             ' The market average is stored in an Integer, so it is rounded before
                             ' dividing. Market Effectiveness is the brand's average for a type
