@@ -333,6 +333,7 @@ Partial Public Class frmTabletGAS
         If FTec.ShowDialog = Windows.Forms.DialogResult.OK Then
             txtFindOUTL.Text = FTec._Observaciones
         End If
+        FTec.Dispose()
         txtFindOUTL.Focus()
 
     End Sub
@@ -372,6 +373,7 @@ Partial Public Class frmTabletGAS
         If FTec.ShowDialog = Windows.Forms.DialogResult.OK Then
             cboCVSBrand.Text = FTec._Observaciones
         End If
+        FTec.Dispose()
         cboCVSBrand.Focus()
     End Sub
 
