@@ -280,6 +280,7 @@ Partial Public Class frmTabletGASluanda
         If objforma.ShowDialog = Windows.Forms.DialogResult.OK Then
             txtFindOUTL.Text = objforma._Observaciones
         End If
+        objforma.Dispose()
         txtFindOUTL.Focus()
     End Sub
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
@@ -311,6 +312,7 @@ Partial Public Class frmTabletGASluanda
         If objforma1.ShowDialog = Windows.Forms.DialogResult.OK Then
             cboCVSBrand.Text = objforma1._Observaciones
         End If
+        objforma1.Dispose()
         cboCVSBrand.Focus()
     End Sub
 
