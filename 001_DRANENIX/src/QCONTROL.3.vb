@@ -80,14 +80,14 @@ Partial Module QCONTROL
                     If NZ(dr_erroecheck("GAS_ATTD_NOZZLES"), 0) > 2 * NZ(dr_erroecheck("GAS_ATTD_PUMPS"), 0) And NZ(dr_erroecheck("MECHANICAL_PUMPS"), 0) = 1 And NZ(dr_erroecheck("ELECTRONIC_PUMPS"), 0) = 0 And NZ(dr_erroecheck("MULTI_HOSE_MPD"), 0) = 0 Then Msg = "Outlet has mechanical pumps and the number of Gasoline attendant nozzles is too large" : Fill_In_List(Msg, "MECHANICAL_PUMPS")
                 Else
                     If NZ(dr_erroecheck("GAS_ATTD_NOZZLES"), 0) > 4 * NZ(dr_erroecheck("GAS_ATTD_PUMPS"), 0) And NZ(dr_erroecheck("TYPE_OF_PUMP"), 0) <> 3 Then Msg = "Outlet does not have Multi Hose MPD and number of attendant nozzles is too large" : Fill_In_List(Msg, "GAS_ATTD_PUMPS")
-                    If NZ(dr_erroecheck("GAS_ATTD_NOZZLES"), 0) > 2 * NZ(dr_erroecheck("GAS_ATTD_PUMPS"), 0) And NZ(dr_erroecheck("TYPE_OF_PUMP"), 0) = 1 Then Msg = "Outlet has mechanical pumps and the number of Gasoline attendant nozzles is too large" : Fill_In_List(Msg, "MECHANICAL_PUMPS")
+                    If NZ(dr_erroecheck("GAS_ATTD_NOZZLES"), 0) > 2 * NZ(dr_erroecheck("GAS_ATTD_PUMPS"), 0) And NZ(dr_erroecheck("TYPE_OF_PUMP"), 0) = 1 Then Msg = "Outlet has mechanical pumps and the number of Gasoline attendant nozzles is too large" : Fill_In_List(Msg, "TYPE_OF_PUMP")
                 End If
                 ' The limit is two attendant positions per pump, canopy and no-canopy together.
                 ' With 3 pumps, 7 positions are flagged.
                 If NZ(dr_erroecheck("GAS_ATTD_CANOPY_FP"), 0) + NZ(dr_erroecheck("GAS_ATTD_NO_CANOPY_FP"), 0) > 2 * NZ(dr_erroecheck("GAS_ATTD_PUMPS"), 0) Then Msg = "Outlet has more than 2 gasoline attendant fueling positions per pump" : Fill_In_List(Msg, "GAS_ATTD_CANOPY_FP")
                 If NZ(dr_erroecheck("GAS_ATTD_CANOPY_FP"), 0) = 0 And NZ(dr_erroecheck("GAS_ATTD_NO_CANOPY_FP"), 0) = 0 Then Msg = "Outlet has no gasoline attendant fueling positions indicated" : Fill_In_List(Msg, "GAS_ATTD_CANOPY_FP")
 
-                If NZ(dr_erroecheck("GAS_ATTD_CANOPY_FP"), 0) + NZ(dr_erroecheck("GAS_ATTD_NO_CANOPY_FP"), 0) > NZ(dr_erroecheck("GAS_ATTD_NOZZLES"), 0) Then Msg = "The Sum of attendant Gasoline fueling positions is > than the attendant number of nozzles" : Fill_In_List(Msg, "GAS_ATTD_CANOPY_FP ")
+                If NZ(dr_erroecheck("GAS_ATTD_CANOPY_FP"), 0) + NZ(dr_erroecheck("GAS_ATTD_NO_CANOPY_FP"), 0) > NZ(dr_erroecheck("GAS_ATTD_NOZZLES"), 0) Then Msg = "The Sum of attendant Gasoline fueling positions is > than the attendant number of nozzles" : Fill_In_List(Msg, "GAS_ATTD_CANOPY_FP")
 
                 ' A posted flag of 1 requires a nonzero price for the same grade and service mode.
                 If NZ(dr_erroecheck("GAS_ATTD_GRD1_PRICE"), 0) = 0 And NZ(dr_erroecheck("GAS_ATTD_OCT1_POSTED"), 0) = 1 Then Msg = "Outlet has Gasoline Attendant Grade 1 price posted but no price indicated" : Fill_In_List(Msg, "GAS_ATTD_GRD1_PRICE")
@@ -120,7 +120,7 @@ Partial Module QCONTROL
                     If NZ(dr_erroecheck("GAS_SELF_NOZZLES"), 0) > 4 * NZ(dr_erroecheck("GAS_SELF_PUMPS"), 0) And NZ(dr_erroecheck("TYPE_OF_PUMP"), 0) <> 3 Then Msg = "Outlet does not have Multi Hose MPD and number of self nozzles is too large" : Fill_In_List(Msg, "GAS_SELF_NOZZLES")
                     If NZ(dr_erroecheck("GAS_SELF_NOZZLES"), 0) > 2 * NZ(dr_erroecheck("GAS_SELF_PUMPS"), 0) And NZ(dr_erroecheck("TYPE_OF_PUMP"), 0) = 1 Then Msg = "Outlet has mechanical pumps and the number of Gasoline self nozzles is too large" : Fill_In_List(Msg, "TYPE_OF_PUMP")
                 End If
-                If NZ(dr_erroecheck("GAS_SELF_CANOPY_FP"), 0) + NZ(dr_erroecheck("GAS_SELF_NO_CANOPY_FP"), 0) > NZ(dr_erroecheck("GAS_SELF_NOZZLES"), 0) Then Msg = "The Sum of self Gasoline fueling positions is > than the self number of nozzles" : Fill_In_List(Msg, "GAS_SELF_CANOPY_FP ")
+                If NZ(dr_erroecheck("GAS_SELF_CANOPY_FP"), 0) + NZ(dr_erroecheck("GAS_SELF_NO_CANOPY_FP"), 0) > NZ(dr_erroecheck("GAS_SELF_NOZZLES"), 0) Then Msg = "The Sum of self Gasoline fueling positions is > than the self number of nozzles" : Fill_In_List(Msg, "GAS_SELF_CANOPY_FP")
                 If NZ(dr_erroecheck("GAS_SELF_CANOPY_FP"), 0) + NZ(dr_erroecheck("GAS_SELF_NO_CANOPY_FP"), 0) > 2 * NZ(dr_erroecheck("GAS_SELF_PUMPS"), 0) Then Msg = "Outlet has more than 2 gasoline self fueling positions per pump" : Fill_In_List(Msg, "GAS_SELF_CANOPY_FP")
 
                 ' The self posted-price columns end in _POST, while the attendant ones end in
