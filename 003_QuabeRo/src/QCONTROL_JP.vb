@@ -336,8 +336,9 @@ Public Module QCONTROL_JP
     ''' </summary>
     Sub LogicChecks_Japan(ByVal dtOUTL As DataTable)
 
-        ' Any exception, whether from the query, a bad formula or a full error list, is swallowed.
-        ' Entries recorded before it stay, and the remaining rules are skipped.
+        ' A formula that cannot be evaluated is listed with its error text, and the remaining
+        ' rules are still checked. Any other exception, such as a full error list, is swallowed:
+        ' entries recorded before it stay, and the remaining rules are skipped.
         Try
             ListOfErrors_JP = ""
             Error_Message_JP = ""
@@ -361,13 +362,17 @@ Public Module QCONTROL_JP
                 ' quotes stored in a formula are turned into single quotes first.
                 FX = FX.Replace("""", "'")
                 Dim cNds() As DataRow
-                cNds = dtOUTL.Select(FX)
-                ' A rule fires once if any row matches, however many rows do. With no match,
-                ' nothing is recorded.
-                For Each drSRVYZ1 In cNds
+                Try
+                    cNds = dtOUTL.Select(FX)
+                    ' A rule fires once if any row matches, however many rows do. With no match,
+                    ' nothing is recorded.
+                    For Each drSRVYZ1 In cNds
 
-                    Paso = True
-                Next
+                        Paso = True
+                    Next
+                Catch ex As Exception
+                    Fill_In_List(ex.Message, dtERRLOG.Rows(j).Item(8).ToString())
+                End Try
                 If Paso Then
                     ' Columns 7 and 8 are read by position from select *, so in LOGIC_ERROR's
                     ' column order they must remain the message and the field name.
@@ -394,10 +399,14 @@ Public Module QCONTROL_JP
             Error_Index_JP = 0
             For j = 0 To dtLogicError.Rows.Count - 1
                 Dim FX As String = dtLogicError.Rows(j).Item("Formula").ToString().Replace("""", "'")
-                If dtOUTL.Select("OUTL_ID=" & OutletID & " And (" & FX & ")").Length > 0 Then
-                    Error_Message_JP = dtLogicError.Rows(j).Item(7).ToString()
-                    Fill_In_List(Error_Message_JP, dtLogicError.Rows(j).Item(8).ToString())
-                End If
+                Try
+                    If dtOUTL.Select("OUTL_ID=" & OutletID & " And (" & FX & ")").Length > 0 Then
+                        Error_Message_JP = dtLogicError.Rows(j).Item(7).ToString()
+                        Fill_In_List(Error_Message_JP, dtLogicError.Rows(j).Item(8).ToString())
+                    End If
+                Catch ex As Exception
+                    Fill_In_List(ex.Message, dtLogicError.Rows(j).Item(8).ToString())
+                End Try
             Next
         Catch
         End Try
