@@ -157,6 +157,20 @@ Public Class SurveyFormTests
         End Try
     End Sub
 
+    ''' <summary>A stored rule whose formula names no OUTL column is listed with its error, and the rules after it still run.</summary>
+    <Fact> Public Sub J145_Gas_station_check_goes_on_past_a_rule_that_cannot_be_evaluated()
+        Dim main = OpenMain("LAGAS", 1, "VOLUMEN > 0", "Regla rota", "P1_VOL", "P3_VOL < 10", "Tienda sin volumen", "P3_VOL")
+        Try
+            Dim l = Errors(OpenStore(Of frmTabletGAS)(main, 62001).DataGridView1)
+            Assert.Equal(2, l.Count)
+            Assert.StartsWith("P1_VOL: ", l(0))
+            Assert.Contains("VOLUMEN", l(0))
+            Assert.Equal("P3_VOL: Tienda sin volumen", l(1))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
     <Fact> Public Sub J146_Gas_stations_browse_and_find_with_the_keypads()
         Dim main = OpenMain("LAGAS", 1)
         Try
@@ -605,6 +619,18 @@ Public Class SurveyFormTests
     End Sub
 
     ' ---------------------------------------------------------------- QCONTROL (J162)
+
+    ''' <summary>A diesel outlet with self nozzles and an empty (null) self pump count gets the nozzle limit rule; the
+    ''' rules that follow (traffic) still run and no error box shows.</summary>
+    <Fact> Public Sub J162_LAGAS_rules_go_on_past_an_empty_diesel_pump_count()
+        Db.Exec("delete from OUTL where ID = 62052",
+                "insert into OUTL (ID, OUTL_ID, P2_VOL, P2_OFFR_ANS, DSL_SELF_NOZ, TYPE_OF_OPERATION) values (62052,62052,100,1,6,1)")
+        Dim row = BraviVel.BD.QueryView("select * from OUTL where ID = 62052").Rows(0)
+        Assert.Empty(Db.Boxes(Sub() QCONTROL.LogicChecks_LatOld(row, False, False)))
+        Dim l = Enumerable.Range(0, QCONTROL.Error_Index_Lat).Select(Function(i) QCONTROL.Errorlist_Lat(i, 2) & ": " & QCONTROL.Errorlist_Lat(i, 1)).ToList()
+        Assert.Contains(l, Function(x) x.EndsWith(": Outlet does not have Multi Hose MPD and number of nozzles is too large"))
+        Assert.Contains("ADDRESS1_TRAFFIC: No primary gasoline Traffic indicated ", l)
+    End Sub
 
     ''' <summary>The hand-written LAGAS rules (LogicChecks_LatOld, as the main window's market check runs them)
     ''' on OUTL rows: the gasoline rules name each missing field, the C-store rules run only where C-store is
