@@ -252,6 +252,19 @@ Public Class QuabeRoTests
     End Sub
 
     <Fact>
+    Public Sub CrowFlightDistancesForANorthAmericanTactic()
+        Market("NAGAS", , "1000")
+        Db.Exec("INSERT INTO TACTIC (TACTIC_ID, TACTIC_DESC) VALUES (7332, 'crow')")
+        Row("OUTL_TAC", 73511, "TACTIC_ID, TAC_TYPE, TYPE_LOCATION, LATY_NUM, LONX_NUM", 7332, 2, 1, -44.5, 149.5)
+        Row("VVSR_PROCESSING", 73511, "TACTIC_ID, Ref_Prod, Tac_Type, LATY_NUM, LONX_NUM", 7332, 1, 2, -44.5, 149.5)
+        Row("VVSR_PROCESSING", 73512, "TACTIC_ID, Ref_Prod, Tac_Type, LATY_NUM, LONX_NUM, CALC_VOL, Survey_Vol, yhat_a, BC_SCR", 0, 1, 0, -44.51, 149.5, 900, 900, 900, 1)
+        Dim b = Bars()
+        Db.Boxes(Sub() QuabeRo.Funciones_Distancia.Create_CR_withoutProduct(b(0), b(1), b(2), 7332, False, 1, "English"))
+        ' Outside JPCST the limit is 10 miles, so the neighbour 0.69 miles away is paired.
+        Assert.Equal(0.69, Num("SELECT CONV_RATE FROM CR WHERE TACTIC_ID=7332 AND FR_OUTL_ID=73511 AND TO_OUTL_ID=73512"), 2)
+    End Sub
+
+    <Fact>
     Public Sub WholeRunOfASmallTactic()
         Market("LAGAS", LaGas, "1000")
         Db.Exec("INSERT INTO TACTIC (TACTIC_ID, TACTIC_DESC, RUN_ERROR) VALUES (7341, 'run', 'old')")
