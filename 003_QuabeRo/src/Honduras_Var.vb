@@ -311,7 +311,7 @@ Public Module Honduras_Var
 
                     QueryUpdate("Update VVSR_PROCESSING set Fac_Scr =" & FacResult & ", Merch_SCR=" & MerchResult & _
                                  ", Price_SCR=" & PriceResult & ", Traffic_SCR=" & TrafficResult & _
-                                 ", Survey_Vol=" & drVarScr("P1_VOL") & ", Br_Name=" & """" & BrName & """" & _
+                                 ", Survey_Vol=" & If(IsDBNull(drVarScr("P1_VOL")), "Null", drVarScr("P1_VOL")) & ", Br_Name=" & """" & BrName & """" & _
                                  " where ((OUTL_ID=" & drVarScr("OUTL_ID") & ") And (Ref_Prod=1) And (TACTIC_ID=" & MyTacticID & "));")
                 Catch Exep As Exception
                     MessageBox.Show(Exep.ToString(), "Calculando variables...")
