@@ -102,6 +102,17 @@ Public Class QuabeRoTests
     End Sub
 
     <Fact>
+    Public Sub JapanScores_MeatOfferedAddsOneMerchandisingPoint()
+        Market("JPCST", JpPrices)
+        Row("OUTL", 73042, "P1_OFFR_ANS, LICENSE_TOBACCO, GONDOLA_SIZE_FRESH_MEAT", 1, 1, 0)
+        Row("OUTL", 73043, "P1_OFFR_ANS, LICENSE_TOBACCO, GONDOLA_SIZE_FRESH_MEAT", 1, 1, 2)
+        Row("VVSR", 73042, "Ref_Prod", 1)
+        Row("VVSR", 73043, "Ref_Prod", 1)
+        Db.Boxes(Sub() QuabeRo.Japan.CalcHokkaidoScores())
+        Assert.Equal(1, Num("SELECT MERCH_SCR FROM VVSR WHERE OUTL_ID=73043") - Num("SELECT MERCH_SCR FROM VVSR WHERE OUTL_ID=73042"))
+    End Sub
+
+    <Fact>
     Public Sub ChileSupermarketAndHondurasScores()
         Market("CLSUPER")
         Row("OUTL", 73051, "P1_OFFR_ANS", 1)
