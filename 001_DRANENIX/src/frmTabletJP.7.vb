@@ -195,7 +195,7 @@ Partial Public Class frmTabletJP
                             For Each childControl In cntl.Controls
                                 If Strings.Left(childControl.Tag, 1) = "#" Then
                                     temp = Strings.Right(childControl.Tag, Len(childControl.Tag) - 1).ToString
-                                ElseIf (childControl.Tag <> Nothing) Then
+                                Else
                                     temp = childControl.Tag
                                 End If
                                 If temp = Me.DataGridView1.Item(1, e.RowIndex).Value.ToString Then
@@ -206,7 +206,7 @@ Partial Public Class frmTabletJP
                         Else
                             If Strings.Left(cntl.Tag, 1) = "#" Then
                                 temp = Strings.Right(cntl.Tag, Len(cntl.Tag) - 1).ToString
-                            ElseIf (cntl.Tag <> Nothing) Then
+                            Else
                                 temp = cntl.Tag
                             End If
                             If temp = Me.DataGridView1.Item(1, e.RowIndex).Value.ToString Then
