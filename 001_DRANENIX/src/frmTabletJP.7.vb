@@ -393,6 +393,7 @@ Partial Public Class frmTabletJP
         If frmx.ShowDialog = Windows.Forms.DialogResult.OK Then
             txtFindOUTL.Text = frmx._Observaciones
         End If
+        frmx.Dispose()
 
         txtFindOUTL.Focus()
     End Sub
