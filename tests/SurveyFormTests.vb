@@ -323,6 +323,20 @@ Public Class SurveyFormTests
         End Try
     End Sub
 
+    ''' <summary>A name and a brand with double quotes and a backslash (typed for the yen sign) are saved as typed.</summary>
+    <Fact> Public Sub J157_JP_store_save_keeps_quotes_and_backslashes()
+        Dim main = OpenMain("JPCST", 2)
+        Try
+            Dim f = OpenStore(Of frmTabletJP)(main, 62001)
+            f.txtOutlName.Text = "\100 ""Ekimae""" : f.cboGASBrand.Text = "\100 ""SHOP"""
+            Modal(Sub() f.Save.PerformClick())
+            Dim r = BraviVel.BD.QueryView("select OUTL_NAME, P1_BR_NAME from OUTL where OUTL_ID=62001").Rows(0)
+            Assert.Equal({"\100 ""Ekimae""", "\100 ""SHOP"""}, {CStr(r(0)), CStr(r(1))})
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
     <Fact> Public Sub J158_JP_store_check_shows_only_its_own_rules_and_jumps_to_the_field()
         Dim main = OpenMain("JPCST", 2, "P1_VOL < 60", "Low sales", "P1_VOL", "OUTL_NAME = ""Dos""", "Other store", "OUTL_NAME")
         Try
@@ -422,6 +436,20 @@ Public Class SurveyFormTests
             Assert.Equal({"P1_VOL: Low sales"}, Errors(f.DataGridView1))
             ClickError(f.DataGridView1, 0)
             Assert.Equal(1, f.TabControl1.SelectedIndex)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact> Public Sub J140_One_pager_error_click_focuses_the_field_itself()
+        Dim main = OpenMain("JPCST", 0, "P1_VOL < 60", "No address", "NEW_ADDRESS_3")
+        Try
+            Dim f = OpenStore(Of frmOnePAGER_JP1)(main, 62001)
+            f.ErrorCheck.PerformClick()
+            f.TabControl1.SelectedIndex = 1
+            ClickError(f.DataGridView1, 0)
+            Assert.Equal(0, f.TabControl1.SelectedIndex)
+            Assert.Same(f.TextBox1, f.ActiveControl)
         Finally
             CloseAll()
         End Try
@@ -529,6 +557,19 @@ Public Class SurveyFormTests
         End Try
     End Sub
 
+    <Fact> Public Sub J129_Tactic_store_numeric_box_holding_only_spaces_is_saved_as_0()
+        Dim main = OpenTacticMarket()
+        Try
+            Dim f = OpenTacticStore(main, 62001)
+            f.txtVol.Text = "  " : f.CheckBox14.Checked = False
+            Modal(Sub() f.Save.PerformClick())
+            Dim r = BraviVel.BD.QueryView("select P1_VOL, FROZEN_OFFR from OUTL_TAC where TACTIC_ID=6201 and OUTL_ID=62001").Rows(0)
+            Assert.Equal({"0", "0"}, r.ItemArray.Select(Function(x) CStr(x)))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
     <Fact> Public Sub J130_Tactic_store_check_shows_only_its_own_rules_and_jumps_to_the_field()
         Dim main = OpenTacticMarket("P1_VOL < 60", "Low sales", "P1_VOL", "OUTL_NAME = ""Dos""", "Other store", "OUTL_NAME")
         Try
@@ -613,6 +654,18 @@ Public Class SurveyFormTests
             Modal(Sub() f.Save.PerformClick())
             Dim r = BraviVel.BD.QueryView("select P1_VOL, FROZEN_OFFR, LATY_NUM, LONX_NUM from OUTL_TAC where TACTIC_ID=6201 and OUTL_ID=62002").Rows(0)
             Assert.Equal({"50", "1", "10.52", "-66.92"}, r.ItemArray.Select(Function(x) CStr(x)))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact> Public Sub J135_Template_name_prompt_cancelled_creates_no_template()
+        Dim main = OpenTacticMarket()
+        Db.Exec("delete from OUTL_TEMPLATE where PLANTILLA_NAME=''")
+        Try
+            Dim f = OpenTacticStore(main, 62001)
+            Modal(Sub() f.TSB_TEMPLATE.PerformClick(), "", Nothing)
+            Assert.Equal(0, CInt(Db.Scalar("select count(*) from OUTL_TEMPLATE where PLANTILLA_NAME=''")))
         Finally
             CloseAll()
         End Try
