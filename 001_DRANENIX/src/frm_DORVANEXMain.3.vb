@@ -263,7 +263,7 @@ Partial Public Class frm_DORVANEXMain
         Dim poly = New GMap.NET.WindowsForms.GMapPolygon(pts, "pol")
 
         Utilities.Circle_Overlay.Polygons.Add(poly)
-        Me.DORVANEXMap.Overlays.Add(Utilities.Circle_Overlay)
+        If Not Me.DORVANEXMap.Overlays.Contains(Utilities.Circle_Overlay) Then Me.DORVANEXMap.Overlays.Add(Utilities.Circle_Overlay)
     End Sub
 
     Private Sub AddPoint_for_Distance(MyDistancePoint As PointLatLng)
