@@ -81,8 +81,8 @@ Public Class MainFormsTests
 
     <Fact> Public Sub J15_New_outlet_from_a_map_click_LAGAS_and_JPCST_and_a_cancelled_one_adds_no_marker()
         Db.Exec("delete from OUTL where OUTL_ID between 9103 and 9104")
-        ' A LAGAS outlet saved, then one cancelled in the same session, then a JPCST outlet saved.
-        For Each c In {("LAGAS", 9103, "TextBox7"), ("LAGAS", 0, ""), ("JPCST", 9104, "txtOutlName")}
+        ' A LAGAS outlet saved, then a JPCST and a LAGAS one cancelled in the same session, then a JPCST outlet saved.
+        For Each c In {("LAGAS", 9103, "TextBox7"), ("JPCST", 0, ""), ("LAGAS", 0, ""), ("JPCST", 9104, "txtOutlName")}
             Dim f = OpenMain(c.Item1)
             Try
                 Dim n = Utilities.Outlet_Overlay.Markers.Count
