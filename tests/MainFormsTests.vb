@@ -582,6 +582,20 @@ Public Class MainFormsTests
         End Try
     End Sub
 
+    <Fact> Public Sub Traffic_theme_chosen_twice_draws_each_flow_once()
+        Db.Exec("delete from FLUJOS_COORDINATES where Traffic_ID between 9100 and 9199",
+                "insert into FLUJOS_COORDINATES values (9101,1,10,-66),(9101,2,10.1,-66.1),(9102,1,11,-67),(9102,2,11.1,-67.1)")
+        Dim f = OpenMain()
+        Try
+            Db.Boxes(Sub() Click(f, "TrafficThemeToolStripMenuItem"))
+            Db.Boxes(Sub() Click(f, "TrafficThemeToolStripMenuItem"))
+            Dim routes = DirectCast(Member(f, "DORVANEXMap"), GMapControl).Overlays.Single(Function(o) o.Id = "Traffic_Polylines").Routes
+            Assert.Equal(CInt(Db.Scalar("select count(distinct Traffic_ID) from FLUJOS_COORDINATES")), routes.Count)
+        Finally
+            CloseAll(f)
+        End Try
+    End Sub
+
     <Fact> Public Sub J163_J164_J165_J166_Custom_KML_batch_geocoding_route_and_scale_bar()
         Db.Local()
         Setting("SettingPermissFolder", Dir)
