@@ -151,26 +151,25 @@ Partial Public Module LatinAmerica
             ' PROD_POINTS is an Integer, so each product's points are rounded as they are added.
             PROD_POINTS = 0
 
-            ' Y sums the weights of offered products only, so products that are not offered drop
-            ' out of the 200/Y rescale. Y is a Double, so each weight is added unrounded.
-            If ATTD_GRD1_PRICE > 0 Then
+            ' Y sums the weights of the products scored below only, those with a price and a market
+            ' average, so the others drop out of the 200/Y rescale. Y is a Double, so each weight is
+            ' added unrounded.
+            If ATTD_GRD1_PRICE > 0 And MKT_MIN_MULT > 0 Then
                 Y = Y + PRICE_RATIO_ATTD_GRD1
             End If
 
-            If ATTD_GRD2_PRICE > 0 Then
+            If ATTD_GRD2_PRICE > 0 And MKT_MED_MULT > 0 Then
                 Y = Y + PRICE_RATIO_ATTD_GRD2
             End If
 
-            If SELF_GRD1_PRICE > 0 Then
+            If SELF_GRD1_PRICE > 0 And MKT_MAX_MULT > 0 Then
                 Y = Y + PRICE_RATIO_SELF_GRD1
             End If
 
-            If SELF_GRD2_PRICE > 0 Then
+            If SELF_GRD2_PRICE > 0 And VALUE_9 > 0 Then
                 Y = Y + PRICE_RATIO_SELF_GRD2
             End If
 
-            ' A product with a price but no market average still adds its weight to Y, yet it
-            ' earns no points here.
             If ATTD_GRD1_PRICE > 0 And MKT_MIN_MULT > 0 Then
                 Value = 0
                 POINT_VALUE = 0
