@@ -398,19 +398,19 @@ Partial Public Module NA_VAR_SCRS
 
         Ropatd_ATGradesOffr = 0
         If P1_OFFR_ANS = 0 Then
-            Ropatd_ATGradesOffr = Ropatd_ATGradesOffr + MKT_Gas_Base_AT_Oct1_Prc_AMT
+            Ropatd_ATGradesOffr = Ropatd_ATGradesOffr + MKT_Gas_OCT1_Pct
         ElseIf GAS_AT_OCT1_PRC_AMT > 0 Then
             Ropatd_ATGradesOffr = Ropatd_ATGradesOffr + MKT_Gas_OCT1_Pct
         End If
 
         If P1_OFFR_ANS = 0 Then
-            Ropatd_ATGradesOffr = Ropatd_ATGradesOffr + MKT_Gas_Base_AT_Oct2_Prc_AMT
+            Ropatd_ATGradesOffr = Ropatd_ATGradesOffr + MKT_Gas_OCT2_Pct
         ElseIf GAS_AT_OCT2_PRC_AMT > 0 Then
             Ropatd_ATGradesOffr = Ropatd_ATGradesOffr + MKT_Gas_OCT2_Pct
         End If
 
         If P1_OFFR_ANS = 0 Then
-            Ropatd_ATGradesOffr = Ropatd_ATGradesOffr + MKT_Gas_Base_AT_Oct3_Prc_AMT
+            Ropatd_ATGradesOffr = Ropatd_ATGradesOffr + MKT_Gas_OCT3_Pct
         ElseIf GAS_AT_OCT3_PRC_AMT > 0 Then
             Ropatd_ATGradesOffr = Ropatd_ATGradesOffr + MKT_Gas_OCT3_Pct
         End If
