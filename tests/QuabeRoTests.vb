@@ -59,6 +59,39 @@ Public Class QuabeRoTests
         Assert.InRange(s(1, 1), 10, 599)
     End Sub
 
+    ' A grade priced at the station but with no market average is not scored, so its weight
+    ' leaves the other grades' shares whole.
+    <Fact>
+    Public Sub LaPriceScore_GradeWithNoMarketAverage()
+        Market("LAGAS", LaGas & ", PRODUCT_RATIO_GAS_GRD2=100")
+        Row("OUTL", 73002, "P1_OFFR_ANS, GAS_ATTD_GRD1_PRICE, GAS_ATTD_GRD2_PRICE", 1, 3, 3)
+        Dim s(,) As Integer = Nothing
+        Db.Boxes(Sub() s = QuabeRo.LatinAmerica.Calc_LA_Scores_2012(BraviVel.BD.QueryView("SELECT * FROM OUTL WHERE OUTL_ID=73002").Rows(0)))
+        Assert.Equal(100, s(1, 3))
+    End Sub
+
+    ' Shares given as fractions make each diesel weight a fraction of 1.
+    <Fact>
+    Public Sub LaDieselPriceScore_SharesAsFractions()
+        Market("LAGAS", "DSL_PRICE_ATTD_GRD1_AVG=3, DSL_ATTD_GRD1_HI_PCT=1.1, DSL_ATTD_GRD1_LO_PCT=0.9, PRODUCT_RATIO_DSL_GRD1=1, SERVICE_RATIO_ATTD_DSL=1")
+        Row("OUTL", 73003, "P2_OFFR_ANS, DSL_ATTD_GRD1_PRICE", 1, 3)
+        Dim s(,) As Integer = Nothing
+        Db.Boxes(Sub() s = QuabeRo.LatinAmerica.Calc_LA_Scores_2012(BraviVel.BD.QueryView("SELECT * FROM OUTL WHERE OUTL_ID=73003").Rows(0)))
+        Assert.Equal(100, s(2, 3))
+    End Sub
+
+    ' Canopy positions alone reach the products cap of 126, so no-canopy positions add nothing.
+    <Fact>
+    Public Sub LaCngFacilityScore_ProductsCapped()
+        Market("LAGAS", "PRODUCT_RATIO_CNG=50")
+        Row("OUTL", 73004, "P4_OFFR_ANS, CNG_CANOPY_SFP, CNG_NO_CANOPY_SFP", 1, 22, 0)
+        Row("OUTL", 73005, "P4_OFFR_ANS, CNG_CANOPY_SFP, CNG_NO_CANOPY_SFP", 1, 22, 22)
+        Dim a(,) As Integer = Nothing, b(,) As Integer = Nothing
+        Db.Boxes(Sub() a = QuabeRo.LatinAmerica.Calc_LA_Scores_2012(BraviVel.BD.QueryView("SELECT * FROM OUTL WHERE OUTL_ID=73004").Rows(0)))
+        Db.Boxes(Sub() b = QuabeRo.LatinAmerica.Calc_LA_Scores_2012(BraviVel.BD.QueryView("SELECT * FROM OUTL WHERE OUTL_ID=73005").Rows(0)))
+        Assert.Equal(a(4, 1), b(4, 1))
+    End Sub
+
     <Fact>
     Public Sub LaTacticScoresIntoVvsrProcessing()
         Market("LAGAS", LaGas)
@@ -139,6 +172,15 @@ Public Class QuabeRoTests
         Assert.Equal(15, Num("SELECT AVG_DEDICATED_PARKING_CNT FROM MKT"))
     End Sub
 
+    <Fact>
+    Public Sub MarketVolumeAverage_OfOutletsOfferingTheProduct()
+        Market("LAGAS", , "1000")
+        Row("OUTL", 73063, "P1_OFFR_ANS, P1_VOL", 1, 1000)
+        Row("OUTL", 73064, "P1_OFFR_ANS, P1_VOL", 0, 3000)
+        Db.Boxes(Sub() QuabeRo.LAMKTAVG.CalcLaMktAverages())
+        Assert.Equal(1000, Num("SELECT GAS_OBS_VOL_AVG FROM MKT"))
+    End Sub
+
     ' ---------------------------------------------------------------- demand
 
     <Fact>
@@ -214,6 +256,17 @@ Public Class QuabeRoTests
         Db.Boxes(Sub() QuabeRo.Utilitarios.Create_ByTypeOP_Data())
         Assert.True(Num("SELECT COUNT(*) FROM TYPE_OP_DATA WHERE BRAND='QTEST'") > 0)
         Assert.True(Num("SELECT COUNT(*) FROM N_OUTLETS_TYPE_OP WHERE BRAND='QTEST'") > 0)
+    End Sub
+
+    <Fact>
+    Public Sub MarketShareByTypeOfOperation_IsTheBrandsShareOfVolume()
+        Row("OUTL", 73311, "TYPE_OF_OPERATION", 1)
+        Row("OUTL", 73312, "TYPE_OF_OPERATION", 2)
+        Row("VVSR_TAC", 73311, "TACTIC_ID, Ref_Prod, BR_NAME, CALC_VOL", 0, 1, "QSHARE", 300)
+        Row("VVSR_TAC", 73312, "TACTIC_ID, Ref_Prod, BR_NAME, CALC_VOL", 0, 1, "QOTHER", 700)
+        Market("LAGAS")
+        Db.Boxes(Sub() QuabeRo.Utilitarios.Create_ByTypeOP_Data())
+        Assert.Equal(0.3, Num("SELECT CODO FROM TYPE_OP_DATA WHERE BRAND='QSHARE' AND DATA='Market Share'"), 6)
     End Sub
 
     ' ---------------------------------------------------------------- quality rules, utilities
