@@ -113,6 +113,13 @@ Public Class TacticTests
         Assert.Contains("QC error", CStr(Node(tree.Nodes, "91002").SubItems(4).Text))
     End Sub
 
+    <Fact> Public Sub J80_FolderNameWithAnApostropheShowsItsTactics()
+        Db.Exec("insert into TACTIC (TACTIC_ID, UserID, TACTIC_DESC, TACTIC_DATE, Level1, Level2, RAN, RUN_ERROR) values (9103,0,'T9 Gamma','2020-01-03','T9 O''Neil','Sub',0,'')")
+        Assert.Empty(Db.Boxes(Sub() Click(w, "TSBtn_Refresh")))
+        Assert.Equal("T9 O'Neil", Node(tree.Nodes, "T9 Gamma").Parent.Parent.Text)
+        Assert.NotNull(Node(tree.Nodes, "T9 Alpha"))
+    End Sub
+
     <Fact> Public Sub J81_OrderByNameThenDate()
         Click(w, "NameToolStripMenuItem")
         Assert.Equal("T9 Alpha", Node(tree.Nodes, "Sub").Nodes(0).Text)
@@ -276,6 +283,15 @@ Public Class TacticTests
         Assert.Equal(1, Rows("OUTL_TAC where TACTIC_ID=9101 and OUTL_ID=91001"))
     End Sub
 
+    <Fact> Public Sub J109_PasteOfAnOutletDeletedSinceTheCopyIsRefused()
+        Pick("91001")
+        Click(w, "TSM_COPY_OUTL")
+        Db.Exec("delete from OUTL_TAC where TACTIC_ID=9101")
+        Pick("T9 Beta")
+        Assert.Single(Db.Boxes(Sub() Click(w, "Paste_TSM")))
+        Assert.Equal(1, Rows("OUTL_TAC where TACTIC_ID=9102"))
+    End Sub
+
     <Fact> Public Sub J110_J111_J112_J113_OutletEditCentreChangesAndBenchmark()
         Pick("91001")
         Click(w, "TSM_EDIT_TAC")
@@ -295,6 +311,13 @@ Public Class TacticTests
         Pick("91001")
         Answer(Sub() Click(w, "TSM_Delete_OUTL"), "Yes")
         Assert.Equal(0, Rows("OUTL_TAC where TACTIC_ID=9101") + Rows("TACTIC where TACTIC_ID=9101 and RAN=1"))
+    End Sub
+
+    <Fact> Public Sub J114_DeclinedOutletDeleteKeepsTheTacticRun()
+        Db.Exec("update TACTIC set RAN=1 where TACTIC_ID=9101")
+        Pick("91001")
+        Db.Boxes(Sub() Click(w, "TSM_Delete_OUTL"))
+        Assert.Equal(2, Rows("OUTL_TAC where TACTIC_ID=9101") + Rows("TACTIC where TACTIC_ID=9101 and RAN=1"))
     End Sub
 
     <Fact> Public Sub J117_MigrateCopiesACheckedTactic()
