@@ -144,8 +144,10 @@ Public Class TacticTests
         ' COM_IMP as db/schema.sql creates it: the run drops and re-creates it without a message.
         Dim schema = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "db", "schema.sql"))
         Db.Exec("delete from VVSR_TAC where TACTIC_ID=9101", "drop table if exists COM_IMP", Text.RegularExpressions.Regex.Match(schema, "CREATE TABLE IF NOT EXISTS com_imp [^;]*").Value)
+        ' With routing, a tactic with no outlet near its own is told that CR has nothing to route.
+        Db.Exec("update SETTINGS set AsTheCrowFlies=0")
         Pick("T9 Alpha")
-        Assert.Equal({"Running..."}, Answer(Sub() Click(w, "Ejecutar_Tactic_TSB"), "Yes"))
+        Assert.Equal({"Running...", "QuabeRo"}, Answer(Sub() Click(w, "Ejecutar_Tactic_TSB"), "Yes"))
         Assert.Equal(1, CInt(Db.Scalar("select RAN from TACTIC where TACTIC_ID=9101")))
         Assert.Equal(1, Rows("VVSR_TAC where TACTIC_ID=9101 and OUTL_ID=91001 and Ref_Prod=1 and AREA_SCR is not null"))
         Assert.Equal(0, CInt(Db.Scalar("select RUNNNG_TACTIC from SETTINGS")))
