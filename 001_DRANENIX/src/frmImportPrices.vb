@@ -315,7 +315,6 @@ Public Class frmImportPrices
         ' new rows fit the insert parameters below.
         Dim dtPrecios As DataTable = BD.QueryView("select OUTL_ID,DATE1,PRODUCT_ID,PRICE from PRICE LIMIT 0 ")
         Try
-            app = New Microsoft.Office.Interop.Excel.ApplicationClass()
             libro = app.Workbooks.Open(TextBox2.Text)
             hoja = libro.Worksheets.Item(TextBox3.Text)
 
@@ -794,7 +793,6 @@ Public Class frmImportPrices
         Try
 
 
-            app = New Microsoft.Office.Interop.Excel.ApplicationClass()
             libro = app.Workbooks.Open(TextBox2.Text)
             Try
                 hoja = libro.Worksheets.Item(1)
@@ -888,7 +886,6 @@ Public Class frmImportPrices
 
         Dim dtPrecios As DataTable = BD.QueryView("select OUTL_ID,DATE1,PRODUCT_ID,PRICE from PRICE LIMIT 0 ")
         Try
-            app = New Microsoft.Office.Interop.Excel.ApplicationClass()
             libro = app.Workbooks.Open(TextBox2.Text)
             hoja = libro.Worksheets.Item(1)
 
