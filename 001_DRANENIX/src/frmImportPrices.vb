@@ -585,7 +585,7 @@ Public Class frmImportPrices
                 ' Fallback when municipality and brand find nothing: same PRICE_ID with an exact,
                 ' trimmed address from column 9. With no match, columns 15 to 17 are left
                 ' untouched.
-                resultados = tbMatching.Tables("NuevaTabla").Select("PRICE_ID=" & CType(Convert.ToInt32(priceId.ToString), String) & " and  address='" & xlsSheet.Cells(rowIndex, 9).value.ToString.Trim() + "'")
+                resultados = tbMatching.Tables("NuevaTabla").Select("PRICE_ID=" & CType(Convert.ToInt32(priceId.ToString), String) & " and  address='" & xlsSheet.Cells(rowIndex, 9).value.ToString.Trim().Replace("'", "''") + "'")
                 If resultados.Length > 0 Then
                     xlsSheet.Cells(rowIndex, 15).value = resultados(0).Item("outl_id")
                     xlsSheet.Cells(rowIndex, 16).value = resultados(0).Item("p1_br_name")
