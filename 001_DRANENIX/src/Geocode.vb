@@ -182,7 +182,7 @@ Module Geocode
     End Sub
 
     Public Function Geocode_with_Here(ByVal search_Add As String) As PointLatLng
-        Dim requestUri As String = "https://geocoder.api.here.com/6.2/geocode.json?searchtext=" & search_Add & "&app_id=YOUR_HERE_APP_ID&app_code=YOUR_HERE_APP_CODE&gen=9"
+        Dim requestUri As String = "https://geocoder.api.here.com/6.2/geocode.json?searchtext=" & Uri.EscapeDataString(search_Add) & "&app_id=YOUR_HERE_APP_ID&app_code=YOUR_HERE_APP_CODE&gen=9"
         Dim myGoogleString As String = Nothing
         Dim request As HttpWebRequest = DirectCast(WebRequest.Create(requestUri), HttpWebRequest)
         Dim response As HttpWebResponse = DirectCast(request.GetResponse(), HttpWebResponse)
