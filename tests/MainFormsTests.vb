@@ -563,6 +563,33 @@ Public Class MainFormsTests
         End Try
     End Sub
 
+    <Fact> Public Sub J125_J126_PR_and_Panama_workbooks_with_a_blank_first_data_row_matched_and_prices_uploaded()
+        Db.Exec("delete from OUTL where ID between 9134 and 9135", "delete from PRICE where OUTL_ID between 9134 and 9135",
+                "insert into OUTL (ID, OUTL_ID, PRICE_ID, MUNICIPIO, P1_BR_NAME) values (9134,9134,779,'X','PUMA'),(9135,9135,556,'Y','PUMA')")
+        Dim book As New NPOI.HSSF.UserModel.HSSFWorkbook()
+        Dim r = book.CreateSheet("Hoja1").CreateRow(5)
+        r.CreateCell(0).SetCellValue("PR") : r.CreateCell(1).SetCellValue(779) : r.CreateCell(2).SetCellValue(779)
+        r.CreateCell(3).SetCellValue("X") : r.CreateCell(4).SetCellValue("PUMA") : r.CreateCell(9).SetCellValue(345.9) : r.CreateCell(12).SetCellValue("2020-05-01")
+        Using fs = File.Create(Dir & "pr6.xls") : book.Write(fs) : End Using
+        book = New NPOI.HSSF.UserModel.HSSFWorkbook()
+        Dim pa = book.CreateSheet("Panama")
+        pa.CreateRow(2).CreateCell(1).SetCellValue("COD TERPEL") : pa.GetRow(2).CreateCell(2).SetCellValue("COD SPDS")
+        pa.CreateRow(4).CreateCell(2).SetCellValue("556") : pa.GetRow(4).CreateCell(9).SetCellValue("2020-06-01") : pa.GetRow(4).CreateCell(11).SetCellValue(2.899)
+        Using fs = File.Create(Dir & "pa5.xls") : book.Write(fs) : End Using
+        Dim f As New frmImportPrices
+        f.Show()
+        Try
+            For Each w In {("pr6.xls", "btnPonerOUTL", "btnSubirPreciosChile"), ("pa5.xls", "Button4", "Button3")}
+                Ctl(Of TextBox)(f, "TextBox2").Text = Dir & w.Item1
+                Assert.Equal({"Done"}.Length, Db.Boxes(Sub() Ctl(Of Button)(f, w.Item2).PerformClick()).Count)
+                Assert.Equal({"finish"}.Length, Db.Boxes(Sub() Ctl(Of Button)(f, w.Item3).PerformClick()).Count)
+            Next
+            Assert.Equal("9134:1:3459,9135:1:2899", Db.Scalar("select group_concat(concat(OUTL_ID,':',PRODUCT_ID,':',PRICE) order by OUTL_ID) from PRICE where OUTL_ID between 9134 and 9135").ToString)
+        Finally
+            Db.Boxes(Sub() f.Dispose())
+        End Try
+    End Sub
+
     <Fact> Public Sub J127_Summary_field_captions_edited_and_saved()
         Db.Exec("delete from OUTL_LABEL where NAMEID like 'MF_%'", "insert into OUTL_LABEL (NAMEID, English, TA_AVAILABLE, TA_SORT_ORDER) values ('MF_A','Old',1,1)")
         Setting("Setting_Language", "English")
