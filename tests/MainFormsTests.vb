@@ -623,6 +623,22 @@ Public Class MainFormsTests
         End Try
     End Sub
 
+    <Fact> Public Sub J163_Custom_KML_from_the_default_query_escapes_site_names()
+        Db.Local()
+        Setting("SettingPermissFolder", Dir)
+        Db.Exec("delete from OUTL where ID=9121", "insert into OUTL (ID, OUTL_ID, OUTL_NAME, LATY_NUM, LONX_NUM) values (9121, 9121, 'Bar & Grill <2>', 10.5, -66.9)")
+        Try
+            Db.WhileModal(Sub() GetType(frm_DORVANEXMain).Assembly.GetType("DRANENIX.KML_Handling").GetMethod("Create_Custom_KML").Invoke(Nothing, {Nothing, False}),
+                          Sub(m)
+                              If TypeOf m Is DORVANEXInputBox Then m.DialogResult = DialogResult.OK Else m.Close()
+                          End Sub)
+            Dim kml = System.Xml.Linq.XDocument.Load(Dir & "Custom_kml1.kml")
+            Assert.Contains(kml.Descendants().Where(Function(x) x.Name.LocalName = "name"), Function(x) x.Value.Trim = "9121/Bar & Grill <2>")
+        Finally
+            Db.Exec("delete from OUTL where ID=9121")
+        End Try
+    End Sub
+
     <Fact> Public Sub J163_J164_J165_J166_Custom_KML_batch_geocoding_route_and_scale_bar()
         Db.Local()
         Setting("SettingPermissFolder", Dir)
