@@ -639,6 +639,22 @@ Public Class MainFormsTests
         End Try
     End Sub
 
+    <Fact> Public Sub J164_Sicom_addresses_geocoded_row_by_row_with_each_result_at_its_own_position()
+        Db.Local()
+        Db.Exec("delete from sicom_2018 where sicom_dorvanex_id between 9100 and 9199", "delete from sicom_dorvanex where sicom_dorvanex_id between 9100 and 9199",
+                "insert into sicom_2018 values (9101, 'EXXON', 'Calle A'), (9102, 'EXXON', '')", "insert into sicom_dorvanex values (9101, null, null), (9102, null, null)")
+        File.WriteAllText(Dir & "geo.txt", "Calle A Norte;10.5;-66.5" & vbLf & "Calle A Sur;11.5;-67.5" & vbLf)
+        Environment.SetEnvironmentVariable("DORVANEX_GEOCODER_FILE", Dir & "geo.txt")
+        Try
+            Db.Boxes(Sub() GetType(frm_DORVANEXMain).Assembly.GetType("DRANENIX.Geocode").GetMethod("Sicom_GetLatLon_From_Address").Invoke(Nothing, {New GMapControl}))
+            Assert.Equal({10.5, 11.5}, Utilities.objectsMark.Markers.Select(Function(m) m.Position.Lat))
+            Assert.Equal("10.5:-66.5,-:-", Db.Scalar("select group_concat(concat(coalesce(LATY_NUM,'-'),':',coalesce(LONX_NUM,'-')) order by sicom_dorvanex_id) from sicom_dorvanex where sicom_dorvanex_id between 9101 and 9102").ToString)
+        Finally
+            Environment.SetEnvironmentVariable("DORVANEX_GEOCODER_FILE", Nothing)
+            Db.Exec("delete from sicom_2018 where sicom_dorvanex_id between 9100 and 9199", "delete from sicom_dorvanex where sicom_dorvanex_id between 9100 and 9199")
+        End Try
+    End Sub
+
     <Fact> Public Sub J163_J164_J165_J166_Custom_KML_batch_geocoding_route_and_scale_bar()
         Db.Local()
         Setting("SettingPermissFolder", Dir)
