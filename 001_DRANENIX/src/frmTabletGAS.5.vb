@@ -23,7 +23,6 @@ Partial Public Class frmTabletGAS
                 Dim List9() As String = {"None", "Manual", "Automatic"}
                 Select Case Nombre_Array
                     Case "TYPE_OF_OPERATION"
-                        Dim List() As String = {"None", "CBD", "City Street", "Rural Rd.", "Mall", "HiperMarket", "Highway"}
                         arrayList = ListOwnership
                     Case "DSL_ACCESS_RATE"
                         Dim List() As String = {"None", "Inferior", "< Avg", "Avg", "> Avg", "Superior"}

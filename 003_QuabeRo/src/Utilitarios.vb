@@ -11,7 +11,7 @@ Public Module Utilitarios
     ''' </summary>
     Public Sub Create_ByTypeOP_Data()
         Dim Query, Update As String, Type_of_Data(20), W_Type_of_OP, TypeOPData(20) As String
-        Dim I, J, K, L, Outlets, Counts, OutletCount, MarketCount As Integer
+        Dim I, J, K, L, Outlets, Counts, OutletCount As Integer
         Dim DBRow As DataRow
         Dim MyData_Product As DataTable
         W_Type_of_OP = "Type_Of_Operation"
