@@ -64,7 +64,7 @@ Public Class MainFormsTests
                  End Sub)
     End Sub
 
-    <Fact> Public Sub J13_RO_Data_opens_the_record_form_of_each_model_and_RO_FORM()
+    <Fact> Public Sub RO_Data_opens_the_record_form_of_each_model_and_RO_FORM()
         For Each c In {("LAGAS", 1, GetType(frmTabletGAS)), ("LAGAS", 0, GetType(frmTabletGASluanda)), ("JPCST", 0, GetType(frmOnePAGER_JP1)), ("JPCST", 2, GetType(frmTabletJP))}
             Dim f = OpenMain(c.Item1)
             Try
@@ -79,7 +79,7 @@ Public Class MainFormsTests
         Next
     End Sub
 
-    <Fact> Public Sub J15_New_outlet_from_a_map_click_LAGAS_and_JPCST_and_a_cancelled_one_adds_no_marker()
+    <Fact> Public Sub New_outlet_from_a_map_click_LAGAS_and_JPCST_and_a_cancelled_one_adds_no_marker()
         Db.Exec("delete from OUTL where OUTL_ID between 9103 and 9104")
         ' A LAGAS outlet saved, then a JPCST and a LAGAS one cancelled in the same session, then a JPCST outlet saved.
         For Each c In {("LAGAS", 9103, "TextBox7"), ("JPCST", 0, ""), ("LAGAS", 0, ""), ("JPCST", 9104, "txtOutlName")}
@@ -129,7 +129,7 @@ Public Class MainFormsTests
         End Try
     End Sub
 
-    <Fact> Public Sub J14_Photo_action_shows_the_outlets_photos()
+    <Fact> Public Sub Photo_action_shows_the_outlets_photos()
         Using b As New System.Drawing.Bitmap(4, 4) : b.Save(Dir & "9101A.JPG") : End Using
         Dim f = OpenMain()
         Try
@@ -144,7 +144,7 @@ Public Class MainFormsTests
         End Try
     End Sub
 
-    <Fact> Public Sub J16_Moving_an_outlet_saves_its_position()
+    <Fact> Public Sub Moving_an_outlet_saves_its_position()
         Dim f = OpenMain()
         Try
             DirectCast(Member(f, "ckbxMoveOutl"), Object).Checked = True
@@ -160,7 +160,7 @@ Public Class MainFormsTests
         End Try
     End Sub
 
-    <Fact> Public Sub J17_Outlets_panel_shows_labels_from_its_zoom_and_comes_back_from_ReLoad()
+    <Fact> Public Sub Outlets_panel_shows_labels_from_its_zoom_and_comes_back_from_ReLoad()
         Dim f = OpenMain()
         Try
             Dim p = Opened(Of FrmOutletsControl)()
@@ -179,7 +179,7 @@ Public Class MainFormsTests
         End Try
     End Sub
 
-    <Fact> Public Sub J19_J20_New_traffic_count_is_saved_shown_edited_and_moved()
+    <Fact> Public Sub New_traffic_count_is_saved_shown_edited_and_moved()
         Db.Exec("delete from FLUJOS where ID between 9100 and 9199", "insert into FLUJOS (ID, LongX, LatiY) values (9150, -66.9, 10.5)")
         Dim f = OpenMain()
         Try
@@ -210,7 +210,7 @@ Public Class MainFormsTests
         End Try
     End Sub
 
-    <Fact> Public Sub J21_J22_New_demographic_point_is_saved_and_can_be_moved_and_a_cancelled_one_adds_nothing()
+    <Fact> Public Sub New_demographic_point_is_saved_and_can_be_moved_and_a_cancelled_one_adds_nothing()
         Db.Exec("delete from D where DMD_ID between 9100 and 9199", "insert into D (DMD_ID, LATY_NUM, LONX_NUM) values (9160, 10.5, -66.9)")
         Dim f = OpenMain()
         Try
@@ -233,7 +233,7 @@ Public Class MainFormsTests
         End Try
     End Sub
 
-    <Fact> Public Sub J24_J25_Info_gives_the_address_and_Dist_measures_between_clicks()
+    <Fact> Public Sub Info_gives_the_address_and_Dist_measures_between_clicks()
         File.WriteAllText(Dir & "geo.txt", "Calle Uno 1, Caracas;10.5;-66.9" & vbLf)
         Environment.SetEnvironmentVariable("DORVANEX_GEOCODER_FILE", Dir & "geo.txt")
         Dim f = OpenMain()
@@ -254,7 +254,7 @@ Public Class MainFormsTests
         End Try
     End Sub
 
-    <Fact> Public Sub J33_J36_Trade_area_distance_is_saved_and_draws_the_travel_area()
+    <Fact> Public Sub Trade_area_distance_is_saved_and_draws_the_travel_area()
         Dim f = OpenMain()
         Try
             Click(f, "SettingsToolStripMenuItem")
@@ -271,7 +271,7 @@ Public Class MainFormsTests
         End Try
     End Sub
 
-    <Fact> Public Sub J38_J48_J51_Query_marks_outlets_find_address_centres_routing_draws_a_route()
+    <Fact> Public Sub Query_marks_outlets_find_address_centres_routing_draws_a_route()
         File.WriteAllText(Dir & "geo.txt", "Avenida Dos 2, Maracay;10.25;-67.6" & vbLf)
         Environment.SetEnvironmentVariable("DORVANEX_GEOCODER_FILE", Dir & "geo.txt")
         Dim f = OpenMain()
@@ -300,7 +300,7 @@ Public Class MainFormsTests
         End Try
     End Sub
 
-    <Fact> Public Sub J37_J45_J50_J66_J67_Overlay_static_map_street_views_tooltip_marker_and_logos()
+    <Fact> Public Sub Overlay_static_map_street_views_tooltip_marker_and_logos()
         Dim f = OpenMain()
         Dim map = DirectCast(Member(f, "DORVANEXMap"), GMapControl)
         Try
@@ -327,7 +327,7 @@ Public Class MainFormsTests
         End Try
     End Sub
 
-    <Fact> Public Sub J44_J49_J56_J60_Map_saved_as_PNG_pictures_by_query_zone_edited_POIs_shown()
+    <Fact> Public Sub Map_saved_as_PNG_pictures_by_query_zone_edited_POIs_shown()
         Using b As New System.Drawing.Bitmap(4, 4) : b.Save(Dir & "9101A.JPG") : End Using
         If File.Exists(Dir & "map.png") Then File.Delete(Dir & "map.png")
         Db.Exec("delete from AREAS where AREA_ID=9140", "insert into AREAS (AREA_ID, Area_Name) values (9140, 'Old')",
@@ -364,7 +364,7 @@ Public Class MainFormsTests
         End Try
     End Sub
 
-    <Fact> Public Sub J46_J62_Translations_and_Memory_Test_menu_items_run_their_code()
+    <Fact> Public Sub Translations_and_Memory_Test_menu_items_run_their_code()
         Db.Exec("delete from TRANSLATIONS where TEXTO in ('Trade Area', 'Clear')", "insert into TRANSLATIONS (TEXTO, English) values ('Trade Area', 'Zona TA'), ('Clear', 'Limpiar')")
         Dim f = OpenMain()
         Try
@@ -378,7 +378,7 @@ Public Class MainFormsTests
         End Try
     End Sub
 
-    <Fact> Public Sub J53_J68_J71_Export_to_Excel_big_map_and_missing_web_items_write_their_files()
+    <Fact> Public Sub Export_to_Excel_big_map_and_missing_web_items_write_their_files()
         For Each x In Directory.GetFiles(Dir, "BigMap_*") : File.Delete(x) : Next
         Using b As New System.Drawing.Bitmap(4, 4) : b.Save(Dir & "9101A.JPG") : End Using
         If File.Exists(Dir & "9102A.JPG") Then File.Delete(Dir & "9102A.JPG")
@@ -404,7 +404,7 @@ Public Class MainFormsTests
         End Try
     End Sub
 
-    <Fact> Public Sub J65_Convex_hull_of_area_113_leaves_out_the_inner_outlet()
+    <Fact> Public Sub Convex_hull_of_area_113_leaves_out_the_inner_outlet()
         Db.Exec("delete from AREAS_OUTL where Area_ID=113", "delete from OUTL where ID between 9310 and 9314",
                 "insert into OUTL (ID, OUTL_ID, LATY_NUM, LONX_NUM) values (9310,9310,0,0),(9311,9311,0,1),(9312,9312,1,1),(9313,9313,1,0),(9314,9314,0.5,0.5)",
                 "insert into AREAS_OUTL (Area_ID, outl_id) values (113,9310),(113,9311),(113,9312),(113,9313),(113,9314)")
@@ -420,7 +420,7 @@ Public Class MainFormsTests
         End Try
     End Sub
 
-    <Fact> Public Sub J69_Shape_file_regions_drawn_where_their_coordinates_are()
+    <Fact> Public Sub Shape_file_regions_drawn_where_their_coordinates_are()
         Dim folder = Path.Combine(Dir, "Markets2014", "Panama", "Administrative Areas", "PAN_adm")
         Directory.CreateDirectory(folder)
         ' Region 7 has two parts: each is drawn as a polygon of its own points.
@@ -439,7 +439,7 @@ Public Class MainFormsTests
         End Try
     End Sub
 
-    <Fact> Public Sub J73_Market_QC_report_LAGAS_and_JPCST_lists_the_checked_outlets_errors()
+    <Fact> Public Sub Market_QC_report_LAGAS_and_JPCST_lists_the_checked_outlets_errors()
         Db.Exec("delete from PRODS where REF_PROD in (3, 4)", "insert into PRODS (REF_PROD, ABREVIACION, MODELED) values (3, 'EE', 1), (4, 'GNV', 1)")
         For Each mdl In {"LAGAS", "JPCST"}
             Dim f = OpenMain(mdl)
@@ -458,7 +458,7 @@ Public Class MainFormsTests
         Next
     End Sub
 
-    <Fact> Public Sub J74_J75_KML_exports_mark_closed_outlets_and_name_outlets_by_id()
+    <Fact> Public Sub KML_exports_mark_closed_outlets_and_name_outlets_by_id()
         Dim f = OpenMain()
         Try
             Db.Boxes(Sub() Click(f, "CreateKMLToolStripMenuItem"))
@@ -472,7 +472,7 @@ Public Class MainFormsTests
         End Try
     End Sub
 
-    <Fact> Public Sub J76_J77_Demand_points_inside_area_14_and_outlet_addresses_geocoded()
+    <Fact> Public Sub Demand_points_inside_area_14_and_outlet_addresses_geocoded()
         Db.Exec("delete from AREAS where AREA_ID=14", "delete from AREAS_COORDINATES where Area_ID=14", "delete from AREAS_D where AREA_ID=14",
                 "delete from D where DMD_ID between 9100 and 9199", "insert into AREAS (AREA_ID) values (14)",
                 "insert into AREAS_COORDINATES (Area_ID, seqNum, lat, lon) values (14,0,0,0),(14,1,0,2),(14,2,2,2),(14,3,2,0)",
@@ -493,7 +493,7 @@ Public Class MainFormsTests
         End Try
     End Sub
 
-    <Fact> Public Sub J120_Load_Areas_opens_the_areas_panel()
+    <Fact> Public Sub Load_Areas_opens_the_areas_panel()
         Dim f = OpenMain()
         Try
             Click(f, "LoadAreasToolStripMenuItem")
@@ -503,7 +503,7 @@ Public Class MainFormsTests
         End Try
     End Sub
 
-    <Fact> Public Sub J57_J123_J126_Load_Edit_opens_the_price_import_Chile_workbook_outlets_matched_and_prices_uploaded()
+    <Fact> Public Sub Load_Edit_opens_the_price_import_Chile_workbook_outlets_matched_and_prices_uploaded()
         Db.Exec("delete from OUTL_Match_Precios where outl_id=9101", "delete from PRICE where OUTL_ID=9101",
                 "insert into OUTL_Match_Precios (id, outl_id, region, title, address) values (1, 9101, 'RM', 'T', 'Av Uno 10')")
         Dim book As New NPOI.HSSF.UserModel.HSSFWorkbook()
@@ -528,7 +528,7 @@ Public Class MainFormsTests
         End Try
     End Sub
 
-    <Fact> Public Sub J125_J126_PR_and_Panama_workbooks_matched_and_prices_uploaded()
+    <Fact> Public Sub PR_and_Panama_workbooks_matched_and_prices_uploaded()
         Db.Exec("delete from OUTL where ID between 9130 and 9139", "delete from PRICE where OUTL_ID between 9130 and 9139",
                 "insert into OUTL (ID, OUTL_ID, PRICE_ID, MUNICIPIO, P1_BR_NAME) values (9130,9130,777,'X','PUMA'),(9131,9131,778,'CAGUAS','PUMA'),(9132,9132,778,'PONCE','PUMA'),(9133,9133,555,'Y','PUMA')")
         Dim book As New NPOI.HSSF.UserModel.HSSFWorkbook()
@@ -563,7 +563,7 @@ Public Class MainFormsTests
         End Try
     End Sub
 
-    <Fact> Public Sub J125_J126_PR_and_Panama_workbooks_with_a_blank_first_data_row_matched_and_prices_uploaded()
+    <Fact> Public Sub PR_and_Panama_workbooks_with_a_blank_first_data_row_matched_and_prices_uploaded()
         Db.Exec("delete from OUTL where ID between 9134 and 9135", "delete from PRICE where OUTL_ID between 9134 and 9135",
                 "insert into OUTL (ID, OUTL_ID, PRICE_ID, MUNICIPIO, P1_BR_NAME) values (9134,9134,779,'X','PUMA'),(9135,9135,556,'Y','PUMA')")
         Dim book As New NPOI.HSSF.UserModel.HSSFWorkbook()
@@ -590,7 +590,7 @@ Public Class MainFormsTests
         End Try
     End Sub
 
-    <Fact> Public Sub J127_Summary_field_captions_edited_and_saved()
+    <Fact> Public Sub Summary_field_captions_edited_and_saved()
         Db.Exec("delete from OUTL_LABEL where NAMEID like 'MF_%'", "insert into OUTL_LABEL (NAMEID, English, TA_AVAILABLE, TA_SORT_ORDER) values ('MF_A','Old',1,1)")
         Setting("Setting_Language", "English")
         Dim f As New frmTASummaryFields
@@ -623,7 +623,7 @@ Public Class MainFormsTests
         End Try
     End Sub
 
-    <Fact> Public Sub J163_Custom_KML_from_the_default_query_escapes_site_names()
+    <Fact> Public Sub Custom_KML_from_the_default_query_escapes_site_names()
         Db.Local()
         Setting("SettingPermissFolder", Dir)
         Db.Exec("delete from OUTL where ID=9121", "insert into OUTL (ID, OUTL_ID, OUTL_NAME, LATY_NUM, LONX_NUM) values (9121, 9121, 'Bar & Grill <2>', 10.5, -66.9)")
@@ -639,7 +639,7 @@ Public Class MainFormsTests
         End Try
     End Sub
 
-    <Fact> Public Sub J164_Sicom_addresses_geocoded_row_by_row_with_each_result_at_its_own_position()
+    <Fact> Public Sub Sicom_addresses_geocoded_row_by_row_with_each_result_at_its_own_position()
         Db.Local()
         Db.Exec("delete from sicom_2018 where sicom_dorvanex_id between 9100 and 9199", "delete from sicom_dorvanex where sicom_dorvanex_id between 9100 and 9199",
                 "insert into sicom_2018 values (9101, 'EXXON', 'Calle A'), (9102, 'EXXON', '')", "insert into sicom_dorvanex values (9101, null, null), (9102, null, null)")
@@ -655,7 +655,7 @@ Public Class MainFormsTests
         End Try
     End Sub
 
-    <Fact> Public Sub J163_J164_J165_J166_Custom_KML_batch_geocoding_route_and_scale_bar()
+    <Fact> Public Sub Custom_KML_batch_geocoding_route_and_scale_bar()
         Db.Local()
         Setting("SettingPermissFolder", Dir)
         Dim t As New DataTable

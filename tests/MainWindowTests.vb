@@ -66,7 +66,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J1_MarketSessionOpensWithOutletsOnTheMap()
+    Public Sub MarketSessionOpensWithOutletsOnTheMap()
         Open()
         Assert.Equal(" DORVANEX NEW ANALYZER Testland", win.Text)
         Assert.Equal("LAGAS", QuabeRo.Utilitarios.Model)
@@ -79,7 +79,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J2_GateRefusesAndClosesTheWindowWithoutALicence()
+    Public Sub GateRefusesAndClosesTheWindowWithoutALicence()
         Utilities.app_for_ZalviRex = False
         My.Computer.Registry.CurrentUser.DeleteSubKeyTree("DORVANEX_NEW_ANALYZER", False)
         win = New frm_DORVANEXMain
@@ -94,7 +94,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J3_ClosingAsksAndSavesTheView()
+    Public Sub ClosingAsksAndSavesTheView()
         Open()
         win.tsZoom12.PerformClick()
         win.cboMapType.SelectedIndex = 1
@@ -110,7 +110,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J5_StartFormRecordsTheUserAndOpensTheMainWindow()
+    Public Sub StartFormRecordsTheUserAndOpensTheMainWindow()
         Dim start As New FrmStart
         start.Show()
         Db.Local()
@@ -126,7 +126,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J6_ZoomButtonsArrowKeysAndDoubleClickMoveTheMap()
+    Public Sub ZoomButtonsArrowKeysAndDoubleClickMoveTheMap()
         Open()
         win.tsZoom12.PerformClick()
         win.tsZoomMas.PerformClick()
@@ -145,7 +145,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J7_BaseMapListSetsTheProvider()
+    Public Sub BaseMapListSetsTheProvider()
         Open()
         Assert.Equal(GMap.NET.MapProviders.GMapProviders.List.Count, win.cboMapType.Items.Count)
         win.cboMapType.SelectedIndex = 1
@@ -153,7 +153,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J8_ScaleButtonTogglesTheScale()
+    Public Sub ScaleButtonTogglesTheScale()
         Open()
         Assert.False(win.DORVANEXMap.MapScaleInfoEnabled)
         win.TS_SCALE_On_Off.PerformClick()
@@ -163,7 +163,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J9_PolygonUnderThePointerIsHighlighted()
+    Public Sub PolygonUnderThePointerIsHighlighted()
         Open()
         Dim c = win.DORVANEXMap.Position
         Dim pg As New GMapPolygon(New List(Of PointLatLng) From {New PointLatLng(c.Lat - 0.1, c.Lng - 0.1), New PointLatLng(c.Lat + 0.1, c.Lng - 0.1), New PointLatLng(c.Lat + 0.1, c.Lng + 0.1), New PointLatLng(c.Lat - 0.1, c.Lng + 0.1)}, "p")
@@ -178,14 +178,14 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J10_PickingAnOutletCentresTheMapOnIt()
+    Public Sub PickingAnOutletCentresTheMapOnIt()
         Open()
         win.cboOutlets.SelectedItem = "51001 / North"
         Assert.Equal(New PointLatLng(10.5, -66.9), win.DORVANEXMap.Position)
     End Sub
 
     <Fact>
-    Public Sub J11_ActiveProductReloadsTheMarkersWithItsBrands()
+    Public Sub ActiveProductReloadsTheMarkersWithItsBrands()
         Open()
         win.Product_handle_Click(New ToolStripMenuItem("DSL") With {.Tag = 2}, EventArgs.Empty)
         Assert.Equal("Active Product: DSL", win.TS_LBL_ACTIVEPROD.Text)
@@ -195,7 +195,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub J12_OutletLayerShowsAndHides()
+    Public Sub OutletLayerShowsAndHides()
         Open()
         Assert.True(Utilities.Outlet_Overlay.IsVisibile)
         win.ckbxDisplayOUTL.Checked = False

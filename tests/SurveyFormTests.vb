@@ -108,7 +108,7 @@ Public Class SurveyFormTests
 
     ' ---------------------------------------------------------------- frmTabletGAS (RO_FORM 1)
 
-    <Fact> Public Sub J143_Gas_station_opens_from_its_marker_and_is_edited_with_the_keypads()
+    <Fact> Public Sub Gas_station_opens_from_its_marker_and_is_edited_with_the_keypads()
         Dim main = OpenMain("LAGAS", 1)
         Try
             Dim f = OpenStore(Of frmTabletGAS)(main, 62001)
@@ -125,7 +125,7 @@ Public Class SurveyFormTests
         End Try
     End Sub
 
-    <Fact> Public Sub J144_Gas_station_save_reaches_OUTL_and_its_history()
+    <Fact> Public Sub Gas_station_save_reaches_OUTL_and_its_history()
         Dim main = OpenMain("LAGAS", 1)
         Try
             Dim f = OpenStore(Of frmTabletGAS)(main, 62001)
@@ -141,7 +141,7 @@ Public Class SurveyFormTests
         End Try
     End Sub
 
-    <Fact> Public Sub J145_Gas_station_check_shows_the_matching_rules_and_jumps_to_the_field()
+    <Fact> Public Sub Gas_station_check_shows_the_matching_rules_and_jumps_to_the_field()
         Dim main = OpenMain("LAGAS", 1, "OUTL_NAME = ""Uno"" AND P3_VOL < 10", "Tienda sin volumen", "P3_VOL", "P1_VOL > 1000", "Demasiado", "P1_VOL")
         Db.Exec("insert into LOGIC_ERROR (ID, PRODUCTO, FORMULA, MESSAGE, FIELD) values (62009, 9, 'P1_VOL > 0', 'Product not modeled', 'P1_VOL')")
         Try
@@ -158,7 +158,7 @@ Public Class SurveyFormTests
     End Sub
 
     ''' <summary>A stored rule whose formula names no OUTL column is listed with its error, and the rules after it still run.</summary>
-    <Fact> Public Sub J145_Gas_station_check_goes_on_past_a_rule_that_cannot_be_evaluated()
+    <Fact> Public Sub Gas_station_check_goes_on_past_a_rule_that_cannot_be_evaluated()
         Dim main = OpenMain("LAGAS", 1, "VOLUMEN > 0", "Regla rota", "P1_VOL", "P3_VOL < 10", "Tienda sin volumen", "P3_VOL")
         Try
             Dim l = Errors(OpenStore(Of frmTabletGAS)(main, 62001).DataGridView1)
@@ -171,7 +171,7 @@ Public Class SurveyFormTests
         End Try
     End Sub
 
-    <Fact> Public Sub J146_Gas_stations_browse_and_find_with_the_keypads()
+    <Fact> Public Sub Gas_stations_browse_and_find_with_the_keypads()
         Dim main = OpenMain("LAGAS", 1)
         Try
             Dim f = OpenStore(Of frmTabletGAS)(main, 62001)
@@ -195,7 +195,7 @@ Public Class SurveyFormTests
 
     ' ---------------------------------------------------------------- frmTabletGASluanda (RO_FORM 0, new stations)
 
-    <Fact> Public Sub J150_Two_tab_gas_station_opens_from_its_marker_and_is_edited_with_the_keypads()
+    <Fact> Public Sub Two_tab_gas_station_opens_from_its_marker_and_is_edited_with_the_keypads()
         Dim main = OpenMain("LAGAS", 0)
         Try
             Dim f = OpenStore(Of frmTabletGASluanda)(main, 62002)
@@ -208,7 +208,7 @@ Public Class SurveyFormTests
         End Try
     End Sub
 
-    <Fact> Public Sub J151_New_station_from_a_map_click_is_saved_with_its_history()
+    <Fact> Public Sub New_station_from_a_map_click_is_saved_with_its_history()
         Dim main = OpenMain("LAGAS", 0)
         Try
             main.ckbxNewOutlet.Checked = True
@@ -232,7 +232,7 @@ Public Class SurveyFormTests
         End Try
     End Sub
 
-    <Fact> Public Sub J152_Two_tab_check_shows_the_matching_rule_and_a_double_click_jumps_to_the_field()
+    <Fact> Public Sub Two_tab_check_shows_the_matching_rule_and_a_double_click_jumps_to_the_field()
         Dim main = OpenMain("LAGAS", 0, "P3_VOL > 50", "Tienda grande", "P3_VOL")
         Try
             Dim f = OpenStore(Of frmTabletGASluanda)(main, 62001)
@@ -248,7 +248,7 @@ Public Class SurveyFormTests
         End Try
     End Sub
 
-    <Fact> Public Sub J153_Two_tab_stations_browse_and_find_with_the_keypads()
+    <Fact> Public Sub Two_tab_stations_browse_and_find_with_the_keypads()
         Dim main = OpenMain("LAGAS", 0)
         Try
             Dim f = OpenStore(Of frmTabletGASluanda)(main, 62001)
@@ -269,7 +269,7 @@ Public Class SurveyFormTests
 
     ' ---------------------------------------------------------------- frmTabletJP (JPCST, RO_FORM 2)
 
-    <Fact> Public Sub J155_JP_store_opens_from_its_marker_and_is_edited_with_the_keypads()
+    <Fact> Public Sub JP_store_opens_from_its_marker_and_is_edited_with_the_keypads()
         Dim main = OpenMain("JPCST", 2)
         Try
             Dim f = OpenStore(Of frmTabletJP)(main, 62001)
@@ -283,7 +283,7 @@ Public Class SurveyFormTests
         End Try
     End Sub
 
-    <Fact> Public Sub J156_JP_store_created_from_a_map_click_takes_the_next_free_id()
+    <Fact> Public Sub JP_store_created_from_a_map_click_takes_the_next_free_id()
         Dim main = OpenMain("JPCST", 2)
         Db.Exec("insert into OUTL (ID, OUTL_ID, OUTL_NAME) values (62020, 62020, 'Previa')")
         DRANENIX.My.MySettings.Default.SettingNewSiteID = 62020 : DRANENIX.My.MySettings.Default.SettingNewsiteIdmax = 62030
@@ -309,7 +309,7 @@ Public Class SurveyFormTests
         End Try
     End Sub
 
-    <Fact> Public Sub J157_JP_store_save_reaches_OUTL()
+    <Fact> Public Sub JP_store_save_reaches_OUTL()
         Dim main = OpenMain("JPCST", 2)
         Try
             Dim f = OpenStore(Of frmTabletJP)(main, 62001)
@@ -324,7 +324,7 @@ Public Class SurveyFormTests
     End Sub
 
     ''' <summary>A name and a brand with double quotes and a backslash (typed for the yen sign) are saved as typed.</summary>
-    <Fact> Public Sub J157_JP_store_save_keeps_quotes_and_backslashes()
+    <Fact> Public Sub JP_store_save_keeps_quotes_and_backslashes()
         Dim main = OpenMain("JPCST", 2)
         Try
             Dim f = OpenStore(Of frmTabletJP)(main, 62001)
@@ -337,7 +337,7 @@ Public Class SurveyFormTests
         End Try
     End Sub
 
-    <Fact> Public Sub J158_JP_store_check_shows_only_its_own_rules_and_jumps_to_the_field()
+    <Fact> Public Sub JP_store_check_shows_only_its_own_rules_and_jumps_to_the_field()
         Dim main = OpenMain("JPCST", 2, "P1_VOL < 60", "Low sales", "P1_VOL", "OUTL_NAME = ""Dos""", "Other store", "OUTL_NAME")
         Try
             Dim f = OpenStore(Of frmTabletJP)(main, 62001)
@@ -355,7 +355,7 @@ Public Class SurveyFormTests
     End Sub
 
     ''' <summary>Previous/next; this form keeps its find box and button hidden.</summary>
-    <Fact> Public Sub J159_JP_stores_previous_and_next()
+    <Fact> Public Sub JP_stores_previous_and_next()
         Dim main = OpenMain("JPCST", 2)
         Try
             Dim f = OpenStore(Of frmTabletJP)(main, 62001)
@@ -394,7 +394,7 @@ Public Class SurveyFormTests
         Return Sub(d) All(d).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = button).PerformClick()
     End Function
 
-    <Fact> Public Sub J138_One_pager_opens_from_its_marker_takes_only_digits_and_asks_before_dropping_changes()
+    <Fact> Public Sub One_pager_opens_from_its_marker_takes_only_digits_and_asks_before_dropping_changes()
         Dim main = OpenMain("JPCST", 0)
         Try
             Dim f = OpenStore(Of frmOnePAGER_JP1)(main, 62001)
@@ -414,7 +414,7 @@ Public Class SurveyFormTests
         End Try
     End Sub
 
-    <Fact> Public Sub J139_One_pager_save_reaches_OUTL()
+    <Fact> Public Sub One_pager_save_reaches_OUTL()
         Dim main = OpenMain("JPCST", 0)
         Try
             Dim f = OpenStore(Of frmOnePAGER_JP1)(main, 62001)
@@ -428,7 +428,7 @@ Public Class SurveyFormTests
         End Try
     End Sub
 
-    <Fact> Public Sub J140_One_pager_check_shows_only_its_own_rules_and_jumps_to_the_field()
+    <Fact> Public Sub One_pager_check_shows_only_its_own_rules_and_jumps_to_the_field()
         Dim main = OpenMain("JPCST", 0, "P1_VOL < 60", "Low sales", "P1_VOL", "OUTL_NAME = ""Dos""", "Other store", "OUTL_NAME")
         Try
             Dim f = OpenStore(Of frmOnePAGER_JP1)(main, 62001)
@@ -441,7 +441,7 @@ Public Class SurveyFormTests
         End Try
     End Sub
 
-    <Fact> Public Sub J140_One_pager_error_click_focuses_the_field_itself()
+    <Fact> Public Sub One_pager_error_click_focuses_the_field_itself()
         Dim main = OpenMain("JPCST", 0, "P1_VOL < 60", "No address", "NEW_ADDRESS_3")
         Try
             Dim f = OpenStore(Of frmOnePAGER_JP1)(main, 62001)
@@ -455,7 +455,7 @@ Public Class SurveyFormTests
         End Try
     End Sub
 
-    <Fact> Public Sub J141_One_pager_previous_and_next()
+    <Fact> Public Sub One_pager_previous_and_next()
         Dim main = OpenMain("JPCST", 0)
         Try
             Dim f = OpenStore(Of frmOnePAGER_JP1)(main, 62001)
@@ -472,7 +472,7 @@ Public Class SurveyFormTests
 
     ''' <summary>Print Preview starts the page; with no printer installed the platform says so and the
     ''' preview closes (the page itself needs a printer's settings).</summary>
-    <Fact> Public Sub J142_One_pager_print_preview_reports_a_missing_printer()
+    <Fact> Public Sub One_pager_print_preview_reports_a_missing_printer()
         Dim main = OpenMain("JPCST", 0)
         Try
             Dim f = OpenStore(Of frmOnePAGER_JP1)(main, 62001)
@@ -525,7 +525,7 @@ Public Class SurveyFormTests
         Return main
     End Function
 
-    <Fact> Public Sub J128_Tactic_store_opens_from_the_tactic_window_and_the_picker_switches_store()
+    <Fact> Public Sub Tactic_store_opens_from_the_tactic_window_and_the_picker_switches_store()
         Dim main = OpenTacticMarket()
         Try
             Dim f = OpenTacticStore(main, 62001)
@@ -542,7 +542,7 @@ Public Class SurveyFormTests
         End Try
     End Sub
 
-    <Fact> Public Sub J129_Tactic_store_save_reaches_OUTL_TAC()
+    <Fact> Public Sub Tactic_store_save_reaches_OUTL_TAC()
         Dim main = OpenTacticMarket()
         Try
             Dim f = OpenTacticStore(main, 62001)
@@ -557,7 +557,7 @@ Public Class SurveyFormTests
         End Try
     End Sub
 
-    <Fact> Public Sub J129_Tactic_store_numeric_box_holding_only_spaces_is_saved_as_0()
+    <Fact> Public Sub Tactic_store_numeric_box_holding_only_spaces_is_saved_as_0()
         Dim main = OpenTacticMarket()
         Try
             Dim f = OpenTacticStore(main, 62001)
@@ -570,7 +570,7 @@ Public Class SurveyFormTests
         End Try
     End Sub
 
-    <Fact> Public Sub J130_Tactic_store_check_shows_only_its_own_rules_and_jumps_to_the_field()
+    <Fact> Public Sub Tactic_store_check_shows_only_its_own_rules_and_jumps_to_the_field()
         Dim main = OpenTacticMarket("P1_VOL < 60", "Low sales", "P1_VOL", "OUTL_NAME = ""Dos""", "Other store", "OUTL_NAME")
         Try
             Dim f = OpenTacticStore(main, 62001)
@@ -585,7 +585,7 @@ Public Class SurveyFormTests
         End Try
     End Sub
 
-    <Fact> Public Sub J131_J132_Tactic_store_photo_and_centre_map()
+    <Fact> Public Sub Tactic_store_photo_and_centre_map()
         Dim main = OpenTacticMarket()
         File.Delete(PhotoDir & "62001A.JPG")
         Try
@@ -604,7 +604,7 @@ Public Class SurveyFormTests
 
     ''' <summary>Opened on base data (OUTL), the window makes a new tactic of the store; nothing in the program
     ''' opens it so, hence the form is opened the way the tactic window does, without a tactic.</summary>
-    <Fact> Public Sub J133_Tactic_created_from_a_store()
+    <Fact> Public Sub Tactic_created_from_a_store()
         Dim main = OpenTacticMarket()
         Try
             Db.Exec("insert into OUTL (ID, OUTL_ID, OUTL_NAME) values (62003, 62003, 'Sin marca')")
@@ -624,7 +624,7 @@ Public Class SurveyFormTests
         End Try
     End Sub
 
-    <Fact> Public Sub J134_New_store_added_to_a_tactic_takes_the_next_id()
+    <Fact> Public Sub New_store_added_to_a_tactic_takes_the_next_id()
         Dim main = OpenTacticMarket()
         Try
             Dim expected = CInt(Db.Scalar("select max(OUTL_ID) from (select OUTL_ID from OUTL union select OUTL_ID from OUTL_TAC) t")) + 1
@@ -640,7 +640,7 @@ Public Class SurveyFormTests
         End Try
     End Sub
 
-    <Fact> Public Sub J135_Template_saved_from_one_store_fills_another_and_leaves_its_coordinates()
+    <Fact> Public Sub Template_saved_from_one_store_fills_another_and_leaves_its_coordinates()
         Dim main = OpenTacticMarket()
         Try
             Dim f = OpenTacticStore(main, 62001)
@@ -659,7 +659,7 @@ Public Class SurveyFormTests
         End Try
     End Sub
 
-    <Fact> Public Sub J135_Template_name_prompt_cancelled_creates_no_template()
+    <Fact> Public Sub Template_name_prompt_cancelled_creates_no_template()
         Dim main = OpenTacticMarket()
         Db.Exec("delete from OUTL_TEMPLATE where PLANTILLA_NAME=''")
         Try
@@ -671,11 +671,11 @@ Public Class SurveyFormTests
         End Try
     End Sub
 
-    ' ---------------------------------------------------------------- QCONTROL (J162)
+    ' ---------------------------------------------------------------- QCONTROL
 
     ''' <summary>A diesel outlet with self nozzles and an empty (null) self pump count gets the nozzle limit rule; the
     ''' rules that follow (traffic) still run and no error box shows.</summary>
-    <Fact> Public Sub J162_LAGAS_rules_go_on_past_an_empty_diesel_pump_count()
+    <Fact> Public Sub LAGAS_rules_go_on_past_an_empty_diesel_pump_count()
         Db.Exec("delete from OUTL where ID = 62052",
                 "insert into OUTL (ID, OUTL_ID, P2_VOL, P2_OFFR_ANS, DSL_SELF_NOZ, TYPE_OF_OPERATION) values (62052,62052,100,1,6,1)")
         Dim row = BraviVel.BD.QueryView("select * from OUTL where ID = 62052").Rows(0)
@@ -688,7 +688,7 @@ Public Class SurveyFormTests
     ''' <summary>The hand-written LAGAS rules (LogicChecks_LatOld, as the main window's market check runs them)
     ''' on OUTL rows: the gasoline rules name each missing field, the C-store rules run only where C-store is
     ''' modeled, and a volume without its offered flag is a warning on the flag.</summary>
-    <Fact> Public Sub J162_LAGAS_rules_name_each_missing_field()
+    <Fact> Public Sub LAGAS_rules_name_each_missing_field()
         Db.Exec("delete from OUTL where ID between 62050 and 62051",
                 "insert into OUTL (ID, OUTL_ID, P1_VOL, P1_OFFR_ANS, P3_VOL, P3_OFFR_ANS, TYPE_OF_OPERATION) values (62050,62050,100,1,50,1,1),(62051,62051,100,0,0,0,1)")
         Dim rows = BraviVel.BD.QueryView("select * from OUTL where ID between 62050 and 62051 order by ID").Rows

@@ -1,4 +1,4 @@
-' Jobs J79-J119: the tactic manager TACTIC_MAIN as Tactics > Process of the main window opens it,
+' The tactic manager TACTIC_MAIN as Tactics > Process of the main window opens it,
 ' on tactics 9101 (T9 Alpha, one new build 91001) and 9102 (T9 Beta, outlet 91002 with a QC error)
 ' in folder T9 Tests / Sub. Handlers are reached through their controls (PerformClick, a right
 ' mouse press on a node's row).
@@ -104,7 +104,7 @@ Public Class TacticTests
         Return n
     End Function
 
-    <Fact> Public Sub J80_TreeShowsFoldersTacticsAndOutlets()
+    <Fact> Public Sub TreeShowsFoldersTacticsAndOutlets()
         Dim t = Node(tree.Nodes, "T9 Alpha")
         Assert.Equal(4, CInt(t.Level))
         Assert.Equal("Sub", t.Parent.Text)
@@ -113,34 +113,34 @@ Public Class TacticTests
         Assert.Contains("QC error", CStr(Node(tree.Nodes, "91002").SubItems(4).Text))
     End Sub
 
-    <Fact> Public Sub J80_FolderNameWithAnApostropheShowsItsTactics()
+    <Fact> Public Sub FolderNameWithAnApostropheShowsItsTactics()
         Db.Exec("insert into TACTIC (TACTIC_ID, UserID, TACTIC_DESC, TACTIC_DATE, Level1, Level2, RAN, RUN_ERROR) values (9103,0,'T9 Gamma','2020-01-03','T9 O''Neil','Sub',0,'')")
         Assert.Empty(Db.Boxes(Sub() Click(w, "TSBtn_Refresh")))
         Assert.Equal("T9 O'Neil", Node(tree.Nodes, "T9 Gamma").Parent.Parent.Text)
         Assert.NotNull(Node(tree.Nodes, "T9 Alpha"))
     End Sub
 
-    <Fact> Public Sub J81_OrderByNameThenDate()
+    <Fact> Public Sub OrderByNameThenDate()
         Click(w, "NameToolStripMenuItem")
         Assert.Equal("T9 Alpha", Node(tree.Nodes, "Sub").Nodes(0).Text)
         Click(w, "DateToolStripMenuItem")
         Assert.Equal("T9 Beta", Node(tree.Nodes, "Sub").Nodes(0).Text)
     End Sub
 
-    <Fact> Public Sub J82_SearchSelectsTheMatch()
+    <Fact> Public Sub SearchSelectsTheMatch()
         Click(w, "SearchToolStripMenuItem")
         CType(Member(w, "SearchTextBox1"), ToolStripTextBox).Text = "Beta"
         Click(w, "Search_TS_BTN")
         Assert.Equal("T9 Beta", tree.SelectedNode.Text)
     End Sub
 
-    <Fact> Public Sub J83_CheckingAFolderChecksItsTacticsAndOffersRunSelected()
+    <Fact> Public Sub CheckingAFolderChecksItsTacticsAndOffersRunSelected()
         Node(tree.Nodes, "Sub").Checked = True
         Assert.True(Node(tree.Nodes, "T9 Beta").Checked)
         Assert.True(CType(Member(w, "RunSelectedToolStripMenuItem1"), ToolStripItem).Available)
     End Sub
 
-    <Fact> Public Sub J84_RunWritesResultsMarksRunAndUnlocks()
+    <Fact> Public Sub RunWritesResultsMarksRunAndUnlocks()
         ' COM_IMP as db/schema.sql creates it: the run drops and re-creates it without a message.
         Dim schema = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "db", "schema.sql"))
         Db.Exec("delete from VVSR_TAC where TACTIC_ID=9101", "drop table if exists COM_IMP", Text.RegularExpressions.Regex.Match(schema, "CREATE TABLE IF NOT EXISTS com_imp [^;]*").Value)
@@ -153,7 +153,7 @@ Public Class TacticTests
         Assert.Equal(0, CInt(Db.Scalar("select RUNNNG_TACTIC from SETTINGS")))
     End Sub
 
-    <Fact> Public Sub J85_J89_RunCheckedTacticsAndCompareThem()
+    <Fact> Public Sub RunCheckedTacticsAndCompareThem()
         ' Market outlet 91003 lies beside 9101's new site, whose surveyed volume the closed system spreads.
         Db.Exec("update PRODS set Closed_Prod=1 where REF_PROD=1", "update OUTL_TAC set P1_VOL=200 where TACTIC_ID=9101",
                 "insert into VVSR (OUTL_ID, TACTIC_ID, Ref_Prod, OUTL_NAME, BR_NAME, LATY_NUM, LONX_NUM, Tac_Type, Survey_Vol, CALC_VOL, yhat_a, BC_SCR) values (91003,0,1,'East','BR',10.11,-70.11,0,300,300,1,1)")
@@ -172,7 +172,7 @@ Public Class TacticTests
         c.Close()
     End Sub
 
-    <Fact> Public Sub J86_RunWhileLockedIsRefusedUntilUnlocked()
+    <Fact> Public Sub RunWhileLockedIsRefusedUntilUnlocked()
         Db.Exec("update SETTINGS set RUNNNG_TACTIC=1", "delete from VVSR_TAC where TACTIC_ID=9101")
         Pick("T9 Alpha")
         Assert.Equal(2, Answer(Sub() Click(w, "Ejecutar_Tactic_TSB"), "Yes").Count)
@@ -182,7 +182,7 @@ Public Class TacticTests
         Assert.Equal(0, CInt(Db.Scalar("select RUNNNG_TACTIC from SETTINGS")))
     End Sub
 
-    <Fact> Public Sub J87_J90_J91_J93_ResultImpactSharesAndGapsWindows()
+    <Fact> Public Sub ResultImpactSharesAndGapsWindows()
         Pick("T9 Alpha")
         Click(w, "TSBtn_View_results")
         Assert.Equal(1, Opened(Of DRANENIX.frmViewTactic)().Grid.Rows.Count)
@@ -196,20 +196,20 @@ Public Class TacticTests
         g.Close()
     End Sub
 
-    <Fact> Public Sub J88_VisualizeNamesTheActiveCaseOnTheMainWindow()
+    <Fact> Public Sub VisualizeNamesTheActiveCaseOnTheMainWindow()
         Pick("T9 Alpha")
         Click(w, "TSBtn_Visualize")
         Assert.Equal("T9 Alpha", main.TS_TXT_ACTIVE_CASE.Text)
     End Sub
 
-    <Fact> Public Sub J92_TradeAreaSavesThePolygon()
+    <Fact> Public Sub TradeAreaSavesThePolygon()
         Pick("T9 Alpha")
         Answer(Sub() Click(w, "ToolStripButton4"), "80")
         Assert.Equal(1, Rows("AREAS where OUTL_ID=91001 and TACTIC_ID=9101 and Bounds is not null"))
         Assert.True(Rows("AREAS_COORDINATES where Area_ID=(select AREA_ID from AREAS where OUTL_ID=91001)") >= 4)
     End Sub
 
-    <Fact> Public Sub J94_J101_J105_J106_ClassificationReviewAnalysisAndCharts()
+    <Fact> Public Sub ClassificationReviewAnalysisAndCharts()
         Click(w, "TS_BTN_NP_CLASS")
         Dim np = Application.OpenForms.OfType(Of DRANENIX.NP_Classification)().Last()
         Assert.Contains(np.Grid.Rows.Cast(Of DataGridViewRow)(), Function(r) CInt(r.Cells("OUTL_ID").Value) = 91001)
@@ -225,7 +225,7 @@ Public Class TacticTests
         Assert.Equal(1, Opened(Of DRANENIX.FRM_NB_SUMMARY)().Grid.Rows.Count)
     End Sub
 
-    <Fact> Public Sub J95_J98_J99_J100_RenameDefaultRoutingAndLimit()
+    <Fact> Public Sub RenameDefaultRoutingAndLimit()
         Pick("T9 Alpha")
         Answer(Sub() Click(w, "CambiarNombreToolStripMenuItem1"), "Yes", "T9 Renamed")
         Click(w, "SetAsDefaultViewToolStripMenuItem")
@@ -236,21 +236,21 @@ Public Class TacticTests
         Assert.NotNull(Node(tree.Nodes, "T9 Renamed"))
     End Sub
 
-    <Fact> Public Sub J96_CopyMakesANewTacticWithTheOutlets()
+    <Fact> Public Sub CopyMakesANewTacticWithTheOutlets()
         Pick("T9 Alpha")
         Answer(Sub() Click(w, "CopiarToolStripMenuItem1"), "T9 Copy")
         Assert.Equal(1, Rows("OUTL_TAC o join TACTIC t on t.TACTIC_ID=o.TACTIC_ID where t.TACTIC_DESC='T9 Copy' and t.Level1='T9 Tests' and o.OUTL_ID=91001"))
         Assert.NotNull(Node(tree.Nodes, "T9 Copy"))
     End Sub
 
-    <Fact> Public Sub J97_DeleteRemovesTheTacticRowsAndNode()
+    <Fact> Public Sub DeleteRemovesTheTacticRowsAndNode()
         Pick("T9 Beta")
         Answer(Sub() Click(w, "EliminarToolStripMenuItem1"), "Yes")
         Assert.Equal(0, Rows("TACTIC where TACTIC_ID=9102") + Rows("OUTL_TAC where TACTIC_ID=9102") + Rows("VVSR_TAC where TACTIC_ID=9102"))
         Assert.Null(Node(tree.Nodes, "T9 Beta"))
     End Sub
 
-    <Fact> Public Sub J102_QuadWindowsOnTheProductTheSessionStartsOn()
+    <Fact> Public Sub QuadWindowsOnTheProductTheSessionStartsOn()
         DRANENIX.Utilities.Active_Product = 0 ' a new session: the main window's start sets it
         Db.Boxes(Sub() main.Show())
         Pick("T9 Alpha")
@@ -262,13 +262,13 @@ Public Class TacticTests
         Assert.Equal(91001, CInt(Opened(Of DRANENIX.frm_Quad_Rank_List)().Grid.Rows(0).Cells("OUTL_ID").Value))
     End Sub
 
-    <Fact> Public Sub J103_ChangeFolderMovesTheTactic()
+    <Fact> Public Sub ChangeFolderMovesTheTactic()
         Pick("T9 Alpha")
         Answer(Sub() Click(w, "ChangeFolderToolStripMenuItem"), "T9 Moved")
         Assert.Equal("T9 Moved", Node(tree.Nodes, "T9 Alpha").Parent.Text) ' the sub-folder, the first box
     End Sub
 
-    <Fact> Public Sub J107_J108_DistanceOverrideAndFlush()
+    <Fact> Public Sub DistanceOverrideAndFlush()
         Db.Exec("insert into CR (TACTIC_ID, FR_OUTL_ID, TO_OUTL_ID, CONV_RATE) values (9101,91001,91002,1.5)")
         Pick("T9 Alpha")
         Assert.Contains("Distance override: T9 Alpha", Answer(Sub() Click(w, "tsmDistanceOverride")))
@@ -276,7 +276,7 @@ Public Class TacticTests
         Assert.Equal(0, Rows("CR where TACTIC_ID=9101"))
     End Sub
 
-    <Fact> Public Sub J109_CopyAndPasteAnOutlet()
+    <Fact> Public Sub CopyAndPasteAnOutlet()
         Pick("91001")
         Click(w, "TSM_COPY_OUTL")
         Pick("T9 Beta")
@@ -285,7 +285,7 @@ Public Class TacticTests
         Assert.Equal(1, Rows("OUTL_TAC where TACTIC_ID=9101 and OUTL_ID=91001"))
     End Sub
 
-    <Fact> Public Sub J109_PasteOfAnOutletDeletedSinceTheCopyIsRefused()
+    <Fact> Public Sub PasteOfAnOutletDeletedSinceTheCopyIsRefused()
         Pick("91001")
         Click(w, "TSM_COPY_OUTL")
         Db.Exec("delete from OUTL_TAC where TACTIC_ID=9101")
@@ -294,7 +294,7 @@ Public Class TacticTests
         Assert.Equal(1, Rows("OUTL_TAC where TACTIC_ID=9102"))
     End Sub
 
-    <Fact> Public Sub J110_J111_J112_J113_OutletEditCentreChangesAndBenchmark()
+    <Fact> Public Sub OutletEditCentreChangesAndBenchmark()
         Pick("91001")
         Click(w, "TSM_EDIT_TAC")
         Dim g = Application.OpenForms.OfType(Of DRANENIX.frmGasLatNew2planner)().Last()
@@ -308,21 +308,21 @@ Public Class TacticTests
         Assert.Contains("91001", Opened(Of DRANENIX.frmGraphTacticResults)().Text)
     End Sub
 
-    <Fact> Public Sub J114_DeleteAnOutletMarksTheTacticNotRun()
+    <Fact> Public Sub DeleteAnOutletMarksTheTacticNotRun()
         Db.Exec("update TACTIC set RAN=1 where TACTIC_ID=9101")
         Pick("91001")
         Answer(Sub() Click(w, "TSM_Delete_OUTL"), "Yes")
         Assert.Equal(0, Rows("OUTL_TAC where TACTIC_ID=9101") + Rows("TACTIC where TACTIC_ID=9101 and RAN=1"))
     End Sub
 
-    <Fact> Public Sub J114_DeclinedOutletDeleteKeepsTheTacticRun()
+    <Fact> Public Sub DeclinedOutletDeleteKeepsTheTacticRun()
         Db.Exec("update TACTIC set RAN=1 where TACTIC_ID=9101")
         Pick("91001")
         Db.Boxes(Sub() Click(w, "TSM_Delete_OUTL"))
         Assert.Equal(2, Rows("OUTL_TAC where TACTIC_ID=9101") + Rows("TACTIC where TACTIC_ID=9101 and RAN=1"))
     End Sub
 
-    <Fact> Public Sub J117_MigrateCopiesACheckedTactic()
+    <Fact> Public Sub MigrateCopiesACheckedTactic()
         Db.Exec("update SETTINGS set MIGRATE_TACTIC_FROM='" & BraviVel.BD._BDname & "'")
         Answer(Sub() Click(w, "MigrateSelectedToolStripMenuItem"), New Action(Of Form)(Sub(f)
                                                                                            Dim l = Controls(f).OfType(Of CheckedListBox)().First()
@@ -332,7 +332,7 @@ Public Class TacticTests
         Db.Exec("update SETTINGS set MIGRATE_TACTIC_FROM=''")
     End Sub
 
-    <Fact> Public Sub J118_MergeCheckedTactics()
+    <Fact> Public Sub MergeCheckedTactics()
         Node(tree.Nodes, "T9 Alpha").Checked = True
         Node(tree.Nodes, "T9 Beta").Checked = True
         Answer(Sub() Click(w, "MergeSelectedToolStripMenuItem"), "Yes", "T9 Merged")
@@ -340,7 +340,7 @@ Public Class TacticTests
         Assert.Equal(2, Rows("OUTL_TAC where TACTIC_ID in (9101,9102)"))
     End Sub
 
-    <Fact> Public Sub J119_ReadOnlyTacticTree()
+    <Fact> Public Sub ReadOnlyTacticTree()
         Dim f As New DRANENIX.frm_Tactic_Main_Ctl
         f.Show()
         Dim t = Member(Member(f, "TreeViewColumns1"), "TreeView")
