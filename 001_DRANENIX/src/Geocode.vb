@@ -93,7 +93,7 @@ Module Geocode
                 Dim XmlData As XDocument = XDocument.Load(apiResponse.GetResponseStream)
                 Dim xlmResult As XElement = XmlData.Element("GeocodeResponse").Element("result")
                 If xlmResult Is Nothing Then Return String.Empty
-                Dim Geo = Class1.NZ(xlmResult.Element("geometry").Element("location"), "")
+                Dim Geo = Nulls.NZ(xlmResult.Element("geometry").Element("location"), "")
                 Return Geo.Element("lat").Value.ToString & "," & Geo.Element("lng").Value.ToString
             End If
             Return Nothing

@@ -52,7 +52,7 @@ Partial Public Class TACTIC_MAIN
             Else
                 ' Sum of the negative diffs only, so limit is zero or negative; NZ turns an empty
                 ' sum into 0.
-                Dim limit As Single = Class1.NZ(BD.QueryView("select sum(diff)  From VVSR_TAC  Where(TACTIC_ID =" & TACTIC_ID & ") and ref_prod=" & Active_Product & " And diff < 0 ;").Rows(0)(0), 0)
+                Dim limit As Single = Nulls.NZ(BD.QueryView("select sum(diff)  From VVSR_TAC  Where(TACTIC_ID =" & TACTIC_ID & ") and ref_prod=" & Active_Product & " And diff < 0 ;").Rows(0)(0), 0)
 
                 Dim myQueryTemp As DataTable = BD.QueryView("Select diff   " &
                            "From VVSR_TAC " &

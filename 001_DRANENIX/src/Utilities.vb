@@ -77,7 +77,7 @@ Public Module Utilities
     End Property
 
     Public Function NZ(ByVal S, ByVal Def)
-        Return QuabeRo.Class1.NZ(S, Def)
+        Return QuabeRo.Nulls.NZ(S, Def)
     End Function
 
     Public Function Isnothing(ByVal S, ByVal Def)

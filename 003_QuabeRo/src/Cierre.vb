@@ -73,7 +73,7 @@ Module Cierre
             Dim Mycurve_ID As Integer
             ' Every processed site needs an OUTL_TAC row for this tactic, because Rows(0) throws
             ' on an empty result. A null curve counts as curve 1.
-            Mycurve_ID = Class1.NZ(BD.QueryView(CmdS).Rows(0).Item(0), 1)
+            Mycurve_ID = Nulls.NZ(BD.QueryView(CmdS).Rows(0).Item(0), 1)
             If Mycom_Vol_Cierre < 0 Or IsDBNull(Mycom_Vol_Cierre) Then Mycom_Vol_Cierre = 0
             ' contrib is the distance cut-off for neighbours. An ID not listed leaves A to G and
             ' contrib as the previous row set them; on the first row they are still 0.
@@ -131,9 +131,9 @@ Module Cierre
             BD.QueryInsert(Sql_Cierre)
 
             ' The gap is positive when the model exceeds the survey; NULLs count as 0.
-            Dim COM_VOL As Double = (Class1.NZ(dr("Calc_Vol"), 0)) - (Class1.NZ(dr("Survey_Vol"), 0))
+            Dim COM_VOL As Double = (Nulls.NZ(dr("Calc_Vol"), 0)) - (Nulls.NZ(dr("Survey_Vol"), 0))
             ' This is held as Single, so the total keeps only about 7 significant digits.
-            Dim SUM_CI_X As Single = Class1.NZ(BD.QueryView("SELECT Sum(COM_IMP.CI_X) AS SUM_CI_X FROM COM_IMP").Rows(0).Item(0), 0)
+            Dim SUM_CI_X As Single = Nulls.NZ(BD.QueryView("SELECT Sum(COM_IMP.CI_X) AS SUM_CI_X FROM COM_IMP").Rows(0).Item(0), 0)
             ' With no weight there is nothing to divide by. The jump leaves Not_Realized at 0, so
             ' the site keeps its whole gap.
             If SUM_CI_X = 0 Then
@@ -239,7 +239,7 @@ SaltoAqui:
             Mycom_Vol_Cierre = 5.0#  'Optimo 7 Mcf/d/m , Max 30 Mcf/d/m
             Dim CmdS = "Select CI_CURVE From OUTL_TAC Where OUTL_ID=" & dr("OUTL_ID").ToString & " And TACTIC_ID=" & MyTacID.ToString & ";"
             Dim Mycurve_ID As Integer
-            Mycurve_ID = Class1.NZ(BD.QueryView(CmdS).Rows(0).Item(0), 1)
+            Mycurve_ID = Nulls.NZ(BD.QueryView(CmdS).Rows(0).Item(0), 1)
             If Mycom_Vol_Cierre < 0 Or IsDBNull(Mycom_Vol_Cierre) Then Mycom_Vol_Cierre = 0
             Select Case Mycurve_ID
                 Case 0, 1
@@ -272,7 +272,7 @@ SaltoAqui:
 
             BD.QueryUpdate(Sql_Cierre)
 
-            Dim COM_VOL As Double = (Class1.NZ(dr("Calc_Vol"), 0)) - (Class1.NZ(dr("Survey_Vol"), 0))
+            Dim COM_VOL As Double = (Nulls.NZ(dr("Calc_Vol"), 0)) - (Nulls.NZ(dr("Survey_Vol"), 0))
             ' Calc_Avg returns the CI_X total, or 0 when it is not positive. Shares are CI_X *
             ' COM_VOL / that total.
             Dim My_AVG As Double = Calc_Avg()
@@ -376,9 +376,9 @@ SaltoAqui:
                 ' From Version1 5 the curve is read per product from P<Ref_Prod>_CI_CURVE. A null
                 ' counts as 0, which uses the same parameters as curve 1.
                 If Utilitarios.Version1 >= 5 Then
-                    Mycurve_ID = Class1.NZ(BD.QueryView("Select P" & dr("Ref_Prod") & "_CI_CURVE From OUTL_TAC Where OUTL_ID=" & dr("OUTL_ID").ToString & " And TACTIC_ID=" & MyTacID.ToString & ";").Rows(0).Item(0), 0)
+                    Mycurve_ID = Nulls.NZ(BD.QueryView("Select P" & dr("Ref_Prod") & "_CI_CURVE From OUTL_TAC Where OUTL_ID=" & dr("OUTL_ID").ToString & " And TACTIC_ID=" & MyTacID.ToString & ";").Rows(0).Item(0), 0)
                 Else
-                    Mycurve_ID = Class1.NZ(BD.QueryView("Select CI_CURVE From OUTL_TAC Where OUTL_ID=" & dr("OUTL_ID").ToString & " And TACTIC_ID=" & MyTacID.ToString & ";").Rows(0).Item(0), 0)
+                    Mycurve_ID = Nulls.NZ(BD.QueryView("Select CI_CURVE From OUTL_TAC Where OUTL_ID=" & dr("OUTL_ID").ToString & " And TACTIC_ID=" & MyTacID.ToString & ";").Rows(0).Item(0), 0)
                 End If
 
                 ' Below Version1 8 contrib stays at 12 for every curve. From 8 each curve sets its
@@ -411,9 +411,9 @@ SaltoAqui:
                  " 											and CR.FR_OUTL_ID=" & dr("OUTL_ID") & ";"
                 BD.QueryInsert(Sql_Cierre)
 
-                Dim COM_VOL As Double = (Class1.NZ(dr("Calc_Vol"), 0)) - (Class1.NZ(dr("Survey_Vol"), 0))
+                Dim COM_VOL As Double = (Nulls.NZ(dr("Calc_Vol"), 0)) - (Nulls.NZ(dr("Survey_Vol"), 0))
                 ' COM_IMP holds only this product's rows, so the filter matches the whole table.
-                Dim SUM_CI_X As Single = Class1.NZ(BD.QueryView("SELECT Sum(COM_IMP.CI_X) AS SUM_CI_X FROM COM_IMP Where Ref_prod=" & dr("Ref_Prod")).Rows(0).Item(0), 0)
+                Dim SUM_CI_X As Single = Nulls.NZ(BD.QueryView("SELECT Sum(COM_IMP.CI_X) AS SUM_CI_X FROM COM_IMP Where Ref_prod=" & dr("Ref_Prod")).Rows(0).Item(0), 0)
                 If SUM_CI_X = 0 Then
                     GoTo SaltoAqui
                 End If
@@ -452,7 +452,7 @@ SaltoAqui:
             Dim tespora As Boolean = False
             For Each dr As DataRow In dt_sel.Rows
                 ' A Ref_Prod 4 result below zero is replaced by 10.
-                If Class1.NZ(dr("CALC_AFT_CIERRE"), 0) < 0 AndAlso dr("Ref_Prod") = 4 Then
+                If Nulls.NZ(dr("CALC_AFT_CIERRE"), 0) < 0 AndAlso dr("Ref_Prod") = 4 Then
                     BD.QueryUpdate("Update VVSR_PROCESSING set CALC_AFT_CIERRE=10 Where OUTL_ID=" & dr("OUTL_ID") & " and ref_Prod=4;")
                     tespora = True
                 End If
@@ -515,7 +515,7 @@ SaltoAqui:
             Mycom_Vol_Cierre = 5.0#  'Optimo 7 Mcf/d/m , Max 30 Mcf/d/m
             Dim CmdS = "Select CI_CURVE From OUTL_TAC Where OUTL_ID=" & dr("OUTL_ID").ToString & " And TACTIC_ID=" & MyTacID.ToString & ";"
             Dim Mycurve_ID As Integer
-            Mycurve_ID = Class1.NZ(BD.QueryView(CmdS).Rows(0).Item(0), 1)
+            Mycurve_ID = Nulls.NZ(BD.QueryView(CmdS).Rows(0).Item(0), 1)
             If Mycom_Vol_Cierre < 0 Or IsDBNull(Mycom_Vol_Cierre) Then Mycom_Vol_Cierre = 0
             Select Case Mycurve_ID
                 Case 0, 1
@@ -541,7 +541,7 @@ SaltoAqui:
 
             BD.QueryUpdate(Sql_Cierre)
 
-            Dim COM_VOL As Double = (Class1.NZ(dr("Calc_Vol"), 0)) - (Class1.NZ(dr("Survey_Vol"), 0))
+            Dim COM_VOL As Double = (Nulls.NZ(dr("Calc_Vol"), 0)) - (Nulls.NZ(dr("Survey_Vol"), 0))
             Dim My_AVG As Double = Calc_Avg()
             BD.QueryUpdate("UPDATE COM_IMP INNER JOIN VVSR_PROCESSING ON (COM_IMP.OUTL_ID = VVSR_PROCESSING.OUTL_ID) AND (COM_IMP.Ref_Prod = VVSR_PROCESSING.Ref_Prod)  SET VVSR_PROCESSING.CI_" & dr("OUTL_ID") & " =-COM_IMP.CI_X*(" & COM_VOL.ToString & ")/" & My_AVG.ToString & ";")
             BD.QueryUpdate("Update VVSR_PROCESSING set CI_" & dr("OUTL_ID") & " =Calc_Vol - Survey_Vol" & " Where (Ref_prod=" & dr("Ref_Prod") & ") And (Tac_Type > 0) And (VVSR_PROCESSING.OUTL_ID=" & dr("OUTL_ID") & ");")
@@ -577,7 +577,7 @@ SaltoAqui:
         Dim Cim_Tmp_Val As Double = 0.0#
         Dim dt_tmp = New DataTable
         dt_tmp = BD.queryDataTable("SELECT Sum(COM_IMP.CI_X) AS SUM_CI_X FROM COM_IMP;")
-        If Class1.NZ(dt_tmp.Rows(0).Item(0), 0) > 0 Then
+        If Nulls.NZ(dt_tmp.Rows(0).Item(0), 0) > 0 Then
             For ciclo = 0 To (dt_tmp.Rows.Count - 1)
                 Dr_Tmp = dt_tmp.Rows(ciclo)
                 Cim_Tmp_Val = Dr_Tmp("SUM_CI_X")

@@ -1,6 +1,6 @@
 Imports System.Windows.Forms
 Imports BraviVel.BD
-Imports QuabeRo.Class1
+Imports QuabeRo.Nulls
 
 Public Module Demand
     '-------------------------------------------------------

@@ -253,14 +253,14 @@ Public Module Funciones_Distancia
                             Dim drNew As DataRow = drArray(0)
                             ' With no route, the pair falls back to the straight-line distance
                             ' saved in ORIG_CR.
-                            drNew("CONV_RATE") = Class1.NZ(drNew("ORIG_CR"), 0)
+                            drNew("CONV_RATE") = Nulls.NZ(drNew("ORIG_CR"), 0)
                         End If
                     End If
                 Catch ex As Exception
                     Dim drArray() As DataRow = tbCalcRouteCR.Select("fr_outl_id=" & tbCalcRoute.Rows(cont)("fromID") & " and to_outl_id=" & tbCalcRoute.Rows(cont)("ToID"))
                     If drArray.Length > 0 Then
                         Dim drNew As DataRow = drArray(0)
-                        drNew("CONV_RATE") = Class1.NZ(drNew("ORIG_CR"), 0)
+                        drNew("CONV_RATE") = Nulls.NZ(drNew("ORIG_CR"), 0)
                     End If
                 End Try
 

@@ -210,7 +210,7 @@ Partial Public Module LatinAmerica
 
         ' A null or zero market average leaves sales points at 0 and skips the division. A site at
         ' twice the market average reaches the cap of 4.
-        If Class1.NZ(MKT_QSR_SALES_AVG, 0) > 0 Then
+        If Nulls.NZ(MKT_QSR_SALES_AVG, 0) > 0 Then
             SALES_VOL = 2 * (QSR_SALES / MKT_QSR_SALES_AVG)
         End If
 

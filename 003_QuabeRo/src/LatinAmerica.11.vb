@@ -101,24 +101,24 @@ Partial Public Module LatinAmerica
 
             ' NZ turns a missing average into 0, and a zero average makes that product skip
             ' scoring below.
-            MKT_MIN_MULT = Class1.NZ(MKT_DSL_PRICE_ATTD_GRD1_AVG, 0)
+            MKT_MIN_MULT = Nulls.NZ(MKT_DSL_PRICE_ATTD_GRD1_AVG, 0)
 
-            MKT_MED_MULT = Class1.NZ(MKT_DSL_PRICE_ATTD_GRD2_AVG, 0)
-            MKT_MAX_MULT = Class1.NZ(MKT_DSL_PRICE_SELF_GRD1_AVG, 0)
-
-
-            VALUE_9 = Class1.NZ(MKT_DSL_PRICE_SELF_GRD2_AVG, 0)
+            MKT_MED_MULT = Nulls.NZ(MKT_DSL_PRICE_ATTD_GRD2_AVG, 0)
+            MKT_MAX_MULT = Nulls.NZ(MKT_DSL_PRICE_SELF_GRD1_AVG, 0)
 
 
+            VALUE_9 = Nulls.NZ(MKT_DSL_PRICE_SELF_GRD2_AVG, 0)
 
-            VALUE_1 = (Class1.NZ(MKT_DSL_PRICE_ATTD_GRD1_AVG, 0) * MKT_DSL_ATTD_GRD1_HI_PCT)
-            VALUE_2 = (Class1.NZ(MKT_DSL_PRICE_ATTD_GRD2_AVG, 0) * Class1.NZ(MKT_DSL_ATTD_GRD2_HI_PCT, 0))
-            VALUE_3 = (Class1.NZ(MKT_DSL_PRICE_SELF_GRD1_AVG, 0) * MKT_DSL_SELF_GRD1_HI_PCT)
-            VALUE_4 = (Class1.NZ(MKT_DSL_PRICE_SELF_GRD2_AVG, 0) * Class1.NZ(MKT_DSL_SELF_GRD2_HI_PCT, 0))
-            VALUE_5 = (Class1.NZ(MKT_DSL_PRICE_ATTD_GRD1_AVG, 0) * MKT_DSL_ATTD_GRD1_LO_PCT)
-            VALUE_6 = (Class1.NZ(MKT_DSL_PRICE_ATTD_GRD2_AVG, 0) * Class1.NZ(MKT_DSL_ATTD_GRD2_LO_PCT, 0))
-            VALUE_7 = (Class1.NZ(MKT_DSL_PRICE_SELF_GRD1_AVG, 0) * MKT_DSL_SELF_GRD1_LO_PCT)
-            VALUE_8 = (Class1.NZ(MKT_DSL_PRICE_SELF_GRD2_AVG, 0) * Class1.NZ(MKT_DSL_SELF_GRD2_LO_PCT, 0))
+
+
+            VALUE_1 = (Nulls.NZ(MKT_DSL_PRICE_ATTD_GRD1_AVG, 0) * MKT_DSL_ATTD_GRD1_HI_PCT)
+            VALUE_2 = (Nulls.NZ(MKT_DSL_PRICE_ATTD_GRD2_AVG, 0) * Nulls.NZ(MKT_DSL_ATTD_GRD2_HI_PCT, 0))
+            VALUE_3 = (Nulls.NZ(MKT_DSL_PRICE_SELF_GRD1_AVG, 0) * MKT_DSL_SELF_GRD1_HI_PCT)
+            VALUE_4 = (Nulls.NZ(MKT_DSL_PRICE_SELF_GRD2_AVG, 0) * Nulls.NZ(MKT_DSL_SELF_GRD2_HI_PCT, 0))
+            VALUE_5 = (Nulls.NZ(MKT_DSL_PRICE_ATTD_GRD1_AVG, 0) * MKT_DSL_ATTD_GRD1_LO_PCT)
+            VALUE_6 = (Nulls.NZ(MKT_DSL_PRICE_ATTD_GRD2_AVG, 0) * Nulls.NZ(MKT_DSL_ATTD_GRD2_LO_PCT, 0))
+            VALUE_7 = (Nulls.NZ(MKT_DSL_PRICE_SELF_GRD1_AVG, 0) * MKT_DSL_SELF_GRD1_LO_PCT)
+            VALUE_8 = (Nulls.NZ(MKT_DSL_PRICE_SELF_GRD2_AVG, 0) * Nulls.NZ(MKT_DSL_SELF_GRD2_LO_PCT, 0))
             slope = 1.82547
             MIN_POINTS = 1.164
             MAX_POINTS = -0.6931

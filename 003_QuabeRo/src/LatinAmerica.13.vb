@@ -341,7 +341,7 @@ Partial Public Module LatinAmerica
         ' NZ turns a null average into 0, so the division only runs on a positive average. Sales
         ' equal to the market average score 2, and the result is capped at 4, which is twice the
         ' average.
-        If Class1.NZ(MKT_QSR_SALES_AVG, 0) > 0 Then
+        If Nulls.NZ(MKT_QSR_SALES_AVG, 0) > 0 Then
             RentBkfstMrtVol = 2 * (QSR_SALES / MKT_QSR_SALES_AVG)
         End If
 
@@ -389,7 +389,7 @@ Partial Public Module LatinAmerica
         'Oil Change
         RentOilChange = 0
 
-        If Class1.NZ(MKT_OIL_CHANGE_AVG, 0) <> 0 Then
+        If Nulls.NZ(MKT_OIL_CHANGE_AVG, 0) <> 0 Then
             ' This scores 4 at the market average and is capped at 12, the same as car wash. A
             ' null or zero average leaves it at 0.
             RentOilChange = 4 * (OIL_CHANGE_VOL / MKT_OIL_CHANGE_AVG)
@@ -417,7 +417,7 @@ Partial Public Module LatinAmerica
 
         'Restaurant
         If SERV_RESTAURANT = 1 Then
-            If Class1.NZ(INTERSTATE_CONVENIENCE_RATING, 0) > 0 Then
+            If Nulls.NZ(INTERSTATE_CONVENIENCE_RATING, 0) > 0 Then
                 MerchScore_OctCredit = MerchScore_OctCredit + 6
             Else
                 MerchScore_OctCredit = MerchScore_OctCredit + 3
@@ -452,9 +452,9 @@ Partial Public Module LatinAmerica
         End If
 
         ' A lunch bar scores 2 when the rating is positive and 1 when the rating is zero or null.
-        If SERV_LUNCH_BAR = 1 And Class1.NZ(INTERSTATE_CONVENIENCE_RATING, 0) > 0 Then
+        If SERV_LUNCH_BAR = 1 And Nulls.NZ(INTERSTATE_CONVENIENCE_RATING, 0) > 0 Then
             MerchScore_OctCredit = MerchScore_OctCredit + 2
-        ElseIf SERV_LUNCH_BAR = 1 And Class1.NZ(INTERSTATE_CONVENIENCE_RATING, 0) = 0 Then
+        ElseIf SERV_LUNCH_BAR = 1 And Nulls.NZ(INTERSTATE_CONVENIENCE_RATING, 0) = 0 Then
             MerchScore_OctCredit = MerchScore_OctCredit + 1
         Else
             MerchScore_OctCredit = MerchScore_OctCredit

@@ -12,7 +12,7 @@ Partial Public Module LatinAmerica
 
         ' Only the convenience rating is defaulted, so a null rating becomes 0 and gets the
         ' neutral 1.0 factor.
-        Dim convenienceRating = Class1.NZ(INTERSTATE_CONVENIENCE_RATING, 0)
+        Dim convenienceRating = Nulls.NZ(INTERSTATE_CONVENIENCE_RATING, 0)
 
         Dim nearFarCorner = NEAR_FAR_CORNER
         Dim address1Barrier = ADDRESS1_BARRIER

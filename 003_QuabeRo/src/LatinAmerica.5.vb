@@ -1,4 +1,4 @@
-Imports QuabeRo.Class1
+Imports QuabeRo.Nulls
 
 Partial Public Module LatinAmerica
     ''' <summary>

@@ -131,7 +131,7 @@ Partial Public Module LatinAmerica
         If QSR_LUNCH_SERVED = 1 Then CST_NO_QSRS += 3
         ' Sales equal to the market average add 2, and the cap below holds it at 4. With no market
         ' average the term stays 0.
-        If Class1.NZ(MKT_QSR_SALES_AVG, 0) > 0 Then CST_MSCORE_QSRS = 2 * (QSR_SALES / MKT_QSR_SALES_AVG)
+        If Nulls.NZ(MKT_QSR_SALES_AVG, 0) > 0 Then CST_MSCORE_QSRS = 2 * (QSR_SALES / MKT_QSR_SALES_AVG)
         If CST_MSCORE_QSRS > 4 Then CST_MSCORE_QSRS = 4
         CST_NO_QSRS += CST_MSCORE_QSRS
         CST_MSCORE += (CST_NO_QSRS * 1.5)

@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports MySql.Data.MySqlClient
 Imports BraviVel
 Imports BraviVel.BD
-Imports QuabeRo.Class1
+Imports QuabeRo.Nulls
 
 
 ''' <summary>

@@ -75,7 +75,7 @@ Public Module Utilitarios
             If MyData_Product.Rows.Count > 0 Then
                 For K = 0 To MyData_Product.Rows.Count - 1
                     DBRow = MyData_Product.Rows(K)
-                    Update = " INSERT INTO N_OUTLETS_TYPE_OP (Brand, Data, Product, `1`,`2`,`3`,`4`) VALUES ('" & MySqlHelper.EscapeString(DBRow(0).ToString()) & "', 'Number of Outlets', " & I & " , " & Class1.NZ(DBRow(2), 0) & ", " & Class1.NZ(DBRow(3), 0) & ", " & Class1.NZ(DBRow(4), 0) & ", " & Class1.NZ(DBRow(5), 0) & ") "
+                    Update = " INSERT INTO N_OUTLETS_TYPE_OP (Brand, Data, Product, `1`,`2`,`3`,`4`) VALUES ('" & MySqlHelper.EscapeString(DBRow(0).ToString()) & "', 'Number of Outlets', " & I & " , " & Nulls.NZ(DBRow(2), 0) & ", " & Nulls.NZ(DBRow(3), 0) & ", " & Nulls.NZ(DBRow(4), 0) & ", " & Nulls.NZ(DBRow(5), 0) & ") "
                     BD.QueryUpdate(Update)
                     ' This count is the same for every brand of the product. It also counts rows
                     ' with no matching OUTL row or with a type outside 1 to 4, so the shares
@@ -86,7 +86,7 @@ Public Module Utilitarios
                         ' CODO, type 2 in COCO, 3 in DODO and 4 in OTHER. The later inserts keep
                         ' this order. Shares are fractions, not percentages: 5 type-1 outlets out
                         ' of 40 selling the product gives 0.125.
-                        Update = " INSERT INTO TYPE_OP_DATA (Brand, Data, Product, CODO,COCO, DODO, OTHER, `Brand Total`)  VALUES ('" & MySqlHelper.EscapeString(DBRow(0).ToString()) & "', 'Outlet Share', " & I & " , " & Class1.NZ(DBRow(2), 0) / OutletCount & ", " & Class1.NZ(DBRow(3), 0) / OutletCount & ", " & Class1.NZ(DBRow(4), 0) / OutletCount & ", " & Class1.NZ(DBRow(5), 0) / OutletCount & ", " & Class1.NZ(DBRow(1), 0) & ") ;"
+                        Update = " INSERT INTO TYPE_OP_DATA (Brand, Data, Product, CODO,COCO, DODO, OTHER, `Brand Total`)  VALUES ('" & MySqlHelper.EscapeString(DBRow(0).ToString()) & "', 'Outlet Share', " & I & " , " & Nulls.NZ(DBRow(2), 0) / OutletCount & ", " & Nulls.NZ(DBRow(3), 0) / OutletCount & ", " & Nulls.NZ(DBRow(4), 0) / OutletCount & ", " & Nulls.NZ(DBRow(5), 0) / OutletCount & ", " & Nulls.NZ(DBRow(1), 0) & ") ;"
                         BD.QueryUpdate(Update)
                     End If
                 Next
@@ -118,7 +118,7 @@ Public Module Utilitarios
                         DBRow = MyData_Product.Rows(L)
                         ' The label is placed between quotes without escaping, so TypeOPData
                         ' entries must not contain a quote character.
-                        Update = " INSERT INTO TYPE_OP_DATA (Brand, Data, Product, CODO,COCO, DODO, OTHER, `Brand Total`)  VALUES ('" & MySqlHelper.EscapeString(DBRow(0).ToString()) & "', '" & TypeOPData(J) & "', " & I & " , " & Class1.NZ(DBRow(2), 0) & ", " & Class1.NZ(DBRow(3), 0) & ", " & Class1.NZ(DBRow(4), 0) & ", " & Class1.NZ(DBRow(5), 0) & ", " & Class1.NZ(DBRow(1), 0) & ") ;"
+                        Update = " INSERT INTO TYPE_OP_DATA (Brand, Data, Product, CODO,COCO, DODO, OTHER, `Brand Total`)  VALUES ('" & MySqlHelper.EscapeString(DBRow(0).ToString()) & "', '" & TypeOPData(J) & "', " & I & " , " & Nulls.NZ(DBRow(2), 0) & ", " & Nulls.NZ(DBRow(3), 0) & ", " & Nulls.NZ(DBRow(4), 0) & ", " & Nulls.NZ(DBRow(5), 0) & ", " & Nulls.NZ(DBRow(1), 0) & ") ;"
                         BD.QueryUpdate(Update)
                         If J = 3 Then
                             ' The row loop runs only when the grouped query found matching
@@ -127,13 +127,13 @@ Public Module Utilitarios
                             ' all selling outlets: 3000 out of 40000 gives 0.075.
                             Dim TotalVol As String = "(Select Sum(Calc_VOL) From VVSR_TAC Where CALC_VOL>0 And Ref_Prod=@p0 And TACTIC_ID=@t)"
                             Dim ShareRow As DataRow = Modelo.TacticSql("Select Sum(IF(OUTL.Type_Of_Operation IN (1),VVSR_TAC.CALC_VOL,0))/" & TotalVol & ", Sum(IF(OUTL.TYPE_OF_OPERATION IN (2),VVSR_TAC.CALC_VOL,0))/" & TotalVol & ", Sum(IF(OUTL.Type_Of_Operation IN (3),VVSR_TAC.CALC_VOL,0))/" & TotalVol & ", Sum(IF(OUTL.TYPE_OF_OPERATION IN (4),VVSR_TAC.CALC_VOL,0))/" & TotalVol & " FROM VVSR_TAC INNER JOIN OUTL ON VVSR_TAC.OUTL_ID = OUTL.OUTL_ID Where VVSR_TAC.CALC_VOL > 0 And VVSR_TAC.Ref_Prod = @p0 And VVSR_TAC.TACTIC_ID = @t And VVSR_TAC.BR_NAME <=> @p1", 0, I, DBRow(0)).Rows(0)
-                            Update = " INSERT INTO TYPE_OP_DATA (Brand, Data, Product, CODO,COCO, DODO, OTHER, `Brand Total`)  VALUES ('" & MySqlHelper.EscapeString(DBRow(0).ToString()) & "', 'Market Share', " & I & " , " & Class1.NZ(ShareRow(0), 0) & ", " & Class1.NZ(ShareRow(1), 0) & ", " & Class1.NZ(ShareRow(2), 0) & ", " & Class1.NZ(ShareRow(3), 0) & ", " & Class1.NZ(DBRow(1), 0) & ") ;"
+                            Update = " INSERT INTO TYPE_OP_DATA (Brand, Data, Product, CODO,COCO, DODO, OTHER, `Brand Total`)  VALUES ('" & MySqlHelper.EscapeString(DBRow(0).ToString()) & "', 'Market Share', " & I & " , " & Nulls.NZ(ShareRow(0), 0) & ", " & Nulls.NZ(ShareRow(1), 0) & ", " & Nulls.NZ(ShareRow(2), 0) & ", " & Nulls.NZ(ShareRow(3), 0) & ", " & Nulls.NZ(DBRow(1), 0) & ") ;"
                             BD.QueryUpdate(Update)
                             ' The market average is stored in an Integer, so it is rounded before
                             ' dividing. Market Effectiveness is the brand's average for a type
                             ' over that market average: 3000 against 2000 gives 1.5.
                             Outlets = BD.QueryView("Select Avg(Calc_VOL) From VVSR_TAC Where CALC_VOL>0 And Ref_Prod=" & I & " And TACTIC_ID=0").Rows(0).Item(0)
-                            Update = " INSERT INTO TYPE_OP_DATA (Brand, Data, Product, CODO,COCO, DODO, OTHER, `Brand Total`)  VALUES ('" & MySqlHelper.EscapeString(DBRow(0).ToString()) & "', 'Market Effectiveness', " & I & " , " & Class1.NZ(DBRow(2), 0) / Outlets & ", " & Class1.NZ(DBRow(3), 0) / Outlets & ", " & Class1.NZ(DBRow(4), 0) / Outlets & ", " & Class1.NZ(DBRow(5), 0) / Outlets & ", " & Class1.NZ(DBRow(1), 0) & ") ;"
+                            Update = " INSERT INTO TYPE_OP_DATA (Brand, Data, Product, CODO,COCO, DODO, OTHER, `Brand Total`)  VALUES ('" & MySqlHelper.EscapeString(DBRow(0).ToString()) & "', 'Market Effectiveness', " & I & " , " & Nulls.NZ(DBRow(2), 0) / Outlets & ", " & Nulls.NZ(DBRow(3), 0) / Outlets & ", " & Nulls.NZ(DBRow(4), 0) / Outlets & ", " & Nulls.NZ(DBRow(5), 0) / Outlets & ", " & Nulls.NZ(DBRow(1), 0) & ") ;"
                             BD.QueryUpdate(Update)
                         End If
                     Next

@@ -1,4 +1,4 @@
-Public Module Class1
+Public Module Nulls
     ''' <summary>
     ''' Returns Def only when S is DBNull; any other value, including Nothing, passes through
     ''' unchanged.
