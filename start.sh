@@ -3,8 +3,8 @@
 set -eu
 cd "$(dirname "$0")"
 bash db/up.sh
-dotnet build 001_DRANENIX/src/DRANENIX.vbproj -c Release -nologo -v q
+dotnet build DRANENIX/DRANENIX.vbproj -c Release -nologo -v q
 export MONO_IOMAP=all
 # The program reads its logos and marker images from Images/ under the working folder.
-cd 001_DRANENIX/src/bin/Release/net48
+cd DRANENIX/bin/Release/net48
 if [ -n "${DISPLAY:-}" ]; then mono DRANENIX.exe; else xvfb-run -a mono DRANENIX.exe; fi
