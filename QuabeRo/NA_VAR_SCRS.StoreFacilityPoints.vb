@@ -1,16 +1,16 @@
 Partial Public Module NA_VAR_SCRS
     Public Function Cst_Fac_08_InsideApp() As Double
-        Dim vvv As Object
+        Dim points As Object
         Select Case CST_INSIDE_APP_RATE
-            Case 1 : vvv = -5
-            Case 2 : vvv = 0
-            Case 3 : vvv = 5
-            Case 4 : vvv = 10
-            Case 5 : vvv = 14
+            Case 1 : points = -5
+            Case 2 : points = 0
+            Case 3 : points = 5
+            Case 4 : points = 10
+            Case 5 : points = 14
             ' A rating outside 1 to 5 scores the same as rating 2.
-            Case Else : vvv = 0
+            Case Else : points = 0
         End Select
-        Return CDbl(vvv)
+        Return CDbl(points)
     End Function
     Public Function Cst_Fac_09_CoolerDoors() As Double
         Dim dTmp As Double
@@ -25,52 +25,52 @@ Partial Public Module NA_VAR_SCRS
         Return dTmp
     End Function
     Public Function Cst_Fac_10_Deli() As Double
-        Dim vvv As Object
+        Dim points As Object
         Select Case CST_DELI_ANS
-            Case 1 : vvv = 10
-            Case Else : vvv = 0
+            Case 1 : points = 10
+            Case Else : points = 0
         End Select
-        Return CDbl(vvv)
+        Return CDbl(points)
     End Function
     Public Function Cst_Fac_11_Bakery() As Double
-        Dim vvv As Object
+        Dim points As Object
         Select Case CST_BAKERY_ANS
-            Case 1 : vvv = 10
-            Case Else : vvv = 0
+            Case 1 : points = 10
+            Case Else : points = 0
         End Select
-        Return CDbl(vvv)
+        Return CDbl(points)
     End Function
 
     Public Function Cst_Fac_12_Bread() As Double
-        Dim vvv As Object
+        Dim points As Object
         Select Case CST_BREAD_RACK_LK
-            Case 1 : vvv = 4
-            Case 2 : vvv = 8
-            Case 3 : vvv = 12
-            Case Else : vvv = 0
+            Case 1 : points = 4
+            Case 2 : points = 8
+            Case 3 : points = 12
+            Case Else : points = 0
         End Select
-        Return CDbl(vvv)
+        Return CDbl(points)
     End Function
     Public Function Cst_Fac_13_Chip() As Double
-        Dim vvv As Object
+        Dim points As Object
         Select Case CST_CHIP_RACK_LK
-            Case 1 : vvv = 3
-            Case 2 : vvv = 6
-            Case 3 : vvv = 9
-            Case Else : vvv = 0
+            Case 1 : points = 3
+            Case 2 : points = 6
+            Case 3 : points = 9
+            Case Else : points = 0
         End Select
-        Return CDbl(vvv)
+        Return CDbl(points)
     End Function
 
     Public Function Cst_Fac_14_Cake() As Double
-        Dim vvv As Object
+        Dim points As Object
         Select Case CST_CAKE_RACK_LK
-            Case 1 : vvv = 2
-            Case 2 : vvv = 4
-            Case 3 : vvv = 6
-            Case Else : vvv = 0
+            Case 1 : points = 2
+            Case 2 : points = 4
+            Case 3 : points = 6
+            Case Else : points = 0
         End Select
-        Return CDbl(vvv)
+        Return CDbl(points)
     End Function
     Public Function Cst_Fac_15_ProductPoints() As Double
         ' Sums points 05 to 14, and Cst_Fac_20_CstPoints scales this by the parking factor.
@@ -504,34 +504,32 @@ Partial Public Module NA_VAR_SCRS
         Return If(COMP_CARD_ACCPT_ANS = 1, 10, 0)
     End Function
     Public Function QSR_Visibility() As Double
-        Dim vvv As Double, www As Double
-        ' A rating outside 1 to 5 leaves vvv at its default 0.
-        If VIS_RATE = 1 Then vvv = -5
-        If VIS_RATE = 2 Then vvv = 0
-        If VIS_RATE = 3 Then vvv = 4
-        If VIS_RATE = 4 Then vvv = 7
-        If VIS_RATE = 5 Then vvv = 9
-        www = vvv
-        Return www
+        Dim points As Double
+        ' A rating outside 1 to 5 leaves points at its default 0.
+        If VIS_RATE = 1 Then points = -5
+        If VIS_RATE = 2 Then points = 0
+        If VIS_RATE = 3 Then points = 4
+        If VIS_RATE = 4 Then points = 7
+        If VIS_RATE = 5 Then points = 9
+        Return points
     End Function
     Public Function QSR_Appearance() As Double
-        Dim vvv As Double
+        Dim points As Double
         ' A rating outside 1 to 5 scores 0, which lies between ratings 1 and 2.
-        If APP_RATE = 1 Then vvv = -5
-        If APP_RATE = 2 Then vvv = 2
-        If APP_RATE = 3 Then vvv = 9
-        If APP_RATE = 4 Then vvv = 15
-        If APP_RATE = 5 Then vvv = 20
+        If APP_RATE = 1 Then points = -5
+        If APP_RATE = 2 Then points = 2
+        If APP_RATE = 3 Then points = 9
+        If APP_RATE = 4 Then points = 15
+        If APP_RATE = 5 Then points = 20
 
-        Dim www As Double = vvv
-        Return www
+        Return points
     End Function
     Public Function QSR_LotSize() As Double
-        Dim www As Double = 0.0
+        Dim points As Double = 0.0
         ' For example, front 2 and depth 3 give (2.2 + 2.4)^1.1 × 2.5 ≈ 13.4.
-        www = (((LOT_FRONT_RANGE_LK * 1.1) + (LOT_DEPTH_RANGE_LK * 0.8)) ^ 1.1) * 2.5
+        points = (((LOT_FRONT_RANGE_LK * 1.1) + (LOT_DEPTH_RANGE_LK * 0.8)) ^ 1.1) * 2.5
         ' The smallest front and depth pair scores 0 instead of about 5.1 from the formula.
-        If LOT_FRONT_RANGE_LK = 1 And LOT_DEPTH_RANGE_LK = 1 Then www = 0.0
-        Return www
+        If LOT_FRONT_RANGE_LK = 1 And LOT_DEPTH_RANGE_LK = 1 Then points = 0.0
+        Return points
     End Function
 End Module
