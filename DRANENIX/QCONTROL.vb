@@ -36,43 +36,39 @@ Partial Module QCONTROL
             Dim OUTLET As Integer
             OUTLET = CInt(dr_erroecheck.Item("OUTL_ID"))
 
-            Dim errr As DataTable
-            Dim bc As DataTable
+            Dim rules As DataTable
+            Dim outletRows As DataTable
             ' Producto = 0 marks rules that apply to every outlet.
-            errr = BD.queryDataTable("select * from LOGIC_ERROR where(producto = 0) or Producto in (select REF_PROD from PRODS where Modeled=1)")
-            bc = BD.queryDataTable("select * from OUTL WHERE OUTL_ID=" & OUTLET)
+            rules = BD.queryDataTable("select * from LOGIC_ERROR where(producto = 0) or Producto in (select REF_PROD from PRODS where Modeled=1)")
+            outletRows = BD.queryDataTable("select * from OUTL WHERE OUTL_ID=" & OUTLET)
 
-            Dim Errte As Integer
-            Errte = 0
-            Dim tes As Boolean
-            Dim columnas As String
-            Dim foVa1 As DataRow = Nothing
+            Dim ruleBroken As Boolean
+            Dim formula As String
+            Dim matchingRow As DataRow = Nothing
             Dim errorLET As String
             Dim LL As Integer
-            For LL = 0 To errr.Rows.Count - 1
-                Errte = Errte + 1
-                tes = False
-                columnas = errr.Rows(LL)("Formula").ToString
+            For LL = 0 To rules.Rows.Count - 1
+                ruleBroken = False
+                formula = rules.Rows(LL)("Formula").ToString
                 ' DataTable.Select expressions quote string literals with apostrophes, so stored
                 ' double quotes are converted first.
-                columnas = columnas.Replace("""", "'") 'transformar comillas a apostrofes
-                columnas = columnas
+                formula = formula.Replace("""", "'") 'transformar comillas a apostrofes
                 ' The formula describes the faulty condition, so any matching outlet row means the
                 ' rule is broken.
                 ' A formula that cannot be evaluated is listed with its error text, and the
                 ' remaining rules are still checked.
                 Try
-                    For Each foVa1 In bc.Select(columnas)
-                        tes = True
+                    For Each matchingRow In outletRows.Select(formula)
+                        ruleBroken = True
                     Next
                 Catch ex As Exception
-                    QCONTROL.Fill_In_List(ex.Message, errr.Rows(LL)(8).ToString())
+                    QCONTROL.Fill_In_List(ex.Message, rules.Rows(LL)(8).ToString())
                 End Try
 
-                If tes Then
+                If ruleBroken Then
 
-                    Error_Message_Lat = errr.Rows(LL)(7).ToString()
-                    errorLET = errr.Rows(LL)(8).ToString()
+                    Error_Message_Lat = rules.Rows(LL)(7).ToString()
+                    errorLET = rules.Rows(LL)(8).ToString()
                     QCONTROL.Fill_In_List(Error_Message_Lat, errorLET)
                 End If
 
