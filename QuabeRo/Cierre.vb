@@ -449,12 +449,10 @@ SaltoAqui:
             BD.QueryUpdate("Update VVSR_PROCESSING, PRODS set CALC_AFT_CIERRE=Round(CALC_AFT_CIERRE) Where VVSR_PROCESSING.Ref_Prod=PRODS.Ref_Prod and Modeled=1 and Closed_Prod=1;")
 
             dt_sel = BD.QueryView("Select *  FROM VVSR_PROCESSING Where ref_Prod=4;")
-            Dim tespora As Boolean = False
             For Each dr As DataRow In dt_sel.Rows
                 ' A Ref_Prod 4 result below zero is replaced by 10.
                 If Nulls.NZ(dr("CALC_AFT_CIERRE"), 0) < 0 AndAlso dr("Ref_Prod") = 4 Then
                     BD.QueryUpdate("Update VVSR_PROCESSING set CALC_AFT_CIERRE=10 Where OUTL_ID=" & dr("OUTL_ID") & " and ref_Prod=4;")
-                    tespora = True
                 End If
             Next
 

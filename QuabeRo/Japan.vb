@@ -747,7 +747,6 @@ Public Module Japan
 
     End Function
     Private Function PrimaryProductsGondolas() As Double
-        Dim exe_fhhm As Object
 
         Dim modifications As Single = 1
         If Utilitarios.Version1 >= 7 Then
@@ -757,7 +756,6 @@ Public Module Japan
         ' From version 7 liquor shelf points get a further 1.4 on top of the 1.5 already applied
         ' inside LiquorSize_Pts. Example: a gondola size above 5 gives 7 × 1.5 × 1.4 = 14.7.
         Dim temporal_score As Double = (RiceSold_Pts() + TobaccoSold_Pts() + LiquorSize_Pts() * modifications + BentoSize_Pts())
-        exe_fhhm = temporal_score
         Return temporal_score
     End Function
     ''' <summary>
@@ -1947,9 +1945,7 @@ Public Module Japan
     ''' points of 100.4 give 125.
     ''' </summary>
     Private Function P1VS4_VAR_SCR_Result() As Integer
-        Dim xec As Integer
-        xec = Int(Facility_Pts() + 25.5)
-        Return xec
+        Return Int(Facility_Pts() + 25.5)
     End Function
     Private Function P1VS5_VAR_SCR_Result() As Integer
         Dim exec5 As Integer
