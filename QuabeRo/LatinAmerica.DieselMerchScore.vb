@@ -10,10 +10,10 @@ Partial Public Module LatinAmerica
 
         Dim AVG_FACINGS, AVG_DEPTH, AVG_GONDOLA As Object
 
-        Dim ATTD_SERV_PRC_RATIO As Object = DirectCast(MKT_SERVICE_RATIO_ATTD_DSL, Object)
-        Dim SELF_SERV_PRC_RATIO As Object = DirectCast(MKT_SERVICE_RATIO_SELF_DSL, Object)
-        Dim GRD_1 As Object = DirectCast(MKT_PRODUCT_RATIO_DSL_GRD1, Object)
-        Dim GRD_2 As Object = DirectCast(MKT_PRODUCT_RATIO_DSL_GRD2, Object)
+        Dim ATTD_SERV_PRC_RATIO As Object = MKT_SERVICE_RATIO_ATTD_DSL
+        Dim SELF_SERV_PRC_RATIO As Object = MKT_SERVICE_RATIO_SELF_DSL
+        Dim GRD_1 As Object = MKT_PRODUCT_RATIO_DSL_GRD1
+        Dim GRD_2 As Object = MKT_PRODUCT_RATIO_DSL_GRD2
 
         AVG_FACINGS = 0
 
@@ -48,8 +48,8 @@ Partial Public Module LatinAmerica
 
         Dim HRS_DAY As Object = 0
 
-        Dim OPEN_MON_FRI As Object = DirectCast(HOURS_OPEN_MON_FRI, Object)
-        Dim HRS_MON_FRI As Object = DirectCast(HOURS_ATTD_NOT_OFRD, Object)
+        Dim OPEN_MON_FRI As Object = HOURS_OPEN_MON_FRI
+        Dim HRS_MON_FRI As Object = HOURS_ATTD_NOT_OFRD
         ' Unattended hours count only in proportion to the attended share; for example, 16 open
         ' hours, 4 unattended and an attended share of 50 give 14 offered hours.
         Dim HRS_MON_FRI_OFRD As Object = OPEN_MON_FRI - (HRS_MON_FRI * ATTD_SERV_PRC_RATIO * 0.01)
@@ -73,8 +73,8 @@ Partial Public Module LatinAmerica
 
         Dim HRS_DAY_SAT As Object = 0
 
-        Dim OPEN_SAT As Object = DirectCast(HOURS_OPEN_SAT, Object)
-        Dim HRS_SAT As Object = DirectCast(HOURS_ATTD_NOT_OFRD, Object)
+        Dim OPEN_SAT As Object = HOURS_OPEN_SAT
+        Dim HRS_SAT As Object = HOURS_ATTD_NOT_OFRD
         Dim HRS_SAT_OFRD As Object = OPEN_SAT - (HRS_SAT * ATTD_SERV_PRC_RATIO * 0.01)
 
         ' Saturday and Sunday use the same curve and subtract the same unattended hours as
@@ -95,8 +95,8 @@ Partial Public Module LatinAmerica
 
         Dim HRS_DAY_SUN As Object = 0
 
-        Dim OPEN_SUN As Object = DirectCast(HOURS_OPEN_SUN, Object)
-        Dim HRS_SUN As Object = DirectCast(HOURS_ATTD_NOT_OFRD, Object)
+        Dim OPEN_SUN As Object = HOURS_OPEN_SUN
+        Dim HRS_SUN As Object = HOURS_ATTD_NOT_OFRD
         Dim HRS_SUN_OFRD As Object = OPEN_SUN - (HRS_SUN * ATTD_SERV_PRC_RATIO * 0.01)
 
         If HRS_SUN_OFRD <= 3 Then
@@ -360,11 +360,7 @@ Partial Public Module LatinAmerica
             AVG_FACINGS = AVG_FACINGS
         End If
 
-        Dim SCR_AVG_FACINGS As Object
-
-        SCR_AVG_FACINGS = AVG_FACINGS
-
-        DSL_MERCH_SCR = DirectCast(SCR_AVG_FACINGS, Object)
+        DSL_MERCH_SCR = AVG_FACINGS
 
     End Function
 #End Region
