@@ -56,12 +56,12 @@ Partial Public Class TACTIC_MAIN
     ''' All are reference types, so changes the caller makes to them later are seen here. These
     ''' fields stay Nothing until this is called.
     ''' </summary>
-    Public Sub _INI(ByVal mymap As GMapControl, ByVal winny As Form, ByVal IL As ImageList, ByVal CBoEDS As ToolStripComboBox, ByVal tbComplete As DataTable)
+    Public Sub _INI(ByVal mymap As GMapControl, ByVal mainForm As Form, ByVal IL As ImageList, ByVal CBoEDS As ToolStripComboBox, ByVal tbComplete As DataTable)
         Me._myBCGmap = mymap
-        ' CType throws InvalidCastException if winny is a Form of any type other than
-        ' frm_DORVANEXMain or a subclass of it. A winny of Nothing passes through and leaves
+        ' CType throws InvalidCastException if mainForm is a Form of any type other than
+        ' frm_DORVANEXMain or a subclass of it. A mainForm of Nothing passes through and leaves
         ' _mymainForm as Nothing.
-        Me._mymainForm = CType(winny, frm_DORVANEXMain)
+        Me._mymainForm = CType(mainForm, frm_DORVANEXMain)
         _imagelist = IL
         _combEds = CBoEDS
         _tbAutoComplete = tbComplete

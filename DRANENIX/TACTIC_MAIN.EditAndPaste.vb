@@ -44,7 +44,7 @@ Partial Public Class TACTIC_MAIN
 
     Private Sub CambiarNombreToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CambiarNombreToolStripMenuItem1.Click
         Dim SQL2 As String
-        Dim dtsensx As New DataTable
+        Dim sameNameTactics As New DataTable
         Dim NewName As String
 
         If MessageBox.Show(Me, "Are you sure you want to Rename this Tactic?  This action cannot be undone... ", "Deleting Tactic...", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
@@ -57,8 +57,8 @@ Partial Public Class TACTIC_MAIN
                 ' The escaped name is used both in the duplicate check and in the update, so both
                 ' compare the same text.
                 Dim SafeName As String = MySql.Data.MySqlClient.MySqlHelper.EscapeString(NewName)
-                dtsensx = queryDataTable("Select * From TACTIC Where TACTIC_DESC=""" & SafeName & """;")
-                If dtsensx.Rows.Count > 0 Then
+                sameNameTactics = queryDataTable("Select * From TACTIC Where TACTIC_DESC=""" & SafeName & """;")
+                If sameNameTactics.Rows.Count > 0 Then
                     MsgBox("Chosen File Name already exist. Please choose a different name")
                     Exit Sub
                 End If
@@ -69,7 +69,7 @@ Partial Public Class TACTIC_MAIN
                 MsgBox(ex.ToString)
             End Try
         End If
-        dtsensx.Dispose()
+        sameNameTactics.Dispose()
 
         ' The tree is reloaded even when the rename is declined or fails.
         Load_TREE("TACTIC_DATE")

@@ -10,7 +10,7 @@ Public Class TreeViewCSTtactic
         Size = New Size(500, 600)
     End Sub
 
-    Public Sub INI(ByVal mymap As GMapControl, ByVal winny As Form)
+    Public Sub INI(ByVal mymap As GMapControl, ByVal mainForm As Form)
     End Sub
 
     Public Sub Ini_(ByVal tacticID As Integer, ByVal tacticName As String)

@@ -26,8 +26,6 @@ Partial Public Class frmRO_JP
         ' empty.
         tabComboDORVANEX = queryView("select BASE_CODE, if(" & Language & " = '',CODE_NAME," & Language & "),LK_GRP_NAME from LK order by LK_GRP_NAME,BASE_CODE")
         Dim Dt As DataTable
-        Dim CBo As ComboBox
-        Dim Cbo2 As ComboBox
         Dim i, p, n As Integer
         Dim ooo() As String
         Dim CustomBox As ToolStripComboBox
@@ -429,7 +427,7 @@ Partial Public Class frmRO_JP
         Dim dtTemplate As New DataTable
         Dim ndr_ROData As DataRow
         Dim NEW_OUTL_ID, i As Integer
-        Dim insert_SQL, myande, InsertSq As String
+        Dim insert_SQL, valuesSql, InsertSq As String
         'Template
         dtTemplate = queryDataTable("SELECT * from OUTL_TEMPLATE Where PLantilla_Name=" & """NEW STORE" & """;")
         ndr_ROData = dtTemplate.Rows(0)
@@ -440,7 +438,7 @@ Partial Public Class frmRO_JP
         NEW_OUTL_ID = NEW_OUTL_ID + 1
 
         insert_SQL = " insert into OUTL_TAC ("
-        myande = " values ("
+        valuesSql = " values ("
         ' The first two template columns are never copied. Key and coordinate columns are skipped
         ' here because OUTL_ID and TACTIC_ID are appended below and the coordinates are set by the
         ' UPDATE.
@@ -454,14 +452,14 @@ Partial Public Class frmRO_JP
                 insert_SQL = insert_SQL & dtTemplate.Columns(i).ColumnName & ","
                 ' Every copied value is sent as a quoted string with apostrophes doubled, and a
                 ' null template value is sent as '0'.
-                myande = myande & "'" & Replace(CStr(NZ(ndr_ROData(i), 0)), "'", "''") & "',"
+                valuesSql = valuesSql & "'" & Replace(CStr(NZ(ndr_ROData(i), 0)), "'", "''") & "',"
             End If
         Next i
         insert_SQL = insert_SQL & "OUTL_ID,"
-        myande = myande & NEW_OUTL_ID & ","
+        valuesSql = valuesSql & NEW_OUTL_ID & ","
         insert_SQL = insert_SQL & "TACTIC_ID)"
-        myande = myande & myTacticID & ")"
-        InsertSq = insert_SQL & myande
+        valuesSql = valuesSql & myTacticID & ")"
+        InsertSq = insert_SQL & valuesSql
         queryInsert(InsertSq)
 
         insert_SQL = "UPDATE OUTL_TAC set "

@@ -8,11 +8,11 @@ Partial Public Class frmRO_JP
     ''' </summary>
     Private Shared dt_ROData As DataTable = New DataTable
 
-    Public Sub INI(ByVal mymap As GMapControl, ByVal winny As Form)
+    Public Sub INI(ByVal mymap As GMapControl, ByVal mainForm As Form)
         _myBCGmap = mymap
-        ' CType throws InvalidCastException when winny is not a frm_DORVANEXMain; a Nothing window
+        ' CType throws InvalidCastException when mainForm is not a frm_DORVANEXMain; a Nothing window
         ' passes through as Nothing.
-        _mymainForm = CType(winny, frm_DORVANEXMain)
+        _mymainForm = CType(mainForm, frm_DORVANEXMain)
     End Sub
 
     Public Sub set_is_a_Tactic(ByVal tactic_id As Integer)

@@ -168,18 +168,18 @@ Partial Public Class frm_DORVANEXMain
 
     Private Sub SaveWindowToClicpboardToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveWindowToClicpboardToolStripMenuItem.Click
         Try
-            Using sfdsfd As New SaveFileDialog
-                sfdsfd.Filter = "PNG (*.png)|*.png"
-                sfdsfd.FileName = "DORVANEX Image"
+            Using saveDialog As New SaveFileDialog
+                saveDialog.Filter = "PNG (*.png)|*.png"
+                saveDialog.FileName = "DORVANEX Image"
                 ' The image is rendered before the dialog opens, so it shows the map as it was
                 ' when the command was chosen. Using disposes it on every path.
                 Using bb As Image = DORVANEXMap.ToImage()
                     ' ToImage can return Nothing. In that case no dialog is shown and nothing is
                     ' saved.
                     If bb IsNot Nothing Then
-                        If sfdsfd.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                            bb.Save(sfdsfd.FileName)
-                            MessageBox.Show("Image saved: " & sfdsfd.FileName, "DORVANEX", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        If saveDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                            bb.Save(saveDialog.FileName)
+                            MessageBox.Show("Image saved: " & saveDialog.FileName, "DORVANEX", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         End If
                     End If
                 End Using
