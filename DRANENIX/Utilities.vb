@@ -131,7 +131,7 @@ Public Module Utilities
     Public Sub Visualize_Markers(ByVal Product As Object, ByVal tbAutoComplete As DataTable, ByVal cboOutlets As ToolStripComboBox, ByVal IL As ImageList, ByVal Filter As String, ByVal Tactic_ID As Integer)
         Dim tb As DataTable = BD.QueryView("select outl_id, " & Brand_Column(Product) & " as p1_br_name, laty_num, lonx_num, outl_name, tactic_id from OUTL_TAC " & Filter & " order by outl_id")
         Dim tac As DataTable = tb.Clone
-        For Each r In tb.Select("tactic_id = " & CInt(Tactic_ID))
+        For Each r In tb.Select("tactic_id = " & Tactic_ID)
             tac.ImportRow(r)
         Next
         Show_Outlets(tac, tbAutoComplete, cboOutlets, IL)

@@ -251,7 +251,7 @@ Public Class QuabeRoTests
             Row("VVSR_TAC", 73301 + i, "TACTIC_ID, Ref_Prod, BR_NAME, CALC_VOL, LOC_VOL, BRD_VOL, FL_VOL", 0, 1, "QTEST", v(i), 10, 10, 5)
             Row("VVSR", 73301 + i, "TACTIC_ID, Ref_Prod, BR_NAME, CALC_VOL", 0, 1, "QTEST", v(i))
         Next
-        Assert.Single(Db.Boxes(Sub() QuabeRo.Jenks_ClassificationMethod.CreateNatBreaks(1, "CALC_VOL")))
+        Assert.Single(Db.Boxes(Sub() QuabeRo.Jenks_ClassificationMethod.CreateNatBreaks(QuabeRo.Jenks_ClassificationMethod.moRatioGaps, "CALC_VOL")))
         Market("LAGAS")
         Db.Boxes(Sub() QuabeRo.Utilitarios.Create_ByTypeOP_Data())
         Assert.True(Num("SELECT COUNT(*) FROM TYPE_OP_DATA WHERE BRAND='QTEST'") > 0)
