@@ -221,9 +221,6 @@ Public Class frmImportPrices
         Try
 
 
-            app.Quit()
-            ReleaseComObject(app)
-            app = New Microsoft.Office.Interop.Excel.ApplicationClass()
             libro = app.Workbooks.Open(TextBox2.Text)
             Try
                 ' A missing sheet closes the workbook unsaved and leaves before any lookup.
@@ -464,9 +461,6 @@ Public Class frmImportPrices
         Try
 
 
-            app.Quit()
-            ReleaseComObject(app)
-            app = New Microsoft.Office.Interop.Excel.ApplicationClass()
             libro = app.Workbooks.Open(TextBox2.Text)
             Try
                 hoja = libro.Worksheets.Item(TextBox3.Text)
@@ -624,9 +618,6 @@ Public Class frmImportPrices
         app = New Microsoft.Office.Interop.Excel.ApplicationClass()
         Dim dtPrecios As DataTable = BD.QueryView("select OUTL_ID,DATE1,PRODUCT_ID,PRICE from PRICE LIMIT 0 ")
         Try
-            app.Quit()
-            ReleaseComObject(app)
-            app = New Microsoft.Office.Interop.Excel.ApplicationClass()
             libro = app.Workbooks.Open(TextBox2.Text)
             hoja = libro.Worksheets.Item(TextBox3.Text)
 
