@@ -32,14 +32,6 @@ Partial Public Class frmTabletGASluanda
 
             Select Case Nombre_Array
                 Case "TYPE_OF_OPERATION"
-                    ReDim Tipo_Array(6)
-                    Tipo_Array(0) = "None"
-                    Tipo_Array(1) = "CBD"
-                    Tipo_Array(2) = "City Street"
-                    Tipo_Array(3) = "Rural Rd."
-                    Tipo_Array(4) = "Mall"
-                    Tipo_Array(5) = "HiperMarket"
-                    Tipo_Array(6) = "Highway"
                     ReDim Tipo_Estacionamiento_Array(7)
                     Tipo_Estacionamiento_Array(0) = "None"
                     Tipo_Estacionamiento_Array(1) = "Arrendatario"
