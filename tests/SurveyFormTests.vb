@@ -132,10 +132,14 @@ Public Class SurveyFormTests
             f.TextBox71.Text = "120"
             Radio(f.GroupBox20, "4").Checked = True
             Radio(f.GroupBox19, "2").Checked = True
+            f.RadioButtonDORVANEX14.Checked = True
             Modal(Sub() f.Save.PerformClick())
-            Dim r = BraviVel.BD.QueryView("select P1_VOL, CST_PED_RATE, CST_INSIDE_APPEARANCE from OUTL where OUTL_ID=62001").Rows(0)
-            Assert.Equal({120.0, 4.0, 2.0}, r.ItemArray.Select(Function(x) CDbl(x)).ToArray())
+            Dim r = BraviVel.BD.QueryView("select P1_VOL, CST_PED_RATE, CST_INSIDE_APPEARANCE, FORECOURT_LAYOUT from OUTL where OUTL_ID=62001").Rows(0)
+            Assert.Equal({120.0, 4.0, 2.0, 0.0}, r.ItemArray.Select(Function(x) CDbl(x)).ToArray())
             Assert.Equal(120.0, CDbl(Db.Scalar("select P1_VOL from OUTL_HISTORIC where OUTL_ID=62001 and FECHA is not null")))
+            f.butDORVANEXNext.PerformClick()
+            f.butDORVANEXPrevious.PerformClick()
+            Assert.Equal({True, False}, {f.RadioButtonDORVANEX14.Checked, f.RadioButtonDORVANEX13.Checked})
         Finally
             CloseAll()
         End Try
@@ -216,13 +220,14 @@ Public Class SurveyFormTests
                                               Dim f = DirectCast(d, frmTabletGASluanda)
                                               f.txtOUTL_ID.Text = "62010" : f.TextBox7.Text = "Nueva" : f.cboGASBrand.Text = "DEFAULT" : f.TextBox71.Text = "70"
                                               Radio(f.GroupBox20, "3").Checked = True
+                                              f.RadioButtonDORVANEX14.Checked = True
                                               f.Save.PerformClick()
                                               f.Close()
                                           End Sub
             Modal(Sub() main.wasClicked(True, 200, 150), fill)
             Dim pos = main.DORVANEXMap.FromLocalToLatLng(200, 150)
-            Dim r = BraviVel.BD.QueryView("select OUTL_NAME, P1_VOL, P2_BR_NAME, CST_PED_RATE, LATY_NUM, LONX_NUM from OUTL where OUTL_ID=62010").Rows(0)
-            Assert.Equal({"NUEVA", "70", "DEFAULT", "3"}, {CStr(r(0)).ToUpper, CStr(r(1)), CStr(r(2)), CStr(r(3))})
+            Dim r = BraviVel.BD.QueryView("select OUTL_NAME, P1_VOL, P2_BR_NAME, CST_PED_RATE, LATY_NUM, LONX_NUM, FORECOURT_LAYOUT from OUTL where OUTL_ID=62010").Rows(0)
+            Assert.Equal({"NUEVA", "70", "DEFAULT", "3", "0"}, {CStr(r(0)).ToUpper, CStr(r(1)), CStr(r(2)), CStr(r(3)), CStr(r(6))})
             Assert.Equal(pos.Lat, CDbl(r("LATY_NUM")), 4)
             Assert.Equal(pos.Lng, CDbl(r("LONX_NUM")), 4)
             Assert.Equal(70.0, CDbl(Db.Scalar("select P1_VOL from OUTL_HISTORIC where OUTL_ID=62010")))
