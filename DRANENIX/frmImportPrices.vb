@@ -87,7 +87,6 @@ Public Class frmImportPrices
                             ' end, so the mark stays in the file.
                             hoja.Cells(i, 4).value = "ERROR"
                             TextBox1.Text = "ERROR"
-                            hoja.Cells(i + 1, 4).value = ""
                         End Try
                     End If
                 ElseIf hoja.Cells(i, 7).Value.ToString.Length = 0 Then
@@ -126,7 +125,6 @@ Public Class frmImportPrices
                     Catch ex As Exception
                         hoja.Cells(i, 4).value = "ERROR"
                         TextBox1.Text = "ERROR"
-                        hoja.Cells(i + 1, 4).value = ""
                     End Try
                 End If
                 i = i + 1

@@ -590,6 +590,32 @@ Public Class MainFormsTests
         End Try
     End Sub
 
+    <Fact> Public Sub Image_pass_row_that_fails_keeps_the_next_rows_address()
+        Db.Exec("delete from OUTL_Match_Precios where outl_id=9101",
+                "insert into OUTL_Match_Precios (id, outl_id, region, title, address) values (1, 9101, 'RM', 'T', 'Av Uno 10')")
+        Dim book As New NPOI.HSSF.UserModel.HSSFWorkbook()
+        Dim sh = book.CreateSheet("Hoja1")
+        sh.CreateRow(0).CreateCell(0).SetCellValue("Region")
+        For Each v In {(1, "Av Dos 20"), (2, "Av Uno 10")}
+            Dim r = sh.CreateRow(v.Item1)
+            r.CreateCell(0).SetCellValue("RM") : r.CreateCell(2).SetCellValue("T") : r.CreateCell(3).SetCellValue(v.Item2) : r.CreateCell(5).SetCellValue("missing.png")
+        Next
+        sh.GetRow(2).CreateCell(6).SetCellValue(850)
+        Using fs = File.Create(Dir & "img_pass.xls") : book.Write(fs) : End Using
+        Dim f As New frmImportPrices
+        f.Show()
+        Try
+            Ctl(Of TextBox)(f, "TextBox2").Text = Dir & "img_pass.xls"
+            Db.Boxes(Sub() f.GetType().GetMethod("Button1_Click", BF).Invoke(f, {Nothing, EventArgs.Empty}))
+            Using fs = File.OpenRead(Dir & "img_pass.xls")
+                Dim s = New NPOI.HSSF.UserModel.HSSFWorkbook(fs).GetSheet("Hoja1")
+                Assert.Equal({"ERROR", "Av Uno 10"}, {1, 2}.Select(Function(k) s.GetRow(k).GetCell(3).StringCellValue))
+            End Using
+        Finally
+            Db.Boxes(Sub() f.Dispose())
+        End Try
+    End Sub
+
     <Fact> Public Sub Summary_field_captions_edited_and_saved()
         Db.Exec("delete from OUTL_LABEL where NAMEID like 'MF_%'", "insert into OUTL_LABEL (NAMEID, English, TA_AVAILABLE, TA_SORT_ORDER) values ('MF_A','Old',1,1)")
         Setting("Setting_Language", "English")
