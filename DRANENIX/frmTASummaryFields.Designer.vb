@@ -45,7 +45,7 @@ Partial Class frmTASummaryFields
         Me.ComboBox1.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBox1.Font = New System.Drawing.Font("Microsoft Sans Serif", 10.0!)
         Me.ComboBox1.FormattingEnabled = True
-        Me.ComboBox1.Items.AddRange(New Object() {"English", "Español", "Português", "日本"})
+        Me.ComboBox1.Items.AddRange(New Object() {"English", "Español", "Português", "日本", "Française"})
         Me.ComboBox1.Location = New System.Drawing.Point(38, 12)
         Me.ComboBox1.Name = "ComboBox1"
         Me.ComboBox1.Size = New System.Drawing.Size(170, 24)

@@ -617,7 +617,7 @@ Public Class MainFormsTests
     End Sub
 
     <Fact> Public Sub Summary_field_captions_edited_and_saved()
-        Db.Exec("delete from OUTL_LABEL where NAMEID like 'MF_%'", "insert into OUTL_LABEL (NAMEID, English, TA_AVAILABLE, TA_SORT_ORDER) values ('MF_A','Old',1,1)")
+        Db.Exec("delete from OUTL_LABEL where NAMEID like 'MF_%'", "insert into OUTL_LABEL (NAMEID, English, French, TA_AVAILABLE, TA_SORT_ORDER) values ('MF_A','Old','Vieux',1,1)")
         Setting("Setting_Language", "English")
         Dim f As New frmTASummaryFields
         Try
@@ -632,6 +632,16 @@ Public Class MainFormsTests
             Assert.Equal("New caption", Db.Scalar("select English from OUTL_LABEL where NAMEID='MF_A'"))
         Finally
             Db.Boxes(Sub() f.Dispose())
+        End Try
+        Setting("Setting_Language", "French")
+        f = New frmTASummaryFields
+        Try
+            f.Show()
+            Dim g = Ctl(Of DataGridView)(f, "DataGridViewLabels")
+            Assert.Equal("Vieux", g.Rows.Cast(Of DataGridViewRow)().First(Function(x) x.Cells(0).Value.ToString = "MF_A").Cells(1).Value.ToString)
+        Finally
+            Db.Boxes(Sub() f.Dispose())
+            Setting("Setting_Language", "English")
         End Try
     End Sub
 
