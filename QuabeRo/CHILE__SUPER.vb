@@ -58,6 +58,7 @@ Module CHILE__SUPER
         ATM = NZ(drVarScr.Item("PROD_OFFR_ATM"), 0)
 
         PARK_SPACES_INTERNAL = NZ(drVarScr.Item("PARKING_DEDICATED_CNT"), 0)
+        PARK_SPACES_EXTERNAL = NZ(drVarScr.Item("PARK_SPACES_EXTERNAL"), 0)
         HOURS_OPEN_MON_FRI = NZ(drVarScr.Item("HOURS_MON_FRI"), 0)
         HOURS_OPEN_SAT = NZ(drVarScr.Item("HOURS_SAT"), 0)
         HOURS_OPEN_SUN = NZ(drVarScr.Item("HOURS_SUN"), 0)
@@ -90,6 +91,9 @@ Module CHILE__SUPER
         NO_OF_REGISTERS = NZ(drVarScr.Item("REGISTER_CNT_REGULAR"), 0)
         SHELVES = NZ(drVarScr.Item("SHELVES"), 0)
         GONDOLAS_SIZE = NZ(drVarScr.Item("GONDOLAS_SIZE"), 0)
+        GONDOLAS = NZ(drVarScr.Item("GONDOLAS"), 0)
+        OPEN_CASE = NZ(drVarScr.Item("OPEN_CASE"), 0)
+        COOLER_DOORS = NZ(drVarScr.Item("COOLER_DOORS"), 0)
 
         P1_VOL = NZ(drVarScr.Item("P1_VOL"), 0)
         P1_OFFR_ANS = NZ(drVarScr.Item("P1_OFFR_ANS"), 0)
@@ -97,6 +101,7 @@ Module CHILE__SUPER
         STORE_TYPE = NZ(drVarScr.Item("FORMAT"), 0)
 
         SELLING_AREA = NZ(drVarScr.Item("SALES_AREA_SIZE"), 0)
+        EXTERNAL_SELLING_AREA = NZ(drVarScr.Item("EXTERNAL_SELLING_AREA"), 0)
     End Sub
 
     Public Sub Calc_SUPE_Scores_Chile()

@@ -132,6 +132,7 @@ Public Module ChileSuper
 
         '****************Services******************
         PARK_SPACES_INTERNAL = NZ(drVarScr("PARKING_DEDICATED_CNT"), 0)  '':...No.Parking Spaces
+        PARK_SPACES_EXTERNAL = NZ(drVarScr("PARK_SPACES_EXTERNAL"), 0)
         '****************services**************
         'HOURS_OPEN_MON_FRI : Number of hours open vs
         '****************services**************
@@ -168,11 +169,15 @@ Public Module ChileSuper
         NO_OF_REGISTERS = NZ(drVarScr("REGISTER_CNT_REGULAR"), 0)
         SHELVES = NZ(drVarScr("SHELVES"), 0)
         GONDOLAS_SIZE = NZ(drVarScr("GONDOLAS_SIZE"), 0)
+        GONDOLAS = NZ(drVarScr("GONDOLAS"), 0)
+        OPEN_CASE = NZ(drVarScr("OPEN_CASE"), 0)
+        COOLER_DOORS = NZ(drVarScr("COOLER_DOORS"), 0)
         P1_VOL = NZ(drVarScr("P1_VOL"), 0)
         P1_OFFR_ANS = NZ(drVarScr("P1_OFFR_ANS"), 0)
 
         STORE_TYPE = NZ(drVarScr("FORMAT"), 0) 'Hero_In/Out
         SELLING_AREA = NZ(drVarScr("SALES_AREA_SIZE"), 0)
+        EXTERNAL_SELLING_AREA = NZ(drVarScr("EXTERNAL_SELLING_AREA"), 0)
 
     End Sub
 

@@ -150,8 +150,16 @@ Public Class QuabeRoTests
         Market("CLSUPER")
         Row("OUTL", 73051, "P1_OFFR_ANS", 1)
         Row("VVSR", 73051, "Ref_Prod", 1)
+        ' 3 cooler doors 22, 2 open cases 10, 1 gondola 2, external selling area 5 4, 5 external
+        ' parking spaces Sqrt(1) * 20, and a selling area of 0 adds 1: 59.
+        Row("OUTL", 73053, "P1_OFFR_ANS, COOLER_DOORS, OPEN_CASE, GONDOLAS, EXTERNAL_SELLING_AREA, PARK_SPACES_EXTERNAL", 1, 3, 2, 1, 5, 5)
+        Row("VVSR", 73053, "Ref_Prod", 1)
         Db.Boxes(Sub() QuabeRo.CHILE__SUPER.Calc_SUPE_Scores_Chile())
         Assert.InRange(Num("SELECT PRICE_SCR FROM VVSR WHERE OUTL_ID=73051"), 10, 599)
+        Assert.Equal(59, Num("SELECT FAC_SCR FROM VVSR WHERE OUTL_ID=73053"))
+        Dim s(,) As Integer = Nothing
+        Db.Boxes(Sub() s = QuabeRo.ChileSuper.Calc_SUPERMARKET_Scores_2012(BraviVel.BD.QueryView("SELECT * FROM OUTL WHERE OUTL_ID=73053").Rows(0)))
+        Assert.Equal(59, s(1, 1))
 
         Market("HOCST")
         Row("OUTL", 73052, "P1_OFFR_ANS, P1_VOL, P1_BR_NAME, PRICE_1, PRICE_2, PRICE_3, PRICE_4, PRICE_5, PRICE_6, PRICE_7, PRICE_8, PRICE_9", 1, 1000, "H", 10, 10, 10, 10, 10, 10, 10, 10, 10)
