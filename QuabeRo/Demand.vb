@@ -66,11 +66,11 @@ Public Module Demand
         ' ProdsArr is indexed by Ref_Prod, so slot 0 stays empty and product 1 sits at index 1.
         ProdsArr = {"", "", "", "", ""}
         If Model = "JPCST" Or Model = "HOCST" Then
-            ProdsArr = {"", "CST_DEMAND", "CST_DEMAND"}
+            ProdsArr = {"", "CST_DEMAND", "CST_DEMAND", "", ""}
         ElseIf Model = "NAGAS" Then
-            ProdsArr = {"", "GAS_DEMAND", "CST_DEMAND"}
+            ProdsArr = {"", "GAS_DEMAND", "CST_DEMAND", "", ""}
         ElseIf Model = "CLSUPER" Then
-            ProdsArr = {"", "SUPER_DEMAND"}
+            ProdsArr = {"", "SUPER_DEMAND", "", "", ""}
         Else
             ProdsArr = {"", "GAS_DEMAND", "DSL_DEMAND", "CST_DEMAND", "GNC_DEMAND"}
         End If

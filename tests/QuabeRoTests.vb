@@ -215,6 +215,14 @@ Public Class QuabeRoTests
         Db.Boxes(Sub() QuabeRo.Demand.Calculate_Demand_Scores(New ToolStripProgressBar, New ToolStripLabel))
         Assert.True(Num("SELECT DMD_SCR FROM VVSR WHERE OUTL_ID=73111 AND Ref_Prod=1") > 0)
         Assert.Equal(100, Num("SELECT DMD_SCR FROM VVSR WHERE OUTL_ID=73111 AND Ref_Prod=4"))
+
+        ' A c-store market with a row of a product it does not model: that row is passed over.
+        Market("JPCST", , "1000")
+        Row("VVSR", 73112, "Ref_Prod, LATY_NUM, LONX_NUM", 1, -41.1, 146.1)
+        Row("VVSR", 73112, "Ref_Prod, LATY_NUM, LONX_NUM", 3, -41.1, 146.1)
+        Db.Exec("UPDATE D SET HSEHLD_CNT=100, EMP_CNT=0, ENROLL2_CNT=0, ENROLL3_CNT=0 WHERE DMD_ID=73111")
+        Db.Boxes(Sub() QuabeRo.Demand.Calculate_Demand_Scores(New ToolStripProgressBar, New ToolStripLabel))
+        Assert.True(Num("SELECT DMD_SCR FROM VVSR WHERE OUTL_ID=73112 AND Ref_Prod=1") > 0)
     End Sub
 
     <Fact>
