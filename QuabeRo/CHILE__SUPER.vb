@@ -424,15 +424,15 @@ Module CHILE__SUPER
         TrafficScore1 = 0.0
 
 
-        ' When the site code is 4 and side traffic exists, a barrier of 1 or 3 halves the side
-        ' count. A barrier of 0 or 2 is treated as 1. Either way the side street ends up with a
-        ' 0.5 pole factor.
+        ' When the site code is 4 and side traffic exists, a barrier of 0 or 2 is treated as 1,
+        ' and a barrier of 1 or 3 then halves the side count. Either way the side street ends up
+        ' with a 0.5 pole factor.
         If Bidirectional = 4 And Traffic_N1 > 0 Then
-            If Barrier_N1 = 1 Or Barrier_N1 = 3 Then
-                Traffic_N1 = Traffic_N1 / 2
-            End If
             If Barrier_N1 = 2 Or Barrier_N1 = 0 Then
                 Barrier_N1 = 1
+            End If
+            If Barrier_N1 = 1 Or Barrier_N1 = 3 Then
+                Traffic_N1 = Traffic_N1 / 2
             End If
         End If
         'Barrier Vars

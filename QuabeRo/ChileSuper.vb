@@ -614,13 +614,13 @@ Public Module ChileSuper
         Dim fac As Object = 0.0
 
         ' This block must run before the fac2 selection below. At site location 4, a barrier code
-        ' of 1 or 3 halves the secondary traffic. A code of 0 or 2 is rewritten to 1, so fac2
-        ' becomes 0.5 below.
+        ' of 0 or 2 is rewritten to 1, so fac2 becomes 0.5 below, and a code of 1 or 3 (rewritten
+        ' or not) halves the secondary traffic.
         If sitelocation = 4 And trafadd2 > 0 Then
+            If (barrier2 = 2) Or (barrier2 = 0) Then barrier2 = 1
             If (barrier2 = 1) Or (barrier2 = 3) Then
                 trafadd2 = trafadd2 / 2
             End If
-            If (barrier2 = 2) Or (barrier2 = 0) Then barrier2 = 1
         End If
 
         ' Barrier codes 1 and 3 halve the traffic weight and code 2 keeps 0.75. Any other code,

@@ -453,9 +453,9 @@ Partial Public Module NA_VAR_SCRS
     Public Function Traf_Adr2TrafCount() As Double '2 to 1 distribution is handled as a 1 to 1 until final exit
         Traf_Adr2TrafCount = ADDR2_TRAF_CNT
         If OUTLLOC_LK = 4 And ADDR2_TRAF_CNT > 0 Then '20130107 changed to only affect oc & ch & chh
-            ' This tests the raw ADDR2_BARR_LK, not Traf_Adr2Barrier. A code 0 or 2 remapped to 1
-            ' there is not halved here. Example: 10000 becomes 5000 only for barrier codes 1 or 3.
-            If ADDR2_BARR_LK = 1 Or ADDR2_BARR_LK = 3 Then
+            ' This tests the barrier as Traf_Adr2Barrier gives it, so a code 0 or 2 remapped to 1
+            ' there is halved too. Example: 10000 becomes 5000 for barrier codes 0 to 3.
+            If Traf_Adr2Barrier() = 1 Or Traf_Adr2Barrier() = 3 Then
                 Traf_Adr2TrafCount = ADDR2_TRAF_CNT / 2
             End If
         End If

@@ -120,9 +120,15 @@ Public Class QuabeRoTests
         Row("OUTL", 73031, "P1_OFFR_ANS, P2_OFFR_ANS", 1, 0)
         Row("VVSR", 73031, "Ref_Prod, FAC_SCR", 1, 5)
         Row("VVSR", 73031, "Ref_Prod, FAC_SCR", 2, 5)
+        ' At outlet location 4 a side-street barrier of 0 counts as 1, the side count halved too.
+        Row("OUTL", 73032, "P1_OFFR_ANS, OUTLLOC_LK, ADDR2_TRAF_CNT, ADDR2_BARR_LK", 1, 4, 100, 1)
+        Row("OUTL", 73033, "P1_OFFR_ANS, OUTLLOC_LK, ADDR2_TRAF_CNT, ADDR2_BARR_LK", 1, 4, 100, 0)
+        Row("VVSR", 73032, "Ref_Prod", 1)
+        Row("VVSR", 73033, "Ref_Prod", 1)
         Db.Boxes(Sub() QuabeRo.NA_VAR_SCRS.Calc_NA_Scores())
         Assert.InRange(Num("SELECT FAC_SCR FROM VVSR WHERE OUTL_ID=73031 AND Ref_Prod=1"), 10, 599)
         Assert.Equal(0, Num("SELECT FAC_SCR FROM VVSR WHERE OUTL_ID=73031 AND Ref_Prod=2"))
+        Assert.Equal(Num("SELECT TRAFFIC_SCR FROM VVSR WHERE OUTL_ID=73032"), Num("SELECT TRAFFIC_SCR FROM VVSR WHERE OUTL_ID=73033"))
     End Sub
 
     <Fact>
@@ -154,12 +160,21 @@ Public Class QuabeRoTests
         ' parking spaces Sqrt(1) * 20, and a selling area of 0 adds 1: 59.
         Row("OUTL", 73053, "P1_OFFR_ANS, COOLER_DOORS, OPEN_CASE, GONDOLAS, EXTERNAL_SELLING_AREA, PARK_SPACES_EXTERNAL", 1, 3, 2, 1, 5, 5)
         Row("VVSR", 73053, "Ref_Prod", 1)
+        ' At site location 4 a side-street barrier of 0 counts as 1, the side traffic halved too.
+        Row("OUTL", 73054, "P1_OFFR_ANS, SITE_LOCATION, TRAFFIC_SECONDARY, BARRIER_SECONDARY", 1, 4, 100000, 1)
+        Row("OUTL", 73055, "P1_OFFR_ANS, SITE_LOCATION, TRAFFIC_SECONDARY, BARRIER_SECONDARY", 1, 4, 100000, 0)
+        Row("VVSR", 73054, "Ref_Prod", 1)
+        Row("VVSR", 73055, "Ref_Prod", 1)
         Db.Boxes(Sub() QuabeRo.CHILE__SUPER.Calc_SUPE_Scores_Chile())
         Assert.InRange(Num("SELECT PRICE_SCR FROM VVSR WHERE OUTL_ID=73051"), 10, 599)
         Assert.Equal(59, Num("SELECT FAC_SCR FROM VVSR WHERE OUTL_ID=73053"))
-        Dim s(,) As Integer = Nothing
+        Assert.Equal(Num("SELECT TRAFFIC_SCR FROM VVSR WHERE OUTL_ID=73054"), Num("SELECT TRAFFIC_SCR FROM VVSR WHERE OUTL_ID=73055"))
+        Dim s(,) As Integer = Nothing, t(,) As Integer = Nothing
         Db.Boxes(Sub() s = QuabeRo.ChileSuper.Calc_SUPERMARKET_Scores_2012(BraviVel.BD.QueryView("SELECT * FROM OUTL WHERE OUTL_ID=73053").Rows(0)))
         Assert.Equal(59, s(1, 1))
+        Db.Boxes(Sub() s = QuabeRo.ChileSuper.Calc_SUPERMARKET_Scores_2012(BraviVel.BD.QueryView("SELECT * FROM OUTL WHERE OUTL_ID=73054").Rows(0)))
+        Db.Boxes(Sub() t = QuabeRo.ChileSuper.Calc_SUPERMARKET_Scores_2012(BraviVel.BD.QueryView("SELECT * FROM OUTL WHERE OUTL_ID=73055").Rows(0)))
+        Assert.Equal(s(1, 4), t(1, 4))
 
         Market("HOCST")
         Row("OUTL", 73052, "P1_OFFR_ANS, P1_VOL, P1_BR_NAME, PRICE_1, PRICE_2, PRICE_3, PRICE_4, PRICE_5, PRICE_6, PRICE_7, PRICE_8, PRICE_9", 1, 1000, "H", 10, 10, 10, 10, 10, 10, 10, 10, 10)
