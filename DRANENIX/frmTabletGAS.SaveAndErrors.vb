@@ -188,7 +188,7 @@ Partial Public Class frmTabletGAS
                         For Each c In cntl.Controls
                             If Strings.Left(CType(c.Tag, String), 1) = "#" Then
                                 NM = CStr(Strings.Right((c.Tag), Len(c.Tag) - 1)).ToString
-                            ElseIf c.Tag <> Nothing Then
+                            Else
                                 NM = CType(c.Tag, String)
                             End If
                             If NM = DataGridView1.Item(1, e.RowIndex).Value.ToString Then
@@ -199,7 +199,7 @@ Partial Public Class frmTabletGAS
                     Else
                         If Strings.Left(CType(cntl.Tag, String), 1) = "#" Then
                             NM = CStr(Strings.Right((cntl.Tag), Len(cntl.Tag) - 1)).ToString
-                        ElseIf cntl.Tag <> Nothing Then
+                        Else
                             NM = CType(cntl.Tag, String)
                         End If
                         If NM = DataGridView1.Item(1, e.RowIndex).Value.ToString Then

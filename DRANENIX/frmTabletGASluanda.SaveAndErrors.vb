@@ -161,9 +161,7 @@ Partial Public Class frmTabletGASluanda
                             If Strings.Left(oControl.Tag, 1) = "#" Then
                                 rowID = Strings.Right(oControl.Tag, Len(oControl.Tag) - 1).ToString
                             Else
-                                If oControl.Tag <> Nothing Then
-                                    rowID = oControl.Tag
-                                End If
+                                rowID = oControl.Tag
                             End If
                             If rowID = DataGridView1(1, e.RowIndex).Value.ToString Then
                                 TabControl1.SelectedIndex = i
@@ -174,9 +172,7 @@ Partial Public Class frmTabletGASluanda
                         If Strings.Left(cntl.Tag, 1) = "#" Then
                             rowID = Strings.Right(cntl.Tag, Len(cntl.Tag) - 1).ToString
                         Else
-                            If cntl.Tag <> Nothing Then
-                                rowID = cntl.Tag
-                            End If
+                            rowID = cntl.Tag
                         End If
                         If rowID = DataGridView1(1, e.RowIndex).Value.ToString Then
                             TabControl1.SelectedIndex = i

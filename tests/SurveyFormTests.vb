@@ -146,14 +146,18 @@ Public Class SurveyFormTests
     End Sub
 
     <Fact> Public Sub Gas_station_check_shows_the_matching_rules_and_jumps_to_the_field()
-        Dim main = OpenMain("LAGAS", 1, "OUTL_NAME = ""Uno"" AND P3_VOL < 10", "Tienda sin volumen", "P3_VOL", "P1_VOL > 1000", "Demasiado", "P1_VOL")
+        Dim main = OpenMain("LAGAS", 1, "OUTL_NAME = ""Uno"" AND P3_VOL < 10", "Tienda sin volumen", "P3_VOL", "P1_VOL > 1000", "Demasiado", "P1_VOL",
+                            "OUTL_NAME = ""Uno""", "Sin bombas", "GAS_ATTD_PUMPS")
         Db.Exec("insert into LOGIC_ERROR (ID, PRODUCTO, FORMULA, MESSAGE, FIELD) values (62009, 9, 'P1_VOL > 0', 'Product not modeled', 'P1_VOL')")
         Try
             Dim f = OpenStore(Of frmTabletGAS)(main, 62001)
-            Assert.Equal({"P3_VOL: Tienda sin volumen"}, Errors(f.DataGridView1))
+            Assert.Equal({"P3_VOL: Tienda sin volumen", "GAS_ATTD_PUMPS: Sin bombas"}, Errors(f.DataGridView1))
             ClickError(f.DataGridView1, 0)
             Assert.Equal(1, f.TabControl1.SelectedIndex)
             Assert.Same(f.TextBox67, f.ActiveControl)
+            ClickError(f.DataGridView1, 1)
+            Assert.Equal(0, f.TabControl1.SelectedIndex)
+            Assert.Same(f.TextBox13, f.ActiveControl)
             f.butDORVANEXNext.PerformClick()
             Assert.Empty(Errors(f.DataGridView1))
         Finally
@@ -238,16 +242,19 @@ Public Class SurveyFormTests
     End Sub
 
     <Fact> Public Sub Two_tab_check_shows_the_matching_rule_and_a_double_click_jumps_to_the_field()
-        Dim main = OpenMain("LAGAS", 0, "P3_VOL > 50", "Tienda grande", "P3_VOL")
+        Dim main = OpenMain("LAGAS", 0, "P3_VOL > 50", "Tienda grande", "P3_VOL", "P3_VOL > 50", "Sin bombas", "GAS_ATTD_PUMPS")
         Try
             Dim f = OpenStore(Of frmTabletGASluanda)(main, 62001)
             Assert.Empty(Errors(f.DataGridView1))
             f.butDORVANEXNext.PerformClick()
             f.ErrorCheck.PerformClick()
-            Assert.Equal({"P3_VOL: Tienda grande"}, Errors(f.DataGridView1))
+            Assert.Equal({"P3_VOL: Tienda grande", "GAS_ATTD_PUMPS: Sin bombas"}, Errors(f.DataGridView1))
             GetType(DataGridView).GetMethod("OnCellMouseDoubleClick", BF).Invoke(f.DataGridView1, {New DataGridViewCellMouseEventArgs(0, 0, 1, 1, New MouseEventArgs(MouseButtons.Left, 2, 1, 1, 0))})
             Assert.Equal(1, f.TabControl1.SelectedIndex)
             Assert.Same(f.TextBox67, f.ActiveControl)
+            ClickError(f.DataGridView1, 1)
+            Assert.Equal(0, f.TabControl1.SelectedIndex)
+            Assert.Same(f.TextBox13, f.ActiveControl)
         Finally
             CloseAll()
         End Try
