@@ -95,6 +95,7 @@ Partial Public Class frmTabletGAS
             Me.Cursor = Cursors.WaitCursor
 
             Dim query As String = ""
+            Dim saved As Boolean = True
             Try
                 For i As Integer = 0 To TabControl1.TabPages.Count - 1
                     query = "Update OUTL Set "
@@ -102,10 +103,10 @@ Partial Public Class frmTabletGAS
                     For Each cntl In TabControl1.TabPages(i).Controls
                         If TypeName(cntl) = "GroupBox" Then
                             For Each c In cntl.Controls
-                                setData(query, c)
+                                If Not setData(query, c) Then saved = False
                             Next
                         Else
-                            setData(query, cntl)
+                            If Not setData(query, cntl) Then saved = False
                         End If
                     Next
 
@@ -120,12 +121,13 @@ Partial Public Class frmTabletGAS
                 Next
             Catch ex As Exception
                 MsgBox(ex.Message)
+                saved = False
             End Try
 
             New_OUTL_ID = CInt(txtOUTL_ID.Text)
 
             NEW_RECORD = False
-            MsgBox("Store attributes have been saved")
+            If saved Then MsgBox("Store attributes have been saved")
         Else
 
             If Save_Attributes_to_OUTL1(True, Now) Then

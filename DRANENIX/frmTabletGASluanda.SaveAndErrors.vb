@@ -76,6 +76,7 @@ Partial Public Class frmTabletGASluanda
             Me.Cursor = Cursors.WaitCursor
 
             injection = ""
+            Dim saved As Boolean = True
             Try
                 For it = 0 To TabControl1.TabPages.Count - 1
                     injection = "Update OUTL Set "
@@ -84,10 +85,10 @@ Partial Public Class frmTabletGASluanda
                         For Each cntl In .Controls
                             If TypeName(cntl) = "GroupBox" Then
                                 For Each oControl In cntl.Controls
-                                    setData(injection, oControl)
+                                    If Not setData(injection, oControl) Then saved = False
                                 Next
                             Else
-                                setData(injection, cntl)
+                                If Not setData(injection, cntl) Then saved = False
                             End If
                         Next
                     End With
@@ -99,11 +100,12 @@ Partial Public Class frmTabletGASluanda
                 Next
             Catch ex As Exception
                 MsgBox(ex.Message)
+                saved = False
             End Try
 
             New_OUTL_ID = CInt(txtOUTL_ID.Text)
             NEW_RECORD = False
-            MsgBox("Store attributes have been saved")
+            If saved Then MsgBox("Store attributes have been saved")
         Else
             If Save_Attributes_to_OUTL1(True, Now) Then
                 MsgBox("Store attributes have been saved")

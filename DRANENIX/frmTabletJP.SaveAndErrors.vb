@@ -95,6 +95,7 @@ Partial Public Class frmTabletJP
             Me.Cursor = Cursors.WaitCursor
 
             Dim qry As String = ""
+            Dim saved As Boolean = True
 
             Try
                 For x As Integer = 0 To TabControl1.TabPages.Count - 1
@@ -103,17 +104,17 @@ Partial Public Class frmTabletJP
                     For Each cntl In TabControl1.TabPages.Item(x).Controls
                         If TypeName(cntl) = "GroupBox" Then
                             For Each MyControl In cntl.Controls
-                                setData(qry, MyControl)
+                                If Not setData(qry, MyControl) Then saved = False
 
                                 If TypeName(MyControl) = "GroupBox" Then
                                     For Each miControl2 In MyControl.Controls
-                                        setData(qry, miControl2)
+                                        If Not setData(qry, miControl2) Then saved = False
                                     Next
 
                                 End If
                             Next
                         Else
-                            setData(qry, cntl)
+                            If Not setData(qry, cntl) Then saved = False
                         End If
                     Next cntl
 
@@ -128,13 +129,14 @@ Partial Public Class frmTabletJP
 
             Catch ex As Exception
                 MsgBox(ex.Message)
+                saved = False
             End Try
 
             Utilities.New_OUTL_ID = CInt(txtOUTL_ID.Text)
 
             NEW_RECORD = False
 
-            MsgBox("Store attributes have been saved")
+            If saved Then MsgBox("Store attributes have been saved")
         Else
 
             If Save_Attributes_to_OUTL1(True, Now) = True Then

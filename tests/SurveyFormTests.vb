@@ -140,6 +140,17 @@ Public Class SurveyFormTests
             f.butDORVANEXNext.PerformClick()
             f.butDORVANEXPrevious.PerformClick()
             Assert.Equal({True, False}, {f.RadioButtonDORVANEX14.Checked, f.RadioButtonDORVANEX13.Checked})
+            Dim n As New frmTabletGAS
+            n.INI(True, 10.51, -66.91)
+            n.iniID(0)
+            Db.Boxes(Sub() n.Show())
+            n.txtOUTL_ID.Text = "62012" : n.TextBox7.Text = "Nueva" : n.TextBox71.Text = "12..5"
+            Dim seen = Modal(Sub() n.Save.PerformClick())
+            Assert.Contains(seen, Function(x) x.EndsWith("#P1_VOL"))
+            Assert.DoesNotContain("Store attributes have been saved", seen)
+            n.TextBox71.Text = "12.5"
+            Assert.Contains("Store attributes have been saved", Modal(Sub() n.Save.PerformClick()))
+            Assert.Equal(12.5, CDbl(Db.Scalar("select P1_VOL from OUTL where OUTL_ID=62012")))
         Finally
             CloseAll()
         End Try
@@ -228,7 +239,7 @@ Public Class SurveyFormTests
                                               f.Save.PerformClick()
                                               f.Close()
                                           End Sub
-            Modal(Sub() main.wasClicked(True, 200, 150), fill)
+            Assert.Contains("Store attributes have been saved", Modal(Sub() main.wasClicked(True, 200, 150), fill))
             Dim pos = main.DORVANEXMap.FromLocalToLatLng(200, 150)
             Dim r = BraviVel.BD.QueryView("select OUTL_NAME, P1_VOL, P2_BR_NAME, CST_PED_RATE, LATY_NUM, LONX_NUM, FORECOURT_LAYOUT from OUTL where OUTL_ID=62010").Rows(0)
             Assert.Equal({"NUEVA", "70", "DEFAULT", "3", "0"}, {CStr(r(0)).ToUpper, CStr(r(1)), CStr(r(2)), CStr(r(3)), CStr(r(6))})
@@ -236,6 +247,16 @@ Public Class SurveyFormTests
             Assert.Equal(pos.Lng, CDbl(r("LONX_NUM")), 4)
             Assert.Equal(70.0, CDbl(Db.Scalar("select P1_VOL from OUTL_HISTORIC where OUTL_ID=62010")))
             Assert.Contains(Utilities.Outlet_Overlay.Markers, Function(m) m.Tag.ToString.StartsWith("OUTLET|62010|"))
+            Dim typo As Action(Of Form) = Sub(d)
+                                              Dim f = DirectCast(d, frmTabletGASluanda)
+                                              f.txtOUTL_ID.Text = "62011" : f.TextBox7.Text = "Otra" : f.cboGASBrand.Text = "DEFAULT" : f.TextBox71.Text = "12..5"
+                                              f.Save.PerformClick()
+                                              f.Close()
+                                          End Sub
+            main.ckbxNewOutlet.Checked = True
+            Dim seen = Modal(Sub() main.wasClicked(True, 210, 150), typo)
+            Assert.Contains(seen, Function(x) x.EndsWith("#P1_VOL"))
+            Assert.DoesNotContain("Store attributes have been saved", seen)
         Finally
             CloseAll()
         End Try
@@ -316,6 +337,15 @@ Public Class SurveyFormTests
             Assert.Equal(pos.Lat, CDbl(r(2)), 4)
             Assert.Equal(pos.Lng, CDbl(r(3)), 4)
             Assert.Contains("62021 / Nueva", main.cboOutlets.Items.Cast(Of Object).Select(Function(o) CStr(o)))
+            main.ckbxNewOutlet.Checked = True
+            Dim seen = Modal(Sub() main.wasClicked(True, 320, 100), New Action(Of Form)(Sub(d)
+                                                                                          Dim f = DirectCast(d, frmTabletJP)
+                                                                                          f.txtOutlName.Text = "Otra" : f.cboGASBrand.Text = "DEFAULT" : f.txtVol.Text = "12..5"
+                                                                                          f.Save.PerformClick()
+                                                                                          f.Close()
+                                                                                      End Sub))
+            Assert.Contains(seen, Function(x) x.EndsWith("#P1_VOL"))
+            Assert.DoesNotContain("Store attributes have been saved", seen)
         Finally
             CloseAll()
         End Try
