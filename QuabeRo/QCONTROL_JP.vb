@@ -220,6 +220,8 @@ Public Module QCONTROL_JP
         SUBURB = rsO("SUBURB")
         OUTL_NAME = rsO("OUTL_NAME")
         P1_A_OVRD = rsO("P1_A_OVRD")
+        P1_OVRD_B_SCR_B1_NUM = rsO("P1_OVRD_B_SCR_B1_NUM")
+        P1_O_OVRD = rsO("P1_O_OVRD")
         SHUKEI_CODE = rsO("SHUKEI_CODE")
         NEATNESS_OF_ITEM_DISPLAY_RATE = rsO("NEATNESS_OF_ITEM_DISPLAY_RATE")
         REGION_CODE = rsO("REGION_CODE")

@@ -446,12 +446,16 @@ Public Class MainFormsTests
             Try
                 ' The JPCST pass compares P1_VOL, TYPE_OF_OPERATION and TYPE_BUSINESS_LK of every outlet.
                 Db.Exec("update OUTL set P1_VOL=coalesce(P1_VOL,0), TYPE_OF_OPERATION=coalesce(TYPE_OF_OPERATION,6), TYPE_BUSINESS_LK=coalesce(TYPE_BUSINESS_LK,0)",
-                        "update OUTL set P1_VOL=10, TYPE_BUSINESS_LK=1 where OUTL_ID in (9101, 9102)")
+                        "update OUTL set P1_VOL=10, TYPE_BUSINESS_LK=1, P1_O_OVRD=250, P1_OVRD_B_SCR_B1_NUM=3 where OUTL_ID in (9101, 9102)")
                 Assert.Equal({"Error cheched has finished."}.Length, Db.Boxes(Sub() Click(f, "CheckMarketErrorsToolStripMenuItem")).Count)
                 Dim csv = File.ReadAllText(Dir & "Quality_Control_Run.CSV")
                 Assert.StartsWith("Error Messages for TestMkt", csv)
                 Assert.Contains(If(mdl = "LAGAS", "0- 9101: Outlet is open but no lot size front indicated| LOTFRONT", "0,9101,,9101,Outlet does not have Lot Size - Depth,LOT_DEPTH_RANGE_LK"), csv)
                 Assert.DoesNotContain("9102", csv)
+                If mdl = "JPCST" Then
+                    Assert.Contains("9101,Outlet has Brand Concept Override less than .7 or greater than 2.0,P1_OVRD_B_SCR_B1_NUM", csv)
+                    Assert.Contains("9101,Outlet has Operations Score Override greater than 200,P1_O_OVRD", csv)
+                End If
             Finally
                 CloseAll(f)
             End Try
