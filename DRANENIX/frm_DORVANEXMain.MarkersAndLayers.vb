@@ -433,6 +433,7 @@ Partial Public Class frm_DORVANEXMain
         ' Screen coordinates, so the points stay comparable even if the map pans while dragging.
         StartPoint = DORVANEXMap.PointToScreen(New System.Drawing.Point(e.X, e.Y))
         FirstPoint = StartPoint
+        LastPoint = StartPoint
         IsDragging = True
 
     End Sub
@@ -442,7 +443,6 @@ Partial Public Class frm_DORVANEXMain
         If IsDragging Then
             Dim CurPoint As Point = DORVANEXMap.PointToScreen(New System.Drawing.Point(e.X, e.Y))
             IsClick = False
-            StartPoint = CurPoint
             LastPoint = CurPoint
         End If
 
@@ -450,10 +450,10 @@ Partial Public Class frm_DORVANEXMain
     Private Sub PictureBox1_MouseUp(sender As Object, e As MouseEventArgs) Handles DORVANEXMap.MouseUp
         IsDragging = False
 
-        If LastPoint = StartPoint Then
-            IsClick = True
-        Else
+        If LastPoint <> StartPoint Then
             IsClick = False
+        Else
+            IsClick = True
 
             If e.Button = Windows.Forms.MouseButtons.Left Then
                 wasClicked(True, e.X, e.Y)

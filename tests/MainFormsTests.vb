@@ -248,6 +248,12 @@ Public Class MainFormsTests
             Dim lbl = DirectCast(Member(f, "TS_Dist_Lbl"), ToolStripItem)
             Assert.True(lbl.Visible)
             Assert.Matches("Distance: [1-9]", lbl.Text)
+            ' Through the map's mouse events: a drag adds no point, a click where the drag ended adds one.
+            Dim map = DirectCast(Member(f, "DORVANEXMap"), GMapControl)
+            For Each m In {("OnMouseDown", 10), ("OnMouseMove", 300), ("OnMouseUp", 300), ("OnMouseDown", 300), ("OnMouseUp", 300)}
+                GetType(Control).GetMethod(m.Item1, BF).Invoke(map, {New MouseEventArgs(MouseButtons.Left, 1, m.Item2, 10, 0)})
+            Next
+            Assert.Equal(3, Utilities.Dist_Overlay.Markers.Count)
         Finally
             CloseAll(f)
             Environment.SetEnvironmentVariable("DORVANEX_GEOCODER_FILE", Nothing)
