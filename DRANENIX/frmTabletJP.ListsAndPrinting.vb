@@ -82,8 +82,6 @@ Partial Public Class frmTabletJP
         Dim Port_INSTALACOES_DE_LAVADO() As String = {"Nenhum", "Manual", "Automatica"}
 
         If Language = "English" Then
-            ' The English branch knows fewer names than the Spanish one. Names such as "LOTFRONT"
-            ' or "WSH_FAC_TYPE" fall through to the default list when the language is English.
             Select Case Nombre_Array
                 Case "TYPE_OF_OPERATION"
                     Return TYPE_OF_TRADEMARK
@@ -102,8 +100,26 @@ Partial Public Class frmTabletJP
                 Case "SITE_LOCATION"
                     Return TYPE_OF_LOCATION
 
-                Case "CST_INSIDE_APPEARANCE"
+                Case "CST_INSIDE_APPEARANCE", "CNG_ACCESS_RATE", "GNV_Accesibilidad", "APPEARANCE_RATING", "GNV_APPEARANCE", "ACCESSIBILITY_RATING"
                     Return CST_INSIDE_APPEARANCE
+                Case "ADDRESS1_BARRIER", "ADDRESS2_BARRIER"
+                    Return House_Barrier
+                Case "NEAR_FAR_CORNER"
+                    Return Near_Far
+                Case "FORECOURT_LAYOUT", "Disposicion_Islas_GNV"
+                    Return TYPE_OF_FORECOURT_LAYOUT
+                Case "PAYMENT_LOCATION"
+                    Return GNV_Layotus
+                Case "LOTFRONT", "LOTDEPTH"
+                    Return LOTFRONT
+                Case "CST_SELLING_AREA"
+                    Return LOT_DEPTH
+                Case "CST_STORE_TYPE"
+                    Return CST_STORE_TYPE
+                Case "CST_GONDOLAS_SIZE"
+                    Return CST_GONDOLAS_SIZE
+                Case "WSH_FAC_TYPE"
+                    Return WSH_FAC_TYPE
 
             End Select
 
