@@ -94,15 +94,15 @@ Public Module NA_DMD
     Public Function Cst_Age_Mlt() As Double
         ' Weighted age counts per thousand. For example, AGE2 1000 and AGE3 500 give (500 + 2000)
         ' / 1000 = 2.5.
-        Cst_Age_Mlt = ((0.5 * AGE2_CNT.Value) + (4 * AGE3_CNT.Value) + (2 * AGE4_CNT.Value) + (1 * AGE5_CNT.Value)) / 1000
+        Cst_Age_Mlt = ((0.5 * AGE2_CNT) + (4 * AGE3_CNT) + (2 * AGE4_CNT) + (1 * AGE5_CNT)) / 1000
     End Function
     Public Function Cst_Dmd_Tot() As Double
         Cst_Dmd_Tot = (Cst_Adj_Inc_Dmd() + Cst_Emp_Dmd())
     End Function
     Public Function Cst_Emp_Dmd() As Double
         ' A zero or negative employee count adds nothing rather than subtracting.
-        If EMP_CNT.Value > 0 Then
-            Cst_Emp_Dmd = ((0.5 * EMP_CNT.Value) / 1000)
+        If EMP_CNT > 0 Then
+            Cst_Emp_Dmd = ((0.5 * EMP_CNT) / 1000)
         Else
             Cst_Emp_Dmd = 0
         End If
@@ -111,11 +111,11 @@ Public Module NA_DMD
         Cst_Inc_Dmd = DORVANEXRound((Cst_Income()), 5)
     End Function
     Public Function Cst_Income() As Double
-        If (MKT_Cntry_Code.Value = 2) Then
-            If MED_HH_INC_AMT.Value <= 106000 Then
+        If (MKT_Cntry_Code = 2) Then
+            If MED_HH_INC_AMT <= 106000 Then
                 ' Peaks at 1.0 when income equals 59000. Half of that, 29500, gives 0.5 ^ 0.3,
                 ' about 0.812. Zero income gives 0.
-                Cst_Income = (1 - Math.Abs((59000 - MED_HH_INC_AMT.Value) / 59000)) ^ 0.3
+                Cst_Income = (1 - Math.Abs((59000 - MED_HH_INC_AMT) / 59000)) ^ 0.3
             Else
                 Cst_Income = 0.63685
             End If
@@ -123,8 +123,8 @@ Public Module NA_DMD
             ' The cap 0.63685 is about what the curve gives at the threshold: 1 - 35000/45000 =
             ' 0.2222, and 0.2222 ^ 0.3 is about 0.6368. The thresholds stay below twice the
             ' centre, so the base never goes negative there.
-            If MED_HH_INC_AMT.Value <= 80000 Then
-                Cst_Income = (1 - Math.Abs((45000 - MED_HH_INC_AMT.Value) / 45000)) ^ 0.3
+            If MED_HH_INC_AMT <= 80000 Then
+                Cst_Income = (1 - Math.Abs((45000 - MED_HH_INC_AMT) / 45000)) ^ 0.3
             Else
                 Cst_Income = 0.63685
             End If
@@ -135,25 +135,25 @@ Public Module NA_DMD
         Gas_Dmd_Tot = ((Gas_Income() * Gas_Hseholds()) + Gas_Employees())
     End Function
     Public Function Gas_Employees() As Double
-        Gas_Employees = (EMP_CNT.Value * 0.001) * 0.5
+        Gas_Employees = (EMP_CNT * 0.001) * 0.5
     End Function
     Public Function Gas_Hseholds() As Double
-        Gas_Hseholds = HSEHLD_CNT.Value * 0.001
+        Gas_Hseholds = HSEHLD_CNT * 0.001
     End Function
     Public Function Gas_Income() As Double
         ' The square root of income in thousands. For example, 64000 gives 8. Gas_Dmd_Tot
         ' multiplies this by households.
-        Gas_Income = (MED_HH_INC_AMT.Value * 0.001) ^ 0.5
+        Gas_Income = (MED_HH_INC_AMT * 0.001) ^ 0.5
     End Function
     Public Function QSR_Adj_Inc_Dmd() As Double
         QSR_Adj_Inc_Dmd = (QSR_Age_Mlt() * QSR_Inc_dmd())
     End Function
     Public Function QSR_Age_Mlt() As Double
-        If MKT_Cntry_Code.Value = 4 Then
-            Dim result As Double = ((0.36 * AGE2_CNT.Value) + (0.72 * AGE3_CNT.Value) + (0.48 * AGE4_CNT.Value) + (0.3 * AGE5_CNT.Value) + (0.15 * AGE6_CNT.Value)) / 1000
+        If MKT_Cntry_Code = 4 Then
+            Dim result As Double = ((0.36 * AGE2_CNT) + (0.72 * AGE3_CNT) + (0.48 * AGE4_CNT) + (0.3 * AGE5_CNT) + (0.15 * AGE6_CNT)) / 1000
             QSR_Age_Mlt = result
         Else
-            Dim result As Double = ((0.25 * AGE2_CNT.Value) + (0.57 * AGE3_CNT.Value) + (0.68 * AGE4_CNT.Value) + (0.53 * AGE5_CNT.Value) + (0.03 * AGE6_CNT.Value)) / 1000
+            Dim result As Double = ((0.25 * AGE2_CNT) + (0.57 * AGE3_CNT) + (0.68 * AGE4_CNT) + (0.53 * AGE5_CNT) + (0.03 * AGE6_CNT)) / 1000
             QSR_Age_Mlt = result
         End If
     End Function
@@ -161,9 +161,9 @@ Public Module NA_DMD
         QSR_Dmd_Tot = (QSR_Adj_Inc_Dmd() + QSR_Emp_Dmd())
     End Function
     Public Function QSR_Emp_Dmd() As Double
-        If EMP_CNT.Value > 0 Then
+        If EMP_CNT > 0 Then
             ' 1000 employees add 2.8.
-            Dim resultado As Double = (2.8 * EMP_CNT.Value / 1000)
+            Dim resultado As Double = (2.8 * EMP_CNT / 1000)
             QSR_Emp_Dmd = resultado
         Else
             QSR_Emp_Dmd = 0
@@ -178,22 +178,22 @@ Public Module NA_DMD
     ''' </summary>
     Public Function QSR_Income() As Double
         Dim result As Double
-        If MKT_Cntry_Code.Value = 4 Then
-            If MED_HH_INC_AMT.Value <= 169230 Then
-                result = (1 - Math.Abs((103846 - MED_HH_INC_AMT.Value) / 103846)) ^ 0.3
-            ElseIf MED_HH_INC_AMT.Value > 169230 Then
+        If MKT_Cntry_Code = 4 Then
+            If MED_HH_INC_AMT <= 169230 Then
+                result = (1 - Math.Abs((103846 - MED_HH_INC_AMT) / 103846)) ^ 0.3
+            ElseIf MED_HH_INC_AMT > 169230 Then
                 result = 0.74
             End If
-        ElseIf MKT_Cntry_Code.Value = 2 Then
-            If MED_HH_INC_AMT.Value <= 116600 Then
-                result = (1 - Math.Abs((70800 - MED_HH_INC_AMT.Value) / 70800)) ^ 0.3
+        ElseIf MKT_Cntry_Code = 2 Then
+            If MED_HH_INC_AMT <= 116600 Then
+                result = (1 - Math.Abs((70800 - MED_HH_INC_AMT) / 70800)) ^ 0.3
             Else
                 result = 0.74
             End If
         Else
-            If MED_HH_INC_AMT.Value <= 88000 Then
-                result = (1 - Math.Abs((54000 - MED_HH_INC_AMT.Value) / 54000)) ^ 0.3
-            ElseIf MED_HH_INC_AMT.Value > 88000 Then
+            If MED_HH_INC_AMT <= 88000 Then
+                result = (1 - Math.Abs((54000 - MED_HH_INC_AMT) / 54000)) ^ 0.3
+            ElseIf MED_HH_INC_AMT > 88000 Then
                 result = 0.74
             End If
         End If
